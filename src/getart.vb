@@ -1,0 +1,301 @@
+Imports System.Threading
+
+Partial Public Class getArt
+
+    ''' <summary>
+    ''' Runs one collection job identified by Jobtime. Nothing happens unless string-table entry
+    ''' 1112 is enabled. Every recordset uses CursorType 3 (static) and LockType 3 (optimistic),
+    ''' which lets fields be edited and saved with Update.
+    ''' </summary>
+    Private Sub RunJobSync()
+        If StringResources.StringTable.IsEnabled(1112) Then
+
+            Dim Myconn As New ADODB.Connection
+            Dim Myrecordset1 As New ADODB.Recordset
+            Dim Myrecordset2 As New ADODB.Recordset
+            Dim Myrecordset3 As New ADODB.Recordset
+            Dim Somesql As String
+            Try
+                Myconn.Open("provider=microsoft.jet.oledb.4.0;data source=" & Application.StartupPath & "\database\databa.mdb")
+
+                Dim Somesql2 As String
+                Somesql2 = "select * from JOB_RW Where ID=" & Jobtime
+
+                Myrecordset2.Open(Somesql2, Myconn, 3, 3)
+
+                If Not Myrecordset2.BOF And Not Myrecordset2.EOF Then
+                    ' This status is only written to the database by the Update calls further
+                    ' down.
+                    Myrecordset2.Fields("CurentRw").Value = "开始采集"
+                    Somesql = "select * from speseld Where jobid=" & Jobtime
+
+                    Dim r As Single
+                    Dim v_succ As Single
+                    Dim v_remark As String
+                    Dim v_url As String
+                    Dim v_COLUMN_ID As Short
+                    Dim s_user As String
+                    Dim v_area_name As String
+                    Dim t_mm As String
+                    Dim v_add_user_des As String
+                    Dim web_type As String
+                    Dim v_add_time_des As String
+                    Dim v_group As String
+                    Dim v_source_name As String
+                    Dim v_auth_des As String
+                    Dim v_title_des As String
+                    Dim v_readfrom_des As String
+                    Dim v_keyword_des As String
+                    Dim v_ANNEX_FILE_URL As String
+                    Dim v_ANNEX_FILE_name As String
+                    Dim v_description_des As String
+                    Dim v_popularity_des As String
+                    Dim v_content_des As String
+                    Dim v_image_des As String
+                    Dim v_is_demo As String
+                    Dim v_text1 As String
+                    Dim v_text2 As String
+                    Dim v_text3 As String
+                    Dim v_text4 As String
+                    Dim v_text5 As String
+                    Dim v_text6 As String
+                    Dim v_rule1 As String
+                    Dim v_rule2 As String
+                    Dim v_rule3 As String
+                    Dim v_rule4 As String
+                    Dim v_rule5 As String
+                    Dim v_rule6 As String
+                    Dim v_rule7 As String
+                    Dim v_rule8 As String
+                    Dim v_rule9 As String
+                    Dim v_rule10 As String
+                    Dim v_rule11 As String
+                    Dim v_rule12 As String
+                    Dim v_rule13 As String
+                    Dim v_rule14 As String
+                    Dim v_rule15 As String
+                    Dim v_rule16 As String
+                    Dim v_rule17 As String
+                    Dim v_rule18 As String
+                    Dim v_rule19 As String
+                    Dim v_rule20 As String
+                    Dim v_rule21 As String
+                    Dim v_INCLUDEurlgift As Short
+                    Dim v_EXCLUDEurlgift As Short
+                    Dim v_INCLUDETITLEgift As Short
+                    Dim v_EXCLUDETITLEgift As Short
+
+                    Myrecordset1.Open(Somesql, Myconn, 3, 3)
+                    ' Visits every source row configured for this job.
+                    Do While Not Myrecordset1.EOF And Not Myrecordset1.BOF
+                        ' Null fields fall back to 0 or an empty string, so a missing setting
+                        ' never raises a conversion error here.
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_succ = CSng(Myrecordset1.Fields("").Value) Else v_succ = 0
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_remark = CStr(Myrecordset1.Fields("").Value) Else v_remark = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_COLUMN_ID = CShort(Myrecordset1.Fields("").Value) Else v_COLUMN_ID = 0
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then s_user = CStr(Myrecordset1.Fields("").Value) Else s_user = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_area_name = CStr(Myrecordset1.Fields("").Value) Else v_area_name = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then t_mm = CStr(Myrecordset1.Fields("").Value) Else t_mm = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_add_user_des = CStr(Myrecordset1.Fields("").Value) Else v_add_user_des = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then web_type = CStr(Myrecordset1.Fields("").Value) Else web_type = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_add_time_des = CStr(Myrecordset1.Fields("").Value) Else v_add_time_des = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_group = CStr(Myrecordset1.Fields("").Value) Else v_group = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_source_name = CStr(Myrecordset1.Fields("").Value) Else v_source_name = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_auth_des = CStr(Myrecordset1.Fields("").Value) Else v_auth_des = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_title_des = CStr(Myrecordset1.Fields("").Value) Else v_title_des = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_readfrom_des = CStr(Myrecordset1.Fields("").Value) Else v_readfrom_des = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_keyword_des = CStr(Myrecordset1.Fields("").Value) Else v_keyword_des = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_url = DecodeBase64(Myrecordset1.Fields("").Value) Else v_url = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_ANNEX_FILE_URL = CStr(Myrecordset1.Fields("").Value) Else v_ANNEX_FILE_URL = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_ANNEX_FILE_name = CStr(Myrecordset1.Fields("").Value) Else v_ANNEX_FILE_name = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_description_des = CStr(Myrecordset1.Fields("").Value) Else v_description_des = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_popularity_des = CStr(Myrecordset1.Fields("").Value) Else v_popularity_des = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_content_des = CStr(Myrecordset1.Fields("").Value) Else v_content_des = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_image_des = CStr(Myrecordset1.Fields("").Value) Else v_image_des = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_is_demo = CStr(Myrecordset1.Fields("").Value) Else v_is_demo = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_text1 = CStr(Myrecordset1.Fields("").Value) Else v_text1 = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_text2 = CStr(Myrecordset1.Fields("").Value) Else v_text2 = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_text3 = CStr(Myrecordset1.Fields("").Value) Else v_text3 = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_text4 = CStr(Myrecordset1.Fields("").Value) Else v_text4 = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_text5 = CStr(Myrecordset1.Fields("").Value) Else v_text5 = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_text6 = CStr(Myrecordset1.Fields("").Value) Else v_text6 = ""
+                        ' A null rule becomes an empty string without calling DERijdeal. An empty
+                        ' rule among those tested below blocks collection for the source.
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_rule1 = CStr(_pcInfo.DERijdeal(CStr(Myrecordset1.Fields("").Value), _cpuId, "")) Else v_rule1 = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_rule2 = CStr(_pcInfo.DERijdeal(CStr(Myrecordset1.Fields("").Value), _cpuId, "")) Else v_rule2 = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_rule3 = CStr(_pcInfo.DERijdeal(CStr(Myrecordset1.Fields("").Value), _cpuId, "")) Else v_rule3 = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_rule4 = CStr(_pcInfo.DERijdeal(CStr(Myrecordset1.Fields("").Value), _cpuId, "")) Else v_rule4 = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_rule5 = CStr(_pcInfo.DERijdeal(CStr(Myrecordset1.Fields("").Value), _cpuId, "")) Else v_rule5 = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_rule6 = CStr(_pcInfo.DERijdeal(CStr(Myrecordset1.Fields("").Value), _cpuId, "")) Else v_rule6 = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_rule7 = CStr(_pcInfo.DERijdeal(CStr(Myrecordset1.Fields("").Value), _cpuId, "")) Else v_rule7 = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_rule8 = CStr(_pcInfo.DERijdeal(CStr(Myrecordset1.Fields("").Value), _cpuId, "")) Else v_rule8 = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_rule9 = CStr(_pcInfo.DERijdeal(CStr(Myrecordset1.Fields("").Value), _cpuId, "")) Else v_rule9 = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_rule10 = CStr(_pcInfo.DERijdeal(CStr(Myrecordset1.Fields("").Value), _cpuId, "")) Else v_rule10 = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_rule11 = CStr(_pcInfo.DERijdeal(CStr(Myrecordset1.Fields("").Value), _cpuId, "")) Else v_rule11 = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_rule12 = CStr(_pcInfo.DERijdeal(CStr(Myrecordset1.Fields("").Value), _cpuId, "")) Else v_rule12 = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_rule13 = CStr(_pcInfo.DERijdeal(CStr(Myrecordset1.Fields("").Value), _cpuId, "")) Else v_rule13 = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_rule14 = CStr(_pcInfo.DERijdeal(CStr(Myrecordset1.Fields("").Value), _cpuId, "")) Else v_rule14 = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_rule15 = CStr(_pcInfo.DERijdeal(CStr(Myrecordset1.Fields("").Value), _cpuId, "")) Else v_rule15 = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_rule16 = CStr(_pcInfo.DERijdeal(CStr(Myrecordset1.Fields("").Value), _cpuId, "")) Else v_rule16 = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_rule17 = CStr(_pcInfo.DERijdeal(CStr(Myrecordset1.Fields("").Value), _cpuId, "")) Else v_rule17 = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_rule18 = CStr(_pcInfo.DERijdeal(CStr(Myrecordset1.Fields("").Value), _cpuId, "")) Else v_rule18 = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_rule19 = CStr(_pcInfo.DERijdeal(CStr(Myrecordset1.Fields("").Value), _cpuId, "")) Else v_rule19 = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_rule20 = CStr(_pcInfo.DERijdeal(CStr(Myrecordset1.Fields("").Value), _cpuId, "")) Else v_rule20 = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_rule21 = CStr(_pcInfo.DERijdeal(CStr(Myrecordset1.Fields("").Value), _cpuId, "")) Else v_rule21 = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_INCLUDEurlgift = CShort(Myrecordset1.Fields("").Value) Else v_INCLUDEurlgift = 0
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_EXCLUDEurlgift = CShort(Myrecordset1.Fields("").Value) Else v_EXCLUDEurlgift = 0
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_INCLUDETITLEgift = CShort(Myrecordset1.Fields("").Value) Else v_INCLUDETITLEgift = 0
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_EXCLUDETITLEgift = CShort(Myrecordset1.Fields("").Value) Else v_EXCLUDETITLEgift = 0
+                        ' r is reset per source, so each progress update reflects only the current
+                        ' source plus gress.
+                        r = 0
+                        ' A source with a nonzero stored success value is skipped entirely. Its
+                        ' progress, save and stop/close checks are all bypassed.
+                        If v_succ = 0 Then
+                            Dim UrlPath As String = ""
+                            If InStr(getpbweb, "http") Then
+
+                                If InStr(getpbweb, Replace(Replace(v_url, "http://", "", 1, -1, CompareMethod.Binary), "/", "", 1, -1, CompareMethod.Binary)) <> 0 Then UrlPath = "http://"
+                            End If
+                            If UrlPath <> "" Then
+                                Dim Somesql_31 As String
+                                ' URLs are stored Base64-encoded, so the decoded URL is re-encoded
+                                ' to match the stored reurl key.
+                                Somesql_31 = "select * from reurl Where reurl = '" & EncodeBase64(v_url) & "'"
+                                Myrecordset3.Open(Somesql_31, Myconn, 3, 3)
+                                If Not Myrecordset3.EOF And Not Myrecordset3.BOF Then
+                                    ' The hit is counted and saved before collecting, so it stays
+                                    ' recorded even if CaiJiOne throws.
+                                    Myrecordset3.Fields("grillage").Value = Myrecordset3.Fields("grillage").Value + 1
+                                    Myrecordset3.Update()
+                                End If
+                                Myrecordset3.Close()
+                                ' Collection runs only when the URL and the listed rules are
+                                ' non-empty and all four gift counts are positive. Otherwise
+                                ' v_succ stays 0 and 0 is written to farness.
+                                If v_url <> "" And v_rule5 <> "" And v_rule6 <> "" And v_rule8 <> "" And v_rule9 <> "" And v_rule10 <> "" And v_rule11 <> "" And v_rule12 <> "" And v_rule13 <> "" And v_rule14 <> "" And v_rule15 <> "" And v_INCLUDEurlgift > 0 And v_EXCLUDEurlgift > 0 And v_INCLUDETITLEgift > 0 And v_EXCLUDETITLEgift > 0 Then
+                                    v_succ = CaiJiOne(v_url, Jobtime, v_COLUMN_ID, s_user, v_area_name, t_mm, v_add_user_des, web_type, v_add_time_des, v_group, v_source_name, v_auth_des, v_title_des, v_readfrom_des, v_keyword_des, v_ANNEX_FILE_URL, v_ANNEX_FILE_name, v_description_des, v_popularity_des, v_content_des, v_image_des, v_is_demo, v_text1, v_text2, v_text3, v_text4, v_text5, v_text6, v_rule1, v_rule2, v_rule3, v_rule4, v_rule5, v_rule6, v_rule7, v_rule8, v_rule9, v_rule10, v_rule11, v_rule12, v_rule13, v_rule14, v_rule15, v_rule16, v_rule17, v_rule18, v_rule19, v_rule20, v_rule21, v_INCLUDEurlgift, v_EXCLUDEurlgift, v_INCLUDETITLEgift, v_EXCLUDETITLEgift)
+                                End If
+
+                                Myrecordset1.Fields("farness").Value = v_succ
+                                r += v_succ
+                                ' The reurl row is read again because the first recordset was
+                                ' closed before collection.
+                                Somesql_31 = "select * from reurl Where reurl = '" & EncodeBase64(v_url) & "'"
+                                Myrecordset3.Open(Somesql_31, Myconn, 3, 3)
+                                If Not Myrecordset3.EOF And Not Myrecordset3.BOF Then
+                                    Myrecordset3.Fields("grillage").Value = Myrecordset3.Fields("grillage").Value + 1
+                                    ' Success rate as a percentage of hits, taken after this
+                                    ' pass's increment. For example, spurious=3 and grillage=12
+                                    ' give 25.
+                                    Myrecordset3.Fields("jagged").Value = Myrecordset3.Fields("spurious").Value / Myrecordset3.Fields("grillage").Value * 100
+                                    Myrecordset3.Update()
+                                End If
+                                Myrecordset3.Close()
+                            End If
+                            ' Job progress is this source's result as a percentage of CurentPage,
+                            ' plus gress. For example, r=1, CurentPage=4 and gress=50 give 75. A
+                            ' CurentPage of zero makes the Single division give Infinity or NaN
+                            ' instead of raising an error.
+                            Myrecordset2.Fields("marred").Value = r / CShort(Myrecordset2.Fields("CurentPage").Value) * 100 + CSng(Myrecordset2.Fields("gress").Value)
+                            Myrecordset2.Update()
+                            ' Pumps pending window messages before the job row is saved again and
+                            ' the stop and close lists are read.
+                            System.Windows.Forms.Application.DoEvents()
+                            ' The source's farness value is saved only after the job progress.
+                            Myrecordset1.Update()
+                            If Form1.Stopjob Is Nothing Then
+
+                            Else
+                                For xw As Integer = 0 To UBound(Form1.Stopjob)
+
+                                    If Replace(Replace(Form1.Stopjob(xw), "{", "", 1, -1, CompareMethod.Binary), "}", "", 1, -1, CompareMethod.Binary) = CStr(ItemId) And InStr(Form1.Stopjob(xw), "Stop") Then
+                                        ' A matching Stop entry pauses the job here. The loop
+                                        ' polls once a second until a Close entry for the same
+                                        ' item ends the pause, or a close request ends the job.
+                                        Do
+                                            If Form1.Closejobitem Is Nothing Then
+                                            Else
+                                                For uu As Integer = 0 To UBound(Form1.Closejobitem)
+                                                    If Form1.Closejobitem(uu) = ItemId Then
+                                                        ' Jumping to lastok skips the remaining sources but
+                                                        ' still closes the source recordset and marks the
+                                                        ' job idle.
+                                                        GoTo lastok
+                                                    End If
+                                                Next
+                                            End If
+
+                                            If Replace(Replace(Form1.Stopjob(xw), "{", "", 1, -1, CompareMethod.Binary), "}", "", 1, -1, CompareMethod.Binary) = CStr(ItemId) And InStr(Form1.Stopjob(xw), "Close") Then
+                                                Exit Do
+                                            End If
+                                            Thread.Sleep(1000)
+                                        Loop
+                                    End If
+                                Next
+
+                            End If
+
+                            ' A close request is checked after every processed source, so the job
+                            ' ends between sources and never in the middle of one.
+                            If Form1.Closejobitem Is Nothing Then
+                            Else
+                                For oo As Integer = 0 To UBound(Form1.Closejobitem)
+                                    If Form1.Closejobitem(oo) = ItemId Then
+                                        GoTo lastok
+                                    End If
+                                Next
+                            End If
+                        End If
+                        Myrecordset1.MoveNext()
+                    Loop
+lastok:
+                    Myrecordset1.Close()
+
+
+                End If
+                ' The job is marked idle and stamped with the finish time whether it ran to the
+                ' end or was closed.
+                Myrecordset2.Fields("currentrw").Value = "空闲"
+                Myrecordset2.Fields("last").Value = Now
+                Myrecordset2.Update()
+                Myrecordset2.Close()
+
+
+                Myconn.Close()
+                If Form1.Closejobitem Is Nothing Then
+                Else
+                    For i As Integer = 0 To UBound(Form1.Closejobitem)
+                        ' The Closejobitem index of each matching entry is passed to
+                        ' RecordJobAndLog, one call per match.
+                        If Form1.Closejobitem(i) = ItemId Then RecordJobAndLog(Jobtime, CShort(i))
+                    Next
+                End If
+                ' If _workerThread is the thread running this method, the ThreadAbortException is
+                ' caught by the Catch below. It writes an error-log row and is then re-raised when
+                ' the Catch block ends.
+                _workerThread.Abort()
+            Catch ex As Exception
+
+                ' The same connection object is reused for the error database, so it must be
+                ' closed first.
+                If Myconn.State = ADODB.ObjectStateEnum.adStateOpen Then
+                    Myconn.Close()
+                End If
+                ' Errors are logged to a separate database from the job settings.
+                Myconn.Open("provider=microsoft.jet.oledb.4.0;data source=" & Application.StartupPath & "\logssss\errlogs.mdb")
+                Somesql = "select * from errlogssss"
+                Myrecordset1.Open(Somesql, Myconn, 3, 3)
+                Myrecordset1.AddNew()
+                Myrecordset1.Fields("errname").Value = ex.Message
+                ' The same fixed loginword text is written whatever step failed, so only errname
+                ' identifies the cause.
+                Myrecordset1.Fields("loginword").Value = "删除不存在的采集任务的定时列表!"
+                Myrecordset1.Fields("errtime").Value = Now
+                Myrecordset1.Update()
+                Myrecordset1.Close()
+                Myconn.Close()
+            End Try
+        End If
+    End Sub
+End Class
