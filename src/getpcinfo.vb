@@ -263,16 +263,17 @@ Public Class getpcinfo
         ' caller.
         Dim byEncrypted As Byte() = Convert.FromBase64String(code)
         Dim byCode As Byte() = New Byte(byEncrypted.Length) {}
+        Dim readCount As Integer = 0
         Dim msDecrypt As New MemoryStream(byEncrypted)
         Try
             Dim csDecrypt As New CryptoStream(msDecrypt, aesProvider.CreateDecryptor(key, IV), CryptoStreamMode.Read)
-            csDecrypt.Read(byCode, 0, byCode.Length)
+            readCount = csDecrypt.Read(byCode, 0, byCode.Length)
             csDecrypt.FlushFinalBlock()
             msDecrypt.Close()
             csDecrypt.Close()
         Catch
         End Try
-        Dim temp As String = Encoding.Unicode.GetString(byCode)
+        Dim temp As String = Encoding.Unicode.GetString(byCode, 0, readCount)
         Return DoStr(temp)
     End Function
     Private Function DoStr(ByVal strCode As String) As String

@@ -1,0 +1,1 @@
+CREATE TABLE userlist (BBS TEXT, tgid TEXT, month DATETIME);
