@@ -61,7 +61,7 @@ Partial Public Class Form1
             FetchPage = ""
             Dim connection As New ADODB.Connection
             Dim recordset As New ADODB.Recordset
-            connection.Open("Provider=Microsoft.jet.oledb.4.0;Data source=" & Application.StartupPath & "ly\$m$Mysql.mdb")
+            connection.Open("Provider=Microsoft.jet.oledb.4.0;Data source=" & Application.StartupPath & "\ly\$m$Mysql.mdb")
             Dim SQL As String = "select * from 错误日志"
             recordset.Open(SQL, connection, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             recordset.AddNew()
@@ -176,7 +176,7 @@ Partial Public Class Form1
             End If
             Application.DoEvents()
         Catch ex As Exception
-            connection.Open("Provider=Microsoft.jet.oledb.4.0;Data source=" & Application.StartupPath & "ly\$m$Mysql.mdb")
+            connection.Open("Provider=Microsoft.jet.oledb.4.0;Data source=" & Application.StartupPath & "\ly\$m$Mysql.mdb")
             Dim SQL As String = "select * from 错误日志"
             recordset.Open(SQL, connection, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             recordset.AddNew()

@@ -11,7 +11,7 @@ Partial Public Class Form1
         Dim RST As New ADODB.Recordset
         Try
             If GetResultList().SelectedItems.Count > 0 Then
-                CON.Open("provider=Microsoft.Jet.oledb.4.0;data source=" & Application.StartupPath & "雷当日志.mdb", "", "", -1)
+                CON.Open("provider=Microsoft.Jet.oledb.4.0;data source=" & Application.StartupPath & "\雷当日志.mdb", "", "", -1)
                 ' Stops refreshes while the list and database are being changed.
                 GetRefreshTimer().Enabled = False
                 ' Column 3 holds the status. These two statuses mean the job is running, so it is
@@ -70,7 +70,7 @@ Partial Public Class Form1
             ' on the log database.
             If CON.State = 1 Then CON.Close()
             ' Errors are logged to a different database file from the job records.
-            CON.Open("provider=Microsoft.Jet.oledb.4.0;data source=" & Application.StartupPath & "雷当记录.mdb", "", "", -1)
+            CON.Open("provider=Microsoft.Jet.oledb.4.0;data source=" & Application.StartupPath & "\雷当记录.mdb", "", "", -1)
             Dim SQl00 As String = "SELECT * FROM 异常记录"
             RST.Open(SQl00, CON, 3, 3, -1)
             RST.AddNew()

@@ -31,14 +31,14 @@ Partial Public Class Form1
                         ' error log.
                         mysql = "select * from 任务总 where 编号=" & CLng(GetResultList().SelectedItems.Item(0).SubItems.Item(4).Text) & ""
                         JobRec.Open(mysql, Jobconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
-                        ' The job receives its available count from the database and its row index
-                        ' in the list, which is the same index used for stop requests.
-                        Call StartArticleJob(JobRec.Fields.Item("任务总可投数").Value, GetResultList().SelectedItems.Item(0).Index)
+                        ' The job receives its start time, now, and its row index in the list,
+                        ' which is the same index used for stop requests.
+                        Call StartArticleJob(Now, GetResultList().SelectedItems.Item(0).Index)
                         JobRec.Close()
                     ElseIf GetResultList().SelectedItems.Item(0).SubItems.Item(0).Text = "网页关键词查询" Then
                         mysql = "select * from 任务总 where 编号=" & CLng(GetResultList().SelectedItems.Item(0).SubItems.Item(4).Text) & ""
                         JobRec.Open(mysql, Jobconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
-                        Call SchedulePostArticle(JobRec.Fields.Item("任务总可投数").Value, GetResultList().SelectedItems.Item(0).Index)
+                        Call SchedulePostArticle(Now, GetResultList().SelectedItems.Item(0).Index)
                         JobRec.Close()
                     ElseIf GetResultList().SelectedItems.Item(0).SubItems.Item(0).Text = "游客顺序" Then
                         mysql = "select * from 任务总 where 编号=" & CLng(GetResultList().SelectedItems.Item(0).SubItems.Item(4).Text) & ""

@@ -1,0 +1,1 @@
+CREATE TABLE 错误日志 (内容 TEXT, 文章标题 TEXT, 时间 DATETIME);
