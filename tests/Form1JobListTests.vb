@@ -1,0 +1,186 @@
+Imports System.Reflection
+
+Public Class Form1JobListTests
+    <Fact>
+    Public Sub LoadListsTheLicenceRowsAndEmptiesImages()
+        Sql("Data\JiHuo.mdb", "delete from UserInfo")
+        Sql("Data\JiHuo.mdb", "insert into UserInfo values ('S1', 3, 5, 1, '2030-01-02 00:00:00', 'I1'), ('S2', 4, 6, 0, NULL, 'I2')")
+        Sql("Data\Error.mdb", "delete from ErrList")
+        Directory.CreateDirectory(Path.Combine(Application.StartupPath, "Images"))
+        File.WriteAllText(Path.Combine(Application.StartupPath, "Images", "old.jpg"), "x")
+        Using f As New Form1
+            f.Show()
+            Dim items = f.GetResultList().Items
+            Assert.Equal("S1|3|5/天|True|2030/1/2 0:00:00|I1|", Texts(items(0)))
+            ' InUse False shows 启用; a null EndDate leaves its column out.
+            Assert.Equal("S2|4|6/天|启用|I2|", Texts(items(1)))
+            Assert.Equal(Color.FromArgb(240, 240, 240), items(1).BackColor)
+            Assert.Empty(Directory.GetFiles(Path.Combine(Application.StartupPath, "Images")))
+            Assert.Equal("微信@威信", Form1.WeiCodeArr(0))
+            Assert.Equal(Color.FromArgb(240, 240, 240), f.TextBox10.BackColor)
+            Assert.Equal("", Sql("Data\Error.mdb", "select 错误描述 from ErrList"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ClockAdvancesAndTheDisabledBoxesFollowIt()
+        Using f As New Form1
+            f.Show()
+            f.GetRefreshTimer2().Enabled = False
+            f.TextBox10.Enabled = False
+            Dim shown = Clock(f)
+            Assert.True(Math.Abs((shown - Now).TotalSeconds) < 3)
+            Run(f, "OnTimerTick", f, EventArgs.Empty)
+            Assert.Equal(shown.AddSeconds(1), Clock(f))
+            Assert.Equal(shown.AddSeconds(1).ToString("yyyy-MM-dd HH:mm:ss"), f.TextBox10.Text & " " & f.TextBox9.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PollingStartsDueJobsTakesWrittenStatesAndAppendsNewArticles()
+        Sql("lrtd_sfws.mdb", "delete from lrtd_citiao_toupiao") : Sql("lrtd_sfws.mdb", "delete from lrtd_citiao_dc")
+        Sql("lrtd_sfws.mdb", "insert into lrtd_citiao_dc values ('2020-01-01 10:00:00', '2099-01-01 00:00:00', 0, '')")
+        Sql("lrtd_sfws.mdb", "insert into lrtd_citiao_toupiao values ('2099-01-01 00:00:00', '2024-05-06 07:08:09', 1, 'qr')")
+        Sql("lrtd_Log.mdb", "delete from sys_Error")
+        Sql("RmRwData.mdb", "delete from lrtd_text")
+        Sql("RmRwData.mdb", "insert into lrtd_text values (1, 'A')")
+        Using f As New Form1
+            f.Show()
+            Dim due = Row(f, "订餐", "", "", "生成成功", "2020-01-01 10:00:00")
+            Dim writing = Row(f, "投票", "", "", "写入中", "2099-01-01 00:00:00")
+            Sql("RmRwData.mdb", "insert into lrtd_text values (2, 'B')")
+            Run(f, "RefreshArticleStatus_Click", f, EventArgs.Empty)
+            Assert.Equal("订餐|||写入中。。跳过|2020-01-01 10:00:00|", Texts(due))
+            Assert.Equal("投票||qrrewm|生成成功|2099-01-01 00:00:00|2024/5/6 7:08:09|", Texts(writing))
+            Assert.Equal("1|A,2|B", String.Join(",", f.F1CheckBox3.Cast(Of CheckBox).Select(Function(c) c.Text)))
+            Assert.Equal("", Sql("lrtd_Log.mdb", "select Title from sys_Error"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DeleteAsksThenDeletesByTypeOrClosesRunningJobs()
+        Sql("雷当日志.mdb", "delete from 工单任务库")
+        Sql("雷当日志.mdb", "insert into 工单任务库 values ('2020-01-01 10:00:00'), ('2021-01-01 10:00:00')")
+        Form1.Closejobitem = Nothing
+        Using f As New Form1
+            f.Show()
+            Row(f, "x", "", "", "正在播放", "")
+            Dim order = Row(f, "工单任务", "", "", "已完成", "2020-01-01 10:00:00")
+            Row(f, "x", "", "", "技术播放", "")
+            Dim n = f.GetResultList().Items.Count
+            order.Selected = True
+            Dialogs.AnswerNext(DialogResult.Cancel)
+            f.Button5.PerformClick()
+            Assert.Equal(n, f.GetResultList().Items.Count)
+            Dialogs.AnswerNext(DialogResult.OK)
+            f.Button5.PerformClick()
+            Assert.Equal("2021-01-01 10:00:00|", Sql("雷当日志.mdb", "select 任务时间 from 工单任务库"))
+            For Each i In {n - 2, n - 3}
+                f.GetResultList().Items(i).Selected = True
+                Dialogs.AnswerNext(DialogResult.OK)
+                f.Button5.PerformClick()
+            Next
+            Assert.Equal(New Object() {n - 2, n - 3}, Form1.Closejobitem)
+            Assert.Equal(n - 3, f.GetResultList().Items.Count)
+        End Using
+        Form1.Closejobitem = Nothing
+    End Sub
+
+    <Fact>
+    Public Sub StartCaptionFollowsTheSelectedStatus()
+        Using f As New Form1
+            f.Show()
+            Row(f, "x", "", "", "技术播放", "").Selected = True
+            Assert.Equal("暂停作业", f.GetStartButton3().Text)
+            Row(f, "x", "", "", "异常退出", "").Selected = True
+            Assert.Equal("重新执行", f.GetStartButton3().Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub StoppedJobStartsAndFinishedJobRequestsThePause()
+        Sql("Data08A01.mdb", "delete from 任务总")
+        Sql("Data08A01.mdb", "insert into 任务总 (编号, 任务总可投数, 任务总实投数) values (1, 3, 1)")
+        Sql("Data.mdb", "delete from 错误日志")
+        Form1.Stopjob = Nothing
+        Using f As New Form1
+            f.Show()
+            Dim stopped = Row(f, "网页关键词查询", "", "", "已停止", "1")
+            Dim finished = Row(f, "文本关键词查询", "", "", "已完成", "1")
+            stopped.Selected = True
+            f.GetStartButton3().PerformClick()
+            Assert.Equal("正在执行", stopped.SubItems(3).Text)
+            finished.Selected = True
+            Dialogs.AnswerNext(DialogResult.OK)
+            f.GetStartButton3().PerformClick()
+            Assert.Equal("已停止", finished.SubItems(3).Text)
+            ' The pause request as the running job reads it: its list row in braces, then Stop.
+            Assert.Equal(New Object() {"{" & finished.Index & "}Stop"}, Form1.Stopjob)
+            Assert.Equal("", Sql("Data.mdb", "select 错误原因 from 错误日志"))
+        End Using
+        Form1.Stopjob = Nothing
+    End Sub
+
+    <Fact>
+    Public Sub NothingToRunIsReportedAndNotStartedTasksAreReset()
+        Sql("Data08A01.mdb", "delete from 任务总") : Sql("Data08A01.mdb", "delete from txt词库")
+        Sql("Data08A01.mdb", "insert into 任务总 values (1, 0, 2, 5, '已完成', 'x')")
+        Sql("Data08A01.mdb", "insert into txt词库 values (1, 1)")
+        Using f As New Form1
+            f.Show()
+            Dim empty = Row(f, "文本关键词查询", "", "", "已完成", "1")
+            empty.Selected = True
+            Dialogs.AnswerNext(DialogResult.OK)
+            f.GetStartButton3().PerformClick()
+            Assert.Equal("文本关键词查询||0|已停止|1|2|", Texts(empty))
+            Assert.Contains(Application.OpenForms.OfType(Of formstatus), Function(s) s.Label4.Text = "无可投对象请添加对象")
+            Dim reset = Row(f, "文本关键词查询", "", "5", "未开始", "1", "y")
+            reset.Selected = True
+            f.GetStartButton3().PerformClick()
+            Assert.Equal("未开始|0||", Sql("Data08A01.mdb", "select 任务总投入状态 || '|' || 任务总已投数 || '|' || ifnull(任务总对象, '') from 任务总"))
+            Assert.Equal("False|", Sql("Data08A01.mdb", "select 是否投入 from txt词库"))
+            Assert.Equal("文本关键词查询||0|未开始|1||", Texts(reset))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub StatusWindowShowsTheMessageCentredUntilOk()
+        Using f As New Form1
+            Run(f, "ShowStatus", "完成")
+            Dim s = Application.OpenForms.OfType(Of formstatus).Last()
+            Assert.Equal("完成", s.Label4.Text)
+            Assert.Equal((s.Width - s.Label4.Width) \ 2, s.Label4.Left, 1)
+            s.Button12.PerformClick()
+            Assert.True(s.IsDisposed)
+        End Using
+    End Sub
+
+    Private Shared Sub Run(ByVal f As Form1, ByVal name As String, ByVal ParamArray args As Object())
+        GetType(Form1).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, args)
+    End Sub
+
+    Private Shared Function Row(ByVal f As Form1, ByVal ParamArray texts As String()) As ListViewItem
+        Return f.GetResultList().Items.Add(New ListViewItem(texts))
+    End Function
+
+    Private Shared Function Texts(ByVal item As ListViewItem) As String
+        Return String.Concat(item.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text & "|"))
+    End Function
+
+    Private Shared Function Clock(ByVal f As Form1) As Date
+        Return New Date(f.GetPriceLabel2().Text, f.GetDateLabel2().Text, f.GetVersionLabel().Text, f.GetNoteLabel().Text, f.GetHintLabel().Text, f.GetCountLabel().Text)
+    End Function
+
+    ' Runs text on the database beside the program; a select's rows come back, each followed by "|".
+    Private Shared Function Sql(ByVal db As String, ByVal text As String) As String
+        Dim conn As New ADODB.Connection
+        conn.Open("data source=" & Application.StartupPath & "\" & db)
+        Dim rs As ADODB.Recordset = conn.Execute(text)
+        Sql = ""
+        Do While rs.State = 1 AndAlso Not rs.EOF
+            Sql &= rs(0).Value & "|"
+            rs.MoveNext()
+        Loop
+        conn.Close()
+    End Function
+End Class
