@@ -7,7 +7,7 @@ Imports ADODB
 Partial Public Class Form3
     Inherits Form
 
-    Private _pcInfo As getpcinfo
+    Private _pcInfo As New getpcinfo
     Private TableName As String
     Private CounterField As String
     Private _cachedText3 As String
@@ -76,8 +76,8 @@ Partial Public Class Form3
 
 
             If TableName <> "" Then
-                _cachedText4 = "www" & EncodeTextToBase64(TableName)
-                _cachedText4 = EncodeTextToBase64(_pcInfo.EnRijdeal(_cachedText4, BuildAdjustedTimestamp(), "YOUR_ENCRYPTION_KEY"))
+                _cachedText4 = "www" & Form4.EncodeToBase64(TableName)
+                _cachedText4 = Form4.EncodeToBase64(_pcInfo.EnRijdeal(_cachedText4, BuildAdjustedTimestamp(), "YOUR_ENCRYPTION_KEY"))
                 _activationKey = PostRequest("http://www.serialservice.example/serialnumber/index.php/home/index/regtjymail/yzmpin/", "http://www.serialservice.example/serialnumber/index.php?s=/home/Index/yzm", "utf-8", "" & _cachedText4 & "", CookieContainer)
             Else
                 _activationKey = ""
@@ -183,7 +183,7 @@ Partial Public Class Form3
         Return tjycontent
     End Function
 
-    Private Shared Function GetRequest(ByVal url As String, _
+    Friend Shared Function GetRequest(ByVal url As String, _
                                         ByVal referer As String, _
                                         ByVal sitecode As String, _
                                         ByRef CookieContainer As System.Net.CookieContainer, _
@@ -323,7 +323,7 @@ Partial Public Class Form3
         Return tjycontent
     End Function
 
-    Private Function ExtractBetween(ByVal y As String, _
+    Friend Shared Function ExtractBetween(ByVal y As String, _
                       ByVal yin As String, _
                       ByVal youtin As String) As Object
         On Error Resume Next

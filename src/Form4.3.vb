@@ -90,7 +90,7 @@ Partial Public Class Form4
     ''' machines with different code pages, and characters outside that page are lost before
     ''' encoding.
     ''' </summary>
-    Private Function EncodeToBase64(ByVal e As Object) As String
+    Friend Shared Function EncodeToBase64(ByVal e As Object) As String
         ' A DBNull value is swapped for a resource string before encoding, so GetBytes never
         ' receives DBNull.
         If IsDBNull(e) Then

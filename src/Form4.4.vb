@@ -120,4 +120,18 @@ Partial Public Class Form4
         waitform.PictureBox1.Visible = True
     End Sub
 
+    ' The page fetch and the marker cut are Form3's; these give them the forms this form calls.
+    Private Function GetPageText(ByVal url As String, ByVal method As String, ByVal referer As String, _
+                                 ByRef cookies As System.Net.CookieContainer, ByVal data As String) As String
+        Return Form3.GetRequest(url, referer, "utf-8", cookies, data)
+    End Function
+
+    Private Function SendRequest(ByVal url As String) As String
+        Return GetPageText(url, "GET", "", New System.Net.CookieContainer, "")
+    End Function
+
+    Private Function ExtractBetween(ByVal text As String, ByVal startMarker As String, ByVal endMarker As String) As Object
+        Return Form3.ExtractBetween(text, startMarker, endMarker)
+    End Function
+
 End Class
