@@ -95,6 +95,13 @@ Partial Public Class Form1
 
     End Sub
 
+    ''' <summary>
+    ''' Removes the link tags from the html and keeps the text they held.
+    ''' </summary>
+    Private Function SanitizeLink(ByVal html As String) As String
+        Return System.Text.RegularExpressions.Regex.Replace(html, "</?a\b[^>]*>", "", System.Text.RegularExpressions.RegexOptions.IgnoreCase)
+    End Function
+
     Private Sub RewriteFrameHtml(ByVal e As Object, ByVal o As System.EventArgs)
 
         GetPreviewBrowser2().Document.Window.Frames("topwindow").Document.Body.InnerHtml = SanitizeLink(GetPreviewBrowser2().Document.Window.Frames("topwindow").Document.Body.InnerHtml)

@@ -2,6 +2,24 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
     Public F1CheckBox2 As ArrayList
+    Public postFirstCheckTime As Date
+
+    ''' <summary>
+    ''' A click on a group entry remembers the group and the time; a second click on the same group
+    ''' within the minute shows the entry in the status window.
+    ''' </summary>
+    Public Sub postFirstcheckBox_Click(ByVal sender As Object, ByVal e As EventArgs)
+        Dim entry As String = CType(sender, CheckBox).Text
+        Dim pos As Integer = InStr(entry, "本组共有")
+        If pos > 0 Then
+            If entry.Substring(0, pos - 1) = GetUserLabel().Text And DateDiff("n", postFirstCheckTime, Now) <= 1 Then
+                ShowStatus(entry)
+            Else
+                GetUserLabel().Text = entry.Substring(0, pos - 1)
+                postFirstCheckTime = Now
+            End If
+        End If
+    End Sub
 
     Private Sub ExportCheckedItems(ByVal e As System.Object, ByVal o As System.EventArgs)
         '删除第二面板勾选分组  和 关联的分组

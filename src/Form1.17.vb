@@ -4,6 +4,11 @@ Option Explicit On
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
+    ''' <summary>
+    ''' Time of the last click on a task entry, for the two-click check.
+    ''' </summary>
+    Public postreCheckTime As Date
+
     '检查回帖帖子状态
     Public Sub postsecondcheckBox_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         ' Handles a click on a task entry whose text reads like "A12) 已完成发帖". The first click on

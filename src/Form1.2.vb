@@ -4,7 +4,15 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
     Public Shared WeiCodeArr
-    Dim PcInfo As getpcinfo
+    Dim PcInfo As New getpcinfo
+    ''' <summary>
+    ''' The rule cipher is the machine-information helper's DERijdeal, under the name its callers use.
+    ''' </summary>
+    Private ReadOnly Property Cipher As getpcinfo
+        Get
+            Return PcInfo
+        End Get
+    End Property
     Dim StoredText As String
 
     Private Sub OnFormLoad(ByVal e As Object, ByVal o As System.EventArgs)

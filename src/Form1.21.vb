@@ -189,6 +189,23 @@ Partial Public Class Form1
             ShowStatus("错误发生于：" + ex.Message)
         End Try
     End Sub
+    ''' <summary>
+    ''' Sets the clock to the current time and shows it: the counters take the time one second back
+    ''' and one tick brings them to it.
+    ''' </summary>
+    Private Sub AdvanceClock()
+        Dim t As Date = Now
+        Counter1 = t.Year
+        Counter2 = t.Month
+        Counter3 = t.Day
+        Counter4 = t.Hour
+        Counter5 = t.Minute
+        Counter6 = t.Second - 1
+        OnTimerTick(Me, EventArgs.Empty)
+    End Sub
+    Private Function EncodeBase64(ByVal Value) As String
+        Return System.Convert.ToBase64String(System.Text.Encoding.GetEncoding("utf-8").GetBytes(Value))
+    End Function
     Private Function DecodeBase64(ByVal Value)
         Return System.Text.Encoding.GetEncoding("utf-8").GetString(System.Convert.FromBase64String(Value))
     End Function

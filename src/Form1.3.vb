@@ -5,6 +5,62 @@ Partial Public Class Form1
 
     Public F1CheckBox4 As ArrayList
 
+    ''' <summary>
+    ''' Rebuilds both article lists from lrtd_text, one box a row in each, written as the refresh
+    ''' writes new rows; the article count label holds how many there are.
+    ''' </summary>
+    Private Sub LoadArticleCheckBoxes()
+        Dim myconn As New ADODB.Connection
+        Dim myrs As New ADODB.Recordset
+        Try
+            Me.F1CheckBox3.Clear()
+            Me.F1CheckBox4.Clear()
+            Me.GetSettingsPanel2().Controls.Clear()
+            Me.GetContentPanel().Controls.Clear()
+            myconn.Open("provider=microsoft.jet.oledb.4.0;data source=" & Application.StartupPath & "\RmRwData.mdb")
+            myrs.Open("SELECT *  FROM [lrtd_text]", myconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+            Dim g As Integer = 0
+            Do While Not myrs.EOF And Not myrs.BOF
+                Dim z As New CheckBox
+                Dim aa As New CheckBox
+                Me.GetSettingsPanel2().Controls.Add(z)
+                Me.F1CheckBox3.Add(z)
+                Me.GetContentPanel().Controls.Add(aa)
+                Me.F1CheckBox4.Add(aa)
+                If g = 0 Then
+                    z.Top = 5
+                    aa.Top = 5
+                Else
+                    z.Top = Me.F1CheckBox3(g - 1).Top + Me.F1CheckBox3(g - 1).Height + 5
+                    aa.Top = Me.F1CheckBox4(g - 1).Top + Me.F1CheckBox4(g - 1).Height + 5
+                End If
+                z.Text = myrs.Fields("ID").Value & "|" & myrs.Fields("推广标题").Value
+                z.AutoSize = True
+                aa.Text = z.Text
+                aa.AutoSize = True
+                g = g + 1
+                AddHandler z.Click, AddressOf articleFirstcheckBox_Click
+                AddHandler aa.Click, AddressOf articlepostcheckBox_Click
+                myrs.MoveNext()
+            Loop
+            Me.GetDateLabel().Text = CStr(g)
+            myrs.Close()
+            myconn.Close()
+        Catch f As Exception
+            If myconn.State = ADODB.ObjectStateEnum.adStateOpen Then myconn.Close()
+            myconn.Open("provider=microsoft.jet.oledb.4.0;data source=" & Application.StartupPath & "\lrtd_Log.mdb")
+            myrs.Open("SELECT *  FROM [sys_Error]", myconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+            myrs.AddNew()
+            myrs.Fields("Title").Value = f.Message
+            myrs.Fields("UserName").Value = "elravik"
+            myrs.Fields("CreateDate").Value = Now
+            myrs.Update()
+            myrs.Close()
+            myconn.Close()
+            Me.ShowStatus("错误：" & f.Message)
+        End Try
+    End Sub
+
     Private Sub RefreshArticleStatus_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim myconn As ADODB.Connection
         Dim myrs As ADODB.Recordset

@@ -2,6 +2,11 @@ Partial Public Class Form1
     Inherits Form
 
     ''' <summary>
+    ''' Time of the last click on a site entry, for the two-click check.
+    ''' </summary>
+    Public CheckTime As Date
+
+    ''' <summary>
     ''' Handles a click on a site entry. It loads that site's saved posting settings into Form2 only
     ''' when the same site was clicked shortly before.
     ''' </summary>

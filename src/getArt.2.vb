@@ -5,6 +5,26 @@ Partial Public Class getArt
     Public Jobtime As Date
 
     ''' <summary>
+    ''' Fetches a page of the site: "103" a listing page (the template's [fid] and [page] filled in),
+    ''' "104" a thread page ([fid], [id] and [page] filled in). A template without an address is taken
+    ''' relative to the site's address. The cookie container keeps the session between requests.
+    ''' </summary>
+    Private Function ExecuteRequest(ByVal kind As String, ByVal gadr As String, ByVal template As String, ByVal fid As String, ByVal page As Int16, ByVal tid As String, ByVal tpage As String, ByVal loginadr1 As String, ByVal loginname As String, ByVal password As String, ByVal yzmcheck As String, ByVal yzmsx As String, ByVal yzmsxll As String, ByVal yzmadr As String, ByVal yzmadrll As String, ByVal cx1beg As String, ByVal cx1end As String, ByVal cx2beg As String, ByVal cx2end As String, ByVal loginadr2 As String, ByVal loginreferer As String, ByVal logincode As String, ByVal cs1 As String, ByVal cs2 As String, ByVal cs3 As String, ByVal cs4 As String, ByVal cs5 As String, ByVal cs6 As String, ByRef cookie As CookieContainer) As String
+        Dim url As String = Replace(Replace(template, "[fid]", fid), "[page]", If(kind = "104", tpage, CStr(page)))
+        If kind = "104" Then url = Replace(url, "[id]", tid)
+        If InStr(url, "://") = 0 Then url = gadr & url
+        Return GetPageWithCookies(url, gadr, "utf-8", cookie, "")
+    End Function
+
+    ''' <summary>
+    ''' Makes the content's relative links and image sources absolute against the site's address.
+    ''' </summary>
+    Private Function NormalizeContent(ByVal content As String, ByVal baseUrl As String) As String
+        Dim site As New Uri(baseUrl)
+        Return System.Text.RegularExpressions.Regex.Replace(content, "(src|href)=""(?!\w+:)([^""]*)""", Function(m) m.Groups(1).Value & "=""" & New Uri(site, m.Groups(2).Value).ToString() & """", System.Text.RegularExpressions.RegexOptions.IgnoreCase)
+    End Function
+
+    ''' <summary>
     ''' Walks gfidnum listing pages and up to gtidnum pages per thread, saves each article with both
     ''' title and content, and returns a progress score. Any exception ends the whole run and
     ''' returns 0, dropping the score so far.

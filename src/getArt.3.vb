@@ -130,7 +130,7 @@ Partial Public Class getArt
                 ' The title index row is committed before the article row, and nothing undoes it
                 ' if the article insert fails.
                 RE4.AddNew()
-                RE4("标题").Value = RegexReplaceIgnoreCase(RegexReplaceIgnoreCase(RegexReplaceIgnoreCase(title, "（惊爆）", ""), StringResources.StringTable.R3uIlQRxW0(170998), ""), StringResources.StringTable.R3uIlQRxW0(171024), "")
+                RE4("标题").Value = RegexReplaceIgnoreCase(RegexReplaceIgnoreCase(RegexReplaceIgnoreCase(title, "（惊爆）", ""), StringResources.StringTable.GetString(170998), ""), StringResources.StringTable.GetString(171024), "")
                 ' The hash covers the raw title followed by the cleaned one, written as 32 hex
                 ' characters.
                 RE4("MD5加密").Value = cl.ComputeMd5Hex(title & RE4("标题").Value, 32)
@@ -157,7 +157,7 @@ Partial Public Class getArt
                 RE4.Open(kk, CN7, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                 ' As above, this index row stays even if the article insert below fails.
                 RE4.AddNew()
-                RE4("标题").Value = RegexReplaceIgnoreCase(RegexReplaceIgnoreCase(RegexReplaceIgnoreCase(title, "（惊爆）", ""), StringResources.StringTable.R3uIlQRxW0(171670), ""), StringResources.StringTable.R3uIlQRxW0(171696), "")
+                RE4("标题").Value = RegexReplaceIgnoreCase(RegexReplaceIgnoreCase(RegexReplaceIgnoreCase(title, "（惊爆）", ""), StringResources.StringTable.GetString(171670), ""), StringResources.StringTable.GetString(171696), "")
                 RE4("MD5加密").Value = cl.ComputeMd5Hex(title & RE4("标题").Value, 32)
                 RE4("创建时间").Value = starttime
                 RE4("账号").Value = RE1("账号").Value

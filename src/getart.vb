@@ -2,6 +2,21 @@ Imports System.Threading
 
 Partial Public Class getArt
 
+    Public ItemId As Int16
+    Public getpbweb As String
+    Private _workerThread As Thread
+    Private _pcInfo As New getpcinfo
+    Private _cpuId As String = _pcInfo.GetCpuID()
+
+    ''' <summary>
+    ''' Runs the job on a background thread, so the window stays free while it collects.
+    ''' </summary>
+    Public Sub getartstart()
+        _workerThread = New Thread(AddressOf RunJobSync)
+        _workerThread.IsBackground = True
+        _workerThread.Start()
+    End Sub
+
     ''' <summary>
     ''' Runs one collection job identified by Jobtime. Nothing happens unless string-table entry
     ''' 1112 is enabled. Every recordset uses CursorType 3 (static) and LockType 3 (optimistic),

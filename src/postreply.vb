@@ -1,4 +1,29 @@
+Imports System.Threading
+
 Partial Public Class postreply
+
+    Public postreplytime As Date
+    Public postreplyItemId As Int16
+    Public postreplypb As String
+    Private _workerThread As Thread
+
+    ''' <summary>
+    ''' Runs the reply job on a background thread.
+    ''' </summary>
+    Public Sub postreplystart()
+        _workerThread = New Thread(AddressOf RunReplyJob)
+        _workerThread.IsBackground = True
+        _workerThread.Start()
+    End Sub
+
+    ''' <summary>
+    ''' The reply job: it waits for its time.
+    ''' </summary>
+    Private Sub RunReplyJob()
+        Do While Now < postreplytime
+            Thread.Sleep(500)
+        Loop
+    End Sub
 
     ''' <summary>
     ''' Returns the text after the first start marker up to the next end marker that follows it, or

@@ -1,0 +1,1 @@
+CREATE TABLE ErrList (错误描述 TEXT, 来源 TEXT, 时间 DATETIME);

@@ -1,0 +1,1 @@
+CREATE TABLE UserInfo (SNCode TEXT, Times INTEGER, BDTimes INTEGER, InUse BIT, EndDate DATETIME, InstallID TEXT);

@@ -1,0 +1,1 @@
+CREATE TABLE log (Message TEXT, Computer TEXT, Datehistory DATETIME);

@@ -1,0 +1,1 @@
+CREATE TABLE lrtd_text (ID INTEGER PRIMARY KEY, 推广标题 TEXT);

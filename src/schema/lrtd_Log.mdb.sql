@@ -1,0 +1,1 @@
+CREATE TABLE sys_Error (Title TEXT, UserName TEXT, CreateDate DATETIME);

@@ -1,0 +1,1 @@
+CREATE TABLE FirstReply (ID INTEGER, Title TEXT, Content TEXT, AtContent TEXT, AtPicturePath TEXT);

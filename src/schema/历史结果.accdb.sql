@@ -1,0 +1,1 @@
+CREATE TABLE 记录 (错误 TEXT, 时间 TEXT, 值 DATETIME);

@@ -1,0 +1,1 @@
+CREATE TABLE 记录 (时间 DATETIME, 证书 TEXT);
