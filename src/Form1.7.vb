@@ -94,24 +94,24 @@ Partial Public Class Form1
                                     Form2.GetAutoStartCheckBox.CheckState = (coentRS.Fields("indexoptionsuper").Value)
                                 End If
                                 If Not IsDBNull(coentRS.Fields("emule_rule").Value) Then
-                                    Form2.get_AddressTextBox.Text = coentRS.Fields("emule_rule").Value
+                                    Form2.AddressTextBox.Text = coentRS.Fields("emule_rule").Value
                                 Else
-                                    Form2.get_AddressTextBox.Text = ""
+                                    Form2.AddressTextBox.Text = ""
                                 End If
                                 If Not IsDBNull(coentRS.Fields("other_rule").Value) Then
-                                    Form2.get_NameTextBox.Text = coentRS.Fields("other_rule").Value
+                                    Form2.NameTextBox.Text = coentRS.Fields("other_rule").Value
                                 Else
-                                    Form2.get_NameTextBox.Text = ""
+                                    Form2.NameTextBox.Text = ""
                                 End If
                                 If Not IsDBNull(coentRS.Fields("date_rule").Value) Then
-                                    Form2.get_PhoneTextBox2.Text = coentRS.Fields("date_rule").Value
+                                    Form2.PhoneTextBox2.Text = coentRS.Fields("date_rule").Value
                                 Else
-                                    Form2.get_PhoneTextBox2.Text = ""
+                                    Form2.PhoneTextBox2.Text = ""
                                 End If
                                 If Not IsDBNull(coentRS.Fields("imgurl_rule").Value) Then
-                                    Form2.get_PasswordTextBox.Text = coentRS.Fields("imgurl_rule").Value
+                                    Form2.PasswordTextBox.Text = coentRS.Fields("imgurl_rule").Value
                                 Else
-                                    Form2.get_PasswordTextBox.Text = ""
+                                    Form2.PasswordTextBox.Text = ""
                                 End If
                                 If Not IsDBNull(coentRS.Fields("sbody_rule").Value) Then
                                     Form2.GetAccountTextBox.Text = coentRS.Fields("sbody_rule").Value
@@ -177,7 +177,7 @@ Partial Public Class Form1
                                 If Not IsDBNull(coentRS.Fields("login_open").Value) Then
                                     ' As with indexoptionsuper, a NULL here leaves the previous
                                     ' entry's check state in place rather than clearing it.
-                                    Form2.get_AgreeCheckBox.CheckState = (coentRS.Fields("login_open").Value)
+                                    Form2.AgreeCheckBox.CheckState = (coentRS.Fields("login_open").Value)
                                 End If
                                 If Not IsDBNull(coentRS.Fields("login_readme").Value) Then
                                     ' From here on, most fields are stored encrypted and decrypted
@@ -193,14 +193,14 @@ Partial Public Class Form1
                                     Form2.GetSiteTextBox.Text = ""
                                 End If
                                 If Not IsDBNull(coentRS.Fields("Post_data").Value) Then
-                                    Form2.get_EmailTextBox2.Text = Cipher.DERijdeal(coentRS.Fields("Post_data").Value, StoredText, "YOUR_DECRYPTION_KEY")
+                                    Form2.EmailTextBox2.Text = Cipher.DERijdeal(coentRS.Fields("Post_data").Value, StoredText, "YOUR_DECRYPTION_KEY")
                                 Else
-                                    Form2.get_EmailTextBox2.Text = ""
+                                    Form2.EmailTextBox2.Text = ""
                                 End If
                                 If Not IsDBNull(coentRS.Fields("login_check").Value) Then
-                                    Form2.get_NameTextBox2.Text = Cipher.DERijdeal(coentRS.Fields("login_check").Value, StoredText, "YOUR_DECRYPTION_KEY")
+                                    Form2.NameTextBox2.Text = Cipher.DERijdeal(coentRS.Fields("login_check").Value, StoredText, "YOUR_DECRYPTION_KEY")
                                 Else
-                                    Form2.get_NameTextBox2.Text = ""
+                                    Form2.NameTextBox2.Text = ""
                                 End If
                                 If Not IsDBNull(coentRS.Fields("module1_option").Value) Then
                                     Form2.GetRemarkTextBox.Text = Cipher.DERijdeal(coentRS.Fields("module1_option").Value, StoredText, "YOUR_DECRYPTION_KEY")
@@ -258,119 +258,119 @@ Partial Public Class Form1
                                     Form2.GetEmailTextBox.Text = ""
                                 End If
                                 If Not IsDBNull(coentRS.Fields("rootmenu_end").Value) Then
-                                    Form2.get_UrlTextBox.Text = Cipher.DERijdeal(coentRS.Fields("rootmenu_end").Value, StoredText, "YOUR_DECRYPTION_KEY")
+                                    Form2.UrlTextBox.Text = Cipher.DERijdeal(coentRS.Fields("rootmenu_end").Value, StoredText, "YOUR_DECRYPTION_KEY")
                                 Else
-                                    Form2.get_UrlTextBox.Text = ""
+                                    Form2.UrlTextBox.Text = ""
                                 End If
                                 If Not IsDBNull(coentRS.Fields("visitmenu_start").Value) Then
-                                    Form2.get_PhoneTextBox.Text = Cipher.DERijdeal(coentRS.Fields("visitmenu_start").Value, StoredText, "YOUR_DECRYPTION_KEY")
+                                    Form2.PhoneTextBox.Text = Cipher.DERijdeal(coentRS.Fields("visitmenu_start").Value, StoredText, "YOUR_DECRYPTION_KEY")
                                 Else
-                                    Form2.get_PhoneTextBox.Text = ""
+                                    Form2.PhoneTextBox.Text = ""
                                 End If
                                 ' This test must run after both rootmenu_end and visitmenu_start
                                 ' are assigned, because it reads the two boxes they fill. Moving
                                 ' it earlier would judge the group on stale text.
-                                If (Form2.get_UrlTextBox.Text <> "") Or (Form2.get_PhoneTextBox.Text <> "") Then
+                                If (Form2.UrlTextBox.Text <> "") Or (Form2.PhoneTextBox.Text <> "") Then
                                     Form2.GetCheckBoxOne.Checked = True
-                                    Form2.get_UrlTextBox.Enabled = True
-                                    Form2.get_PhoneTextBox.Enabled = True
-                                    Form2.get_UrlTextBox.BackColor = Color.FromArgb(255, 255, 255)
-                                    Form2.get_PhoneTextBox.BackColor = Color.FromArgb(255, 255, 255)
-                                    Form2.get_ConfirmButton.Enabled = True
-                                    Form2.get_ConfirmButton.BackColor = Color.Transparent
+                                    Form2.UrlTextBox.Enabled = True
+                                    Form2.PhoneTextBox.Enabled = True
+                                    Form2.UrlTextBox.BackColor = Color.FromArgb(255, 255, 255)
+                                    Form2.PhoneTextBox.BackColor = Color.FromArgb(255, 255, 255)
+                                    Form2.ConfirmButton.Enabled = True
+                                    Form2.ConfirmButton.BackColor = Color.Transparent
                                 Else
                                     Form2.GetCheckBoxOne.Checked = False
-                                    Form2.get_UrlTextBox.Enabled = False
-                                    Form2.get_PhoneTextBox.Enabled = False
-                                    Form2.get_UrlTextBox.Text = ""
-                                    Form2.get_PhoneTextBox.Text = ""
-                                    Form2.get_UrlTextBox.BackColor = Color.FromArgb(240, 240, 240)
-                                    Form2.get_PhoneTextBox.BackColor = Color.FromArgb(240, 240, 240)
-                                    Form2.get_ConfirmButton.BackColor = Color.FromArgb(240, 240, 240)
+                                    Form2.UrlTextBox.Enabled = False
+                                    Form2.PhoneTextBox.Enabled = False
+                                    Form2.UrlTextBox.Text = ""
+                                    Form2.PhoneTextBox.Text = ""
+                                    Form2.UrlTextBox.BackColor = Color.FromArgb(240, 240, 240)
+                                    Form2.PhoneTextBox.BackColor = Color.FromArgb(240, 240, 240)
+                                    Form2.ConfirmButton.BackColor = Color.FromArgb(240, 240, 240)
                                 End If
                                 If Not IsDBNull(coentRS.Fields("visitmenu_end").Value) Then
-                                    Form2.get_RemarkTextBox.Text = Cipher.DERijdeal(coentRS.Fields("visitmenu_end").Value, StoredText, "YOUR_DECRYPTION_KEY")
+                                    Form2.RemarkTextBox.Text = Cipher.DERijdeal(coentRS.Fields("visitmenu_end").Value, StoredText, "YOUR_DECRYPTION_KEY")
                                 Else
-                                    Form2.get_RemarkTextBox.Text = ""
+                                    Form2.RemarkTextBox.Text = ""
                                 End If
                                 If Not IsDBNull(coentRS.Fields("favormenu_start").Value) Then
-                                    Form2.get_CodeTextBox.Text = Cipher.DERijdeal(coentRS.Fields("favormenu_start").Value, StoredText, "YOUR_DECRYPTION_KEY")
+                                    Form2.CodeTextBox.Text = Cipher.DERijdeal(coentRS.Fields("favormenu_start").Value, StoredText, "YOUR_DECRYPTION_KEY")
                                 Else
-                                    Form2.get_CodeTextBox.Text = ""
+                                    Form2.CodeTextBox.Text = ""
                                 End If
                                 ' This depends on visitmenu_end and favormenu_start having been
                                 ' loaded just above. Keep those assignments before this check.
-                                If (Form2.get_RemarkTextBox.Text <> "") Or (Form2.get_CodeTextBox.Text <> "") Then
+                                If (Form2.RemarkTextBox.Text <> "") Or (Form2.CodeTextBox.Text <> "") Then
                                     Form2.GetCheckBoxTwo.Checked = True
-                                    Form2.get_RemarkTextBox.Enabled = True
-                                    Form2.get_CodeTextBox.Enabled = True
-                                    Form2.get_RemarkTextBox.BackColor = Color.FromArgb(255, 255, 255)
-                                    Form2.get_CodeTextBox.BackColor = Color.FromArgb(255, 255, 255)
-                                    Form2.get_BrowseButton.Enabled = True
-                                    Form2.get_BrowseButton.BackColor = Color.Transparent
+                                    Form2.RemarkTextBox.Enabled = True
+                                    Form2.CodeTextBox.Enabled = True
+                                    Form2.RemarkTextBox.BackColor = Color.FromArgb(255, 255, 255)
+                                    Form2.CodeTextBox.BackColor = Color.FromArgb(255, 255, 255)
+                                    Form2.BrowseButton.Enabled = True
+                                    Form2.BrowseButton.BackColor = Color.Transparent
                                 Else
                                     Form2.GetCheckBoxTwo.Checked = False
-                                    Form2.get_RemarkTextBox.Enabled = False
-                                    Form2.get_CodeTextBox.Enabled = False
-                                    Form2.get_BrowseButton.Enabled = False
-                                    Form2.get_RemarkTextBox.Text = ""
-                                    Form2.get_CodeTextBox.Text = ""
-                                    Form2.get_RemarkTextBox.BackColor = Color.FromArgb(240, 240, 240)
-                                    Form2.get_CodeTextBox.BackColor = Color.FromArgb(240, 240, 240)
-                                    Form2.get_BrowseButton.BackColor = Color.FromArgb(240, 240, 240)
+                                    Form2.RemarkTextBox.Enabled = False
+                                    Form2.CodeTextBox.Enabled = False
+                                    Form2.BrowseButton.Enabled = False
+                                    Form2.RemarkTextBox.Text = ""
+                                    Form2.CodeTextBox.Text = ""
+                                    Form2.RemarkTextBox.BackColor = Color.FromArgb(240, 240, 240)
+                                    Form2.CodeTextBox.BackColor = Color.FromArgb(240, 240, 240)
+                                    Form2.BrowseButton.BackColor = Color.FromArgb(240, 240, 240)
                                 End If
                                 If Not IsDBNull(coentRS.Fields("favormenu_end").Value) Then
-                                    Form2.get_NoteTextBox.Text = Cipher.DERijdeal(coentRS.Fields("favormenu_end").Value, StoredText, "YOUR_DECRYPTION_KEY")
+                                    Form2.NoteTextBox.Text = Cipher.DERijdeal(coentRS.Fields("favormenu_end").Value, StoredText, "YOUR_DECRYPTION_KEY")
                                 Else
-                                    Form2.get_NoteTextBox.Text = ""
+                                    Form2.NoteTextBox.Text = ""
                                 End If
                                 If Not IsDBNull(coentRS.Fields("foldername_start").Value) Then
-                                    Form2.get_AddressTextBox2.Text = Cipher.DERijdeal(coentRS.Fields("foldername_start").Value, StoredText, "YOUR_DECRYPTION_KEY")
+                                    Form2.AddressTextBox2.Text = Cipher.DERijdeal(coentRS.Fields("foldername_start").Value, StoredText, "YOUR_DECRYPTION_KEY")
                                 Else
-                                    Form2.get_AddressTextBox2.Text = ""
+                                    Form2.AddressTextBox2.Text = ""
                                 End If
                                 ' This depends on favormenu_end and foldername_start being loaded
                                 ' first. The group is enabled if either field holds text.
-                                If (Form2.get_NoteTextBox.Text <> "") Or (Form2.get_AddressTextBox2.Text <> "") Then
+                                If (Form2.NoteTextBox.Text <> "") Or (Form2.AddressTextBox2.Text <> "") Then
                                     Form2.GetCheckBoxThree.Checked = True
-                                    Form2.get_NoteTextBox.Enabled = True
-                                    Form2.get_AddressTextBox2.Enabled = True
-                                    Form2.get_NoteTextBox.BackColor = Color.FromArgb(255, 255, 255)
-                                    Form2.get_AddressTextBox2.BackColor = Color.FromArgb(255, 255, 255)
-                                    Form2.get_ResetButton.Enabled = True
-                                    Form2.get_ResetButton.BackColor = Color.Transparent
+                                    Form2.NoteTextBox.Enabled = True
+                                    Form2.AddressTextBox2.Enabled = True
+                                    Form2.NoteTextBox.BackColor = Color.FromArgb(255, 255, 255)
+                                    Form2.AddressTextBox2.BackColor = Color.FromArgb(255, 255, 255)
+                                    Form2.ResetButton.Enabled = True
+                                    Form2.ResetButton.BackColor = Color.Transparent
                                 Else
                                     Form2.GetCheckBoxThree.Checked = False
-                                    Form2.get_NoteTextBox.Enabled = False
-                                    Form2.get_AddressTextBox2.Enabled = False
-                                    Form2.get_ResetButton.Enabled = False
-                                    Form2.get_AddressTextBox2.Text = ""
-                                    Form2.get_NoteTextBox.Text = ""
-                                    Form2.get_AddressTextBox2.BackColor = Color.FromArgb(240, 240, 240)
-                                    Form2.get_NoteTextBox.BackColor = Color.FromArgb(240, 240, 240)
-                                    Form2.get_ResetButton.BackColor = Color.FromArgb(240, 240, 240)
+                                    Form2.NoteTextBox.Enabled = False
+                                    Form2.AddressTextBox2.Enabled = False
+                                    Form2.ResetButton.Enabled = False
+                                    Form2.AddressTextBox2.Text = ""
+                                    Form2.NoteTextBox.Text = ""
+                                    Form2.AddressTextBox2.BackColor = Color.FromArgb(240, 240, 240)
+                                    Form2.NoteTextBox.BackColor = Color.FromArgb(240, 240, 240)
+                                    Form2.ResetButton.BackColor = Color.FromArgb(240, 240, 240)
                                 End If
                                 ' foldername_end and the URL rule fields below are stored as plain
                                 ' text, unlike the encrypted fields above.
                                 If Not IsDBNull(coentRS.Fields("foldername_end").Value) Then
-                                    Form2.get_PathTextBox.Text = coentRS.Fields("foldername_end").Value
+                                    Form2.PathTextBox.Text = coentRS.Fields("foldername_end").Value
                                 Else
-                                    Form2.get_PathTextBox.Text = ""
+                                    Form2.PathTextBox.Text = ""
                                 End If
                                 If Not IsDBNull(coentRS.Fields("Fullurl_rule").Value) Then
-                                    Form2.get_TokenTextBox.Text = coentRS.Fields("Fullurl_rule").Value
+                                    Form2.TokenTextBox.Text = coentRS.Fields("Fullurl_rule").Value
                                 Else
-                                    Form2.get_TokenTextBox.Text = ""
+                                    Form2.TokenTextBox.Text = ""
                                 End If
                                 If Not IsDBNull(coentRS.Fields("listurl_rule").Value) Then
-                                    Form2.get_ApiKeyTextBox.Text = coentRS.Fields("listurl_rule").Value
+                                    Form2.ApiKeyTextBox.Text = coentRS.Fields("listurl_rule").Value
                                 Else
-                                    Form2.get_ApiKeyTextBox.Text = ""
+                                    Form2.ApiKeyTextBox.Text = ""
                                 End If
                                 If Not IsDBNull(coentRS.Fields("visiturl_rule").Value) Then
-                                    Form2.get_KeywordTextBox.Text = coentRS.Fields("visiturl_rule").Value
+                                    Form2.KeywordTextBox.Text = coentRS.Fields("visiturl_rule").Value
                                 Else
-                                    Form2.get_KeywordTextBox.Text = ""
+                                    Form2.KeywordTextBox.Text = ""
                                 End If
                                 ' The caption is changed only when a row was found. If the table
                                 ' is empty, the button keeps its previous caption.
