@@ -5,7 +5,7 @@
 ' order they are posted; listings show them oldest first.
 '   GET  /                      boards: <a class="b" href="BASE/board/{b}/1">
 '   GET  /board/{b}/{page}      (or /board/{b}?page=N) the board's threads, oldest first:
-'                               <a class="t" href="BASE/thread/{id}">title</a>, and when more follow
+'                               <a class="t" href="BASE/thread/{id}/1">title</a>, and when more follow
 '                               <a class="next" href="BASE/board/{b}/{page+1}">; a new-thread form
 '   GET  /thread/{id}/{page}    (or /thread/{id}?page=N) <h1 id="title">title</h1>, each post as
 '                               <p class="author">name</p><div class="post">content</div>, when more
@@ -67,7 +67,7 @@ Module Forum
                         Dim list As List(Of Topic) = Topics.Where(Function(t) t.Board = board).ToList()
                         html = "<h1 id=""board"">" & Enc(board) & "</h1>" & vbCrLf
                         For Each t As Topic In list.Skip((page - 1) * ThreadsPerPage).Take(ThreadsPerPage)
-                            html &= "<a class=""t"" href=""" & Base & "/thread/" & (Topics.IndexOf(t) + 1) & """>" & Enc(t.Title) & "</a>" & vbCrLf
+                            html &= "<a class=""t"" href=""" & Base & "/thread/" & (Topics.IndexOf(t) + 1) & "/1"">" & Enc(t.Title) & "</a>" & vbCrLf
                         Next
                         If list.Count > page * ThreadsPerPage Then html &= NextLink("/board/" & path(1), page)
                         html &= "<form method=""post"" action=""" & Base & "/post""><input type=""hidden"" name=""board"" value=""" & Enc(board) & """>" & HashInput() & _

@@ -1,0 +1,2 @@
+CREATE TABLE Log (butime DATETIME);
+CREATE TABLE History (butime DATETIME);

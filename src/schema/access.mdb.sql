@@ -1,0 +1,1 @@
+CREATE TABLE yclist (szresult TEXT, sztition TEXT, fabutime DATETIME);

@@ -1,0 +1,1 @@
+CREATE TABLE daylog (Note TEXT, Type TEXT, applydate DATETIME);

@@ -1,0 +1,1 @@
+CREATE TABLE errlogssss (errname TEXT, loginword TEXT, errtime DATETIME);

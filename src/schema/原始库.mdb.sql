@@ -1,0 +1,1 @@
+CREATE TABLE 文章库 (账号 TEXT, 状态 INTEGER);

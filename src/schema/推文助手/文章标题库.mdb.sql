@@ -1,0 +1,1 @@
+CREATE TABLE 已审文章库 (标题 TEXT, MD5加密 TEXT, 创建时间 DATETIME, 账号 TEXT);
