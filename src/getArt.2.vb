@@ -23,10 +23,10 @@ Partial Public Class getArt
             For i = 1 To gfidnum
                 strHtml = ExecuteRequest("103", gadr, Sectionadr, getfid, i, "", "", loginadr1, loginname, password, yzmcheck, yzmsx, yzmsxll, yzmadr, yzmadrll, cx1beg, cx1end, cx2beg, cx2end, loginadr2, loginreferer, logincode, cs1, cs2, cs3, cs4, cs5, cs6, cc1)
                 If codebeg <> "" And codeend <> "" Then strHtml = SubstringBetween(strHtml, codebeg, codeend)
-                str = ExtractUniqueMatches(strHtml, Trim(Replace(Replace(Replace(Replace(replyadr, "http://", ""), "[fid]", replyidzz), "[page]", i), "[id]", "")), glinknum)
+                str = ExtractUniqueMatches(strHtml, Trim(Replace(Replace(Replace(Replace(replyadr, "http://", ""), "[page]", replyidzz), "[fid]", i), "[id]", "")), glinknum)
                 replyurl = Replace(Replace(Replace(replyadr, "http://", ""), "[fid]", i), "[id]", "")
-                str = Replace(Replace(str, replyurl.Substring(0, InStr(replyurl, "[id]") - 1), ""), replyurl.Substring(InStr(replyurl, "[id]") + 5, replyurl.Length - InStr(replyurl, "[id]") - 5), "")
-                str1 = Split(str, ",")
+                str = Replace(Replace(str, replyurl.Substring(0, InStr(replyurl, "[page]") - 1), ""), replyurl.Substring(InStr(replyurl, "[page]") + 5, replyurl.Length - InStr(replyurl, "[page]") - 5), "")
+                str1 = Split(str, vbCrLf)
                 ' The last split element is never visited.
                 For j = 0 To UBound(str1) - 1
                     strtitle = ""
@@ -38,12 +38,12 @@ Partial Public Class getArt
                         If strtitle = "" Then
                             strtitle = ExtractUniqueMatches(strHtml, Trim(Replace(titleadr, "[aTitle]", titlezz)), 1)
                             strtitle = RegexReplaceIgnoreCase(RegexReplaceIgnoreCase(RegexReplaceIgnoreCase(strtitle, "<font", ""), "color=", ""), ">", "")
-                            strtitle = Replace(Replace(strtitle, titleadr.Substring(0, InStr(titleadr, "[id]") - 1), ""), titleadr.Substring(InStr(titleadr, "[id]") + 5, titleadr.Length - InStr(titleadr, "[id]") - 5), "")
+                            strtitle = Replace(Replace(strtitle, titleadr.Substring(0, InStr(titleadr, "[aTitle]") - 1), ""), titleadr.Substring(InStr(titleadr, "[aTitle]") + 7, titleadr.Length - InStr(titleadr, "[aTitle]") - 7), "")
                         End If
                         ' Reassigned on every page, so the saved content comes from the last page
                         ' fetched.
                         strContent = ExtractUniqueMatches(strHtml, Trim(Replace(nradr, "[Content]", nrzz)), gnrnum)
-                        strContent = Replace(Replace(strContent, nradr.Substring(0, InStr(nradr, "[id]") - 1), ""), nradr.Substring(InStr(nradr, "[id]") + 5, nradr.Length - InStr(nradr, "[id]") - 5), "")
+                        strContent = Replace(Replace(strContent, nradr.Substring(0, InStr(nradr, "[Content]") - 1), ""), nradr.Substring(InStr(nradr, "[Content]") + 8, nradr.Length - InStr(nradr, "[Content]") - 8), "")
                         ' Stops paging this thread when page m+1's link is absent from the current
                         ' page.
                         If InStr(strHtml, Replace(Replace(Replace(Replace(replyadr, "http://", ""), "[page]", str1(j)), "[id]", m + 1), "[fid]", i)) = 0 Then Exit For
@@ -51,9 +51,9 @@ Partial Public Class getArt
                     If strContent <> "" And strtitle <> "" Then
                         strContent = NormalizeContent(strContent, gadr)
                         If Saveone(strtitle, strContent, Jobtime, synonym, miao1, link1, miao2, link2, miao3, link3, miao4, link4, explain, piclink, titlekey, contentkey) <> 0 Then
-                            ' Each save adds 1/UBound(str1). For example, "a,b,c," splits into 4
-                            ' items with UBound 3, so three saves add 1.0 and the score counts
-                            ' full listing pages.
+                            ' Each save adds 1/UBound(str1). For example, three links, each
+                            ' followed by CRLF, split into 4 items with UBound 3, so three saves
+                            ' add 1.0 and the score counts full listing pages.
                             hsht = hsht + (1 / UBound(str1))
                         End If
                     End If

@@ -121,7 +121,7 @@ Partial Public Class getArt
                 End If
                 catlog = Nothing
                 CN5.Open("provider=microsoft.jet.oledb.4.0;data source=" & System.Windows.Forms.Application.StartupPath & "\文章库\" & RE1("账号").Value & ".mdb", "", "", -1)
-                stxt = "Create TABLE [文章库]" + "([标题] text (255)," + "[MD5加密] text(255)," + "[创建时间] DateTime," + "[是否群发] int)"
+                stxt = "Create TABLE [文章库]" + "([标题] text (255)," + "[MD5加密] text(255)," + "[创建时间] DateTime," + "[是否群发] int," + "[UBB内容] memo," + "[内容] memo)"
                 CN5.Execute(stxt)
                 CN5.Close()
                 CN7.Open("provider=microsoft.jet.oledb.4.0;data source=" & System.Windows.Forms.Application.StartupPath + "\推文助手\文章标题库.mdb", "", "", -1)

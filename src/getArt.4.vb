@@ -11,6 +11,7 @@ Partial Public Class getArt
             ' butime is written inside the #...# literal in the current culture's date format.
             sStr = "select * from Log where butime=#" & butime & "#"
             rs.Open(sStr, con, ADODB.CursorTypeEnum.adOpenKeyset, ADODB.LockTypeEnum.adLockOptimistic)
+            rs.Close()
 
             sStr = "select * from History where butime=#" & butime & "#"
             rs.Open(sStr, con, ADODB.CursorTypeEnum.adOpenKeyset, ADODB.LockTypeEnum.adLockOptimistic)

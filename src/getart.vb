@@ -256,7 +256,7 @@ lastok:
                 End If
                 ' The job is marked idle and stamped with the finish time whether it ran to the
                 ' end or was closed.
-                Myrecordset2.Fields("currentrw").Value = "空闲"
+                Myrecordset2.Fields("CurentRw").Value = "空闲"
                 Myrecordset2.Fields("last").Value = Now
                 Myrecordset2.Update()
                 Myrecordset2.Close()
