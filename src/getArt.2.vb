@@ -5,15 +5,35 @@ Partial Public Class getArt
     Public Jobtime As Date
 
     ''' <summary>
-    ''' Fetches a page of the site: "103" a listing page (the template's [fid] and [page] filled in),
-    ''' "104" a thread page ([fid], [id] and [page] filled in). A template without an address is taken
-    ''' relative to the site's address. The cookie container keeps the session between requests.
+    ''' Fetches a page of the site in the charset cs1 (UTF-8 when empty). "103" a listing page: the
+    ''' template's [fid] is the board, [page] the listing page. "104" a thread page, its placeholders
+    ''' read as CaiJiOne's page check reads them: [page] the thread, [id] its page, [fid] the listing
+    ''' page. A template without an address is taken relative to the site's address. With a login
+    ''' name, a session without a cookie logs in first: the login page loginadr1, its tokens between
+    ''' the cx markers, then the form logincode ([user], [pass], [cx1], [cx2] filled in) posted to
+    ''' loginadr2. The cookie container keeps the session between requests.
     ''' </summary>
     Private Function ExecuteRequest(ByVal kind As String, ByVal gadr As String, ByVal template As String, ByVal fid As String, ByVal page As Int16, ByVal tid As String, ByVal tpage As String, ByVal loginadr1 As String, ByVal loginname As String, ByVal password As String, ByVal yzmcheck As String, ByVal yzmsx As String, ByVal yzmsxll As String, ByVal yzmadr As String, ByVal yzmadrll As String, ByVal cx1beg As String, ByVal cx1end As String, ByVal cx2beg As String, ByVal cx2end As String, ByVal loginadr2 As String, ByVal loginreferer As String, ByVal logincode As String, ByVal cs1 As String, ByVal cs2 As String, ByVal cs3 As String, ByVal cs4 As String, ByVal cs5 As String, ByVal cs6 As String, ByRef cookie As CookieContainer) As String
-        Dim url As String = Replace(Replace(template, "[fid]", fid), "[page]", If(kind = "104", tpage, CStr(page)))
-        If kind = "104" Then url = Replace(url, "[id]", tid)
+        Dim charset As String = If(cs1 = "", "utf-8", cs1)
+        If loginname <> "" And cookie.Count = 0 Then
+            Dim loginpage As String = GetPageWithCookies(SiteUrl(gadr, loginadr1), loginreferer, charset, cookie, "")
+            Dim code As Text.Encoding = Text.Encoding.GetEncoding(charset)
+            Dim form As String = Replace(Replace(logincode, "[user]", Web.HttpUtility.UrlEncode(loginname, code)), "[pass]", Web.HttpUtility.UrlEncode(password, code))
+            form = Replace(Replace(form, "[cx1]", Web.HttpUtility.UrlEncode(SubstringBetween(loginpage, cx1beg, cx1end), code)), "[cx2]", Web.HttpUtility.UrlEncode(SubstringBetween(loginpage, cx2beg, cx2end), code))
+            SendDataByPost(SiteUrl(gadr, loginadr2), loginreferer, charset, form, cookie)
+        End If
+        Dim url As String
+        If kind = "104" Then
+            url = Replace(Replace(Replace(template, "[page]", tid), "[id]", tpage), "[fid]", page)
+        Else
+            url = Replace(Replace(template, "[fid]", fid), "[page]", page)
+        End If
+        Return GetPageWithCookies(SiteUrl(gadr, url), gadr, charset, cookie, "")
+    End Function
+
+    Private Function SiteUrl(ByVal gadr As String, ByVal url As String) As String
         If InStr(url, "://") = 0 Then url = gadr & url
-        Return GetPageWithCookies(url, gadr, "utf-8", cookie, "")
+        Return url
     End Function
 
     ''' <summary>

@@ -1,1 +1,0 @@
-CREATE TABLE daylog (Note TEXT, Type TEXT, applydate DATETIME);
