@@ -42,6 +42,7 @@ Public Class CollectTests
             Assert.Equal("", Query("log.mdb", "select Note from daylog"))
         Finally
             forum.Kill()
+            forum.WaitForExit()
         End Try
     End Sub
 
@@ -62,8 +63,9 @@ Public Class CollectTests
         Query("logssss\errlogs.mdb", "delete from errlogssss")
         ' The job's list row (3) was closed: the job ends and takes the close request off.
         Form1.Closejobitem = New Object() {3S}
-        Dim form As New Form1
-        form.GetType().GetMethod("StartArticleJob", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form, New Object() {jobtime, 3S})
+        Using form As New Form1
+            form.GetType().GetMethod("StartArticleJob", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form, New Object() {jobtime, 3S})
+        End Using
         For tries As Integer = 1 To 100
             If Query("logssss\errlogs.mdb", "select errname from errlogssss") <> "" Then Exit For
             Thread.Sleep(100)
