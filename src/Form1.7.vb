@@ -14,9 +14,9 @@ Partial Public Class Form1
                 ' The sender is expected to be a CheckBox. Any other sender throws here, and that
                 ' error goes to the log below.
                 Dim tbname As String = CType(sender, System.Windows.Forms.CheckBox).Text
-                ' InStr is 1-based and returns 0 when there is no dot, so entries without a dot
-                ' are ignored. For "abc.com", NP is 4 and Substring(0, NP - 1) gives "abc".
-                Dim NP As Int16 = InStr(tbname, ".")
+                ' InStr is 1-based and returns 0 when there is no colon, so entries without one
+                ' are ignored. For "12:http://a.com", NP is 3 and Substring(0, NP - 1) gives "12".
+                Dim NP As Int16 = InStr(tbname, ":")
                 If NP > 0 Then
                     ' Label3 holds the prefix of the last clicked entry. A match means this is a
                     ' repeat click on the same site.
@@ -29,7 +29,7 @@ Partial Public Class Form1
                         If SS <= 1 Then
                             coent.Open("provider=Microsoft.Jet.OLEDB.4.0;Data Source= " & Application.StartupPath & "\Data\userdata.mdb")
                             ' Each site has its own table, named Fmt_ plus the part before the
-                            ' dot. A "]" is removed because it would end the bracketed name early.
+                            ' colon. A "]" is removed because it would end the bracketed name early.
                             Dim sql As String = "select * from [Fmt_" & tbname.Substring(0, (NP - 1)).Replace("]", "") & "]"
                             ' 3, 3 are the ADO constants for a static cursor and optimistic
                             ' locking.
@@ -45,7 +45,7 @@ Partial Public Class Form1
                                 ' 800 px wide form, Left is 960 - 400 + 200 = 760.
                                 Form2.Left = (Screen.PrimaryScreen.Bounds.Width) / 2 - Me.Width / 2 + 200
                                 Form2.Top = (Screen.PrimaryScreen.Bounds.Height) / 2 - Me.Height / 2
-                                ' The full entry text, including the part after the dot, is shown.
+                                ' The full entry text, including the part after the colon, is shown.
                                 ' The prefix alone is used for the table name.
                                 Form2.GetCountLabel2.Text = sender.Text
                                 ''取规则值

@@ -20,9 +20,9 @@ Partial Public Class Form1
                             Dim ww As Int16
                             Dim ids As String
                             Dim strSql As String
-                            ' Checkbox text is expected as "id$…"; with no "$", ww is 0,
+                            ' Checkbox text is expected as "id:…"; with no ":", ww is 0,
                             ' Substring(0, -1) throws and the error is logged below.
-                            ww = InStr(1, CType(F1CheckBox1(CInt(I)), CheckBox).Text, "$")
+                            ww = InStr(1, CType(F1CheckBox1(CInt(I)), CheckBox).Text, ":")
                             ids = (CType(F1CheckBox1(CInt(I)), CheckBox).Text).Substring(0, ww - 1)
                             strSql = "SELECT * FROM rarticle where ItemId =" & CInt(ids)
                             rs.Open(strSql, conn, ADODB.CursorTypeEnum.adOpenUnspecified, ADODB.LockTypeEnum.adLockUnspecified)

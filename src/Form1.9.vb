@@ -102,10 +102,10 @@ Partial Public Class Form1
             For nn = 0 To F1CheckBox1.Count - 1
 
                 If CType(F1CheckBox1.Item(nn), CheckBox).CheckState = CheckState.Checked Then
-                    ' s1 is the 1-based position of the first "-", and the product number is the
-                    ' text before it. For example, "A12-红" gives s1 = 4 and "A12". Text without
-                    ' "-" gives s1 = 0, so Substring(0, -1) throws and the error is logged.
-                    s1 = InStr(1, CType(F1CheckBox1.Item(nn), CheckBox).Text, "-", CompareMethod.Binary)
+                    ' s1 is the 1-based position of the first ":", and the product number is the
+                    ' text before it. For example, "A12:红" gives s1 = 4 and "A12". Text without
+                    ' ":" gives s1 = 0, so Substring(0, -1) throws and the error is logged.
+                    s1 = InStr(1, CType(F1CheckBox1.Item(nn), CheckBox).Text, ":", CompareMethod.Binary)
 
                     str61 = "select * from 推广商品表 where 商品编号 like ?"
 

@@ -1,0 +1,2 @@
+CREATE TABLE rarticle (ItemId INTEGER);
+CREATE TABLE error (msg TEXT, cz TEXT, bz DATETIME);

@@ -1,0 +1,1 @@
+CREATE TABLE 收支日记 (事由 TEXT, 类别 TEXT, 时间 DATETIME);
