@@ -26,6 +26,7 @@ Partial Public Class Form1
                             ids = (CType(F1CheckBox1(CInt(I)), CheckBox).Text).Substring(0, ww - 1)
                             strSql = "SELECT * FROM rarticle where ItemId =" & CInt(ids)
                             rs.Open(strSql, conn, ADODB.CursorTypeEnum.adOpenUnspecified, ADODB.LockTypeEnum.adLockUnspecified)
+                            rs.Close()
                             CType(F1CheckBox1(CInt(I)), CheckBox).Text = ""
                             ii = 1
                         End If
