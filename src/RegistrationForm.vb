@@ -579,7 +579,7 @@ Public Class RegistrationForm
     End Function
     Private Function isRightEmailAccount(ByVal email As String) As Boolean
         If InStr(1, email, "@") > 1 Then
-            If InStr(InStr(1, email, "@"), email, ".") And (InStr(InStr(1, email, "."), email, ".") - InStr(1, email, ".") > 1) And (email.Substring(email.Length - 1, 1) <> ".") Then
+            If InStr(InStr(1, email, "@"), email, ".") And (InStr(InStr(1, email, "@"), email, ".") - InStr(1, email, "@") > 1) And (email.Substring(email.Length - 1, 1) <> ".") Then
                 isRightEmailAccount = True
             Else
                 isRightEmailAccount = False
@@ -592,6 +592,11 @@ Public Class RegistrationForm
     Private Sub Button2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button2.Click
         Me.Hide()
         login.Show()
+    End Sub
+
+    Private Sub RegistrationForm_FormClosed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.FormClosed
+        ' The welcome window is hidden behind this one: closing this window ends the program.
+        Application.Exit()
     End Sub
 
     Private Sub Tipfof(ByVal Ftxt As String)

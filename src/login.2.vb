@@ -251,7 +251,7 @@ Partial Public Class login
         FromBase64 = Encoding.GetEncoding(StringResources.StringTable.GetString(198060)).GetString(Convert.FromBase64String(value))
     End Function
 
-    Private Sub OnInputKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub OnInputKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles _usernameBox.KeyDown, _passwordBox.KeyDown
         If e.KeyCode = Keys.Enter Then
             ' Enter runs the same handler as the login button, and every other key is ignored.
             LoginButtonClick(sender, e)
@@ -260,6 +260,42 @@ Partial Public Class login
         End If
     End Sub
 
+
+    Private Sub login_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' 记住密码: what the last ticked sign-in kept comes back into the boxes.
+        _usernameBox.Text = My.Settings.LoginUser
+        _passwordBox.Text = My.Settings.LoginPassword
+        _rememberCheckBox.Checked = (My.Settings.LoginUser <> "")
+    End Sub
+
+    Private Sub LoginButtonClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles _loginButton.Click
+        If _usernameBox.Text = "" Or _passwordBox.Text = "" Then
+            _statusLabel.Text = "用户名和密码不能为空"
+            Exit Sub
+        End If
+        ' Kept in the user's settings, which the application saves on exit; unticked clears them.
+        My.Settings.LoginUser = If(_rememberCheckBox.Checked, _usernameBox.Text, "")
+        My.Settings.LoginPassword = If(_rememberCheckBox.Checked, _passwordBox.Text, "")
+        Dim cookie As New CookieContainer()
+        Dim reply As String = RegistrationForm.SendDataByPost(My.Settings.SignInUrl, My.Settings.SignInUrl, "gb2312", _
+            "&username=" & _usernameBox.Text & "&password=" & _passwordBox.Text & "&sCmCode=" & _pcInfoProvider.GetCpuID(), cookie)
+        Dim result As String = ExtractBetween(reply, "<result>", "</result>")
+        If InStr(reply, "True") <> 0 Then
+            ' A granted sign-in's result is the list of sites the account may use; Form1 hands it on.
+            pbweb = result
+            Me.Hide()
+            Form1.Show()
+        ElseIf result <> "" Then
+            _statusLabel.Text = result
+        Else
+            _statusLabel.Text = "登录失败" & reply
+        End If
+    End Sub
+
+    Private Sub CancelButtonClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles _cancelButton.Click, MyBase.FormClosed
+        ' 退出, or closing this window while the welcome window is hidden, ends the program.
+        Application.Exit()
+    End Sub
 
     Private Sub ShowStatusMessage(ByVal message As String)
         ' A new window is created on every call, so each message opens its own window.

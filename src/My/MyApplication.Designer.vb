@@ -17,7 +17,7 @@ Namespace My
         
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()>  _
         Protected Overrides Sub OnCreateMainForm()
-            Me.MainForm = Global.elravik.login
+            Me.MainForm = Global.elravik.Form5
         End Sub
     End Class
 End Namespace

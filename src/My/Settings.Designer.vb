@@ -57,6 +57,39 @@ Partial Friend NotInheritable Class MySettings
             Return CType(Me("dataConnectionString1"),String)
         End Get
     End Property
+    
+    <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+     Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+     Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8081/service/LoginAction.do")>  _
+    Public ReadOnly Property SignInUrl() As String
+        Get
+            Return CType(Me("SignInUrl"),String)
+        End Get
+    End Property
+    
+    <Global.System.Configuration.UserScopedSettingAttribute(),  _
+     Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+     Global.System.Configuration.DefaultSettingValueAttribute("")>  _
+    Public Property LoginUser() As String
+        Get
+            Return CType(Me("LoginUser"),String)
+        End Get
+        Set
+            Me("LoginUser") = value
+        End Set
+    End Property
+    
+    <Global.System.Configuration.UserScopedSettingAttribute(),  _
+     Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+     Global.System.Configuration.DefaultSettingValueAttribute("")>  _
+    Public Property LoginPassword() As String
+        Get
+            Return CType(Me("LoginPassword"),String)
+        End Get
+        Set
+            Me("LoginPassword") = value
+        End Set
+    End Property
 End Class
 End Namespace
 
