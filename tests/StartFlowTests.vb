@@ -8,7 +8,7 @@ Public Class VendorServerFixture
     Private ReadOnly _server As System.Diagnostics.Process
 
     Public Sub New()
-        Dim info As New System.Diagnostics.ProcessStartInfo("mono", """" & Path.Combine(Application.StartupPath, "VendorServer.exe") & """ 8081")
+        Dim info As New System.Diagnostics.ProcessStartInfo("mono", """" & Application.StartupPath & "/../../../../stubs/VendorServer/bin/Debug/net48/VendorServer.exe" & """ 8081")
         info.UseShellExecute = False
         info.RedirectStandardOutput = True
         _server = System.Diagnostics.Process.Start(info)
