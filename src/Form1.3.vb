@@ -150,7 +150,7 @@ Partial Public Class Form1
                 ' The text before the first "|" must convert to an integer, or the conversion
                 ' throws into the catch block.
                 Dim q As Integer = Me.F1CheckBox3(g - 1).Text.Substring(0, InStr(Me.F1CheckBox3(g - 1).Text, "|") - 1)
-                sql_rs = "SELECT *  FROM [lrtd_text] where 推广标题='" & CStr(q) & "'"
+                sql_rs = "SELECT *  FROM [lrtd_text] where ID>" & CStr(q)
             End If
 
             myconn1.Open("provider=microsoft.jet.oledb.4.0;data source=" & Application.StartupPath & "\RmRwData.mdb")

@@ -2,7 +2,7 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Row index of a closed job, stored in the last slot.
+    ''' Row indices of the closed jobs, one slot each, the newest in the last slot.
     ''' </summary>
     Public Shared Closejobitem() As Object
 
@@ -23,7 +23,7 @@ Partial Public Class Form1
                             If Closejobitem Is Nothing Then
                                 ReDim Closejobitem(0)
                             Else
-                                ReDim Closejobitem(UBound(Closejobitem) + 1)
+                                ReDim Preserve Closejobitem(UBound(Closejobitem) + 1)
                             End If
                             ' The index is read before Remove, which shifts the indices of later
                             ' rows.

@@ -2,7 +2,7 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Pending stop requests as "Job_&lt;row index&gt;" strings. It stays Nothing until the first
+    ''' Pending stop requests as "{&lt;row index&gt;}Stop" strings. It stays Nothing until the first
     ''' request and grows by one slot for each request.
     ''' </summary>
     Public Shared Stopjob() As Object
@@ -70,12 +70,12 @@ Partial Public Class Form1
                             If Stopjob Is Nothing Then
                                 ReDim Stopjob(0 To 0)
                             Else
-                                ReDim Stopjob(0 To UBound(Stopjob) + 1)
+                                ReDim Preserve Stopjob(0 To UBound(Stopjob) + 1)
                             End If
                             ' Stop requests name a job by its list row index, for example row 2
-                            ' gives "Job_2", so the row must keep its position for the request to
+                            ' gives "{2}Stop", so the row must keep its position for the request to
                             ' point at the same job.
-                            Stopjob(UBound(Stopjob)) = "Job_" & GetResultList().SelectedIndices.Item(0)
+                            Stopjob(UBound(Stopjob)) = "{" & GetResultList().SelectedIndices.Item(0) & "}Stop"
                             GetResultList().SelectedItems.Item(0).SubItems.Item(3).Text = "已停止"
                         End If
                     End If
@@ -98,9 +98,9 @@ Partial Public Class Form1
                         If Stopjob Is Nothing Then
                             ReDim Stopjob(0 To 0)
                         Else
-                            ReDim Stopjob(0 To UBound(Stopjob) + 1)
+                            ReDim Preserve Stopjob(0 To UBound(Stopjob) + 1)
                         End If
-                        Stopjob(UBound(Stopjob)) = "Job_" & GetResultList().SelectedIndices.Item(0)
+                        Stopjob(UBound(Stopjob)) = "{" & GetResultList().SelectedIndices.Item(0) & "}Stop"
                     End If
                 ElseIf GetResultList().SelectedItems.Item(0).SubItems.Item(3).Text = "未开始" Then
                     ' A reset clears the job row first (status, placed count, target), then every

@@ -1,25 +1,30 @@
-Imports System.Reflection
-
 Public Class Form1JobListTests
     <Fact>
     Public Sub LoadListsTheLicenceRowsAndEmptiesImages()
         Sql("Data\JiHuo.mdb", "delete from UserInfo")
         Sql("Data\JiHuo.mdb", "insert into UserInfo values ('S1', 3, 5, 1, '2030-01-02 00:00:00', 'I1'), ('S2', 4, 6, 0, NULL, 'I2')")
         Sql("Data\Error.mdb", "delete from ErrList")
-        Directory.CreateDirectory(Path.Combine(Application.StartupPath, "Images"))
-        File.WriteAllText(Path.Combine(Application.StartupPath, "Images", "old.jpg"), "x")
+        Dim images = Path.Combine(Application.StartupPath, "Images")
+        File.WriteAllText(Path.Combine(images, "old.jpg"), "x")
         Using f As New Form1
             f.Show()
             Dim items = f.GetResultList().Items
-            Assert.Equal("S1|3|5/天|True|2030/1/2 0:00:00|I1|", Texts(items(0)))
+            Assert.Equal("S1|3|5/天|True|" & #1/2/2030# & "|I1|", Texts(items(0)))
             ' InUse False shows 启用; a null EndDate leaves its column out.
             Assert.Equal("S2|4|6/天|启用|I2|", Texts(items(1)))
-            Assert.Equal(Color.FromArgb(240, 240, 240), items(1).BackColor)
-            Assert.Empty(Directory.GetFiles(Path.Combine(Application.StartupPath, "Images")))
+            Assert.Equal(Drawing.Color.FromArgb(240, 240, 240), items(1).BackColor)
+            Assert.Empty(Directory.GetFiles(images))
             Assert.Equal("微信@威信", Form1.WeiCodeArr(0))
-            Assert.Equal(Color.FromArgb(240, 240, 240), f.TextBox10.BackColor)
+            Assert.Equal(Drawing.Color.FromArgb(240, 240, 240), f.TextBox10.BackColor)
             Assert.Equal("", Sql("Data\Error.mdb", "select 错误描述 from ErrList"))
         End Using
+        ' Without the picture folder the load stops there and logs why.
+        Directory.Delete(images)
+        Using f As New Form1
+            f.Show()
+        End Using
+        Directory.CreateDirectory(images)
+        Assert.Equal("加载主程序|", Sql("Data\Error.mdb", "select 来源 from ErrList"))
     End Sub
 
     <Fact>
@@ -51,7 +56,7 @@ Public Class Form1JobListTests
             Sql("RmRwData.mdb", "insert into lrtd_text values (2, 'B')")
             Run(f, "RefreshArticleStatus_Click", f, EventArgs.Empty)
             Assert.Equal("订餐|||写入中。。跳过|2020-01-01 10:00:00|", Texts(due))
-            Assert.Equal("投票||qrrewm|生成成功|2099-01-01 00:00:00|2024/5/6 7:08:09|", Texts(writing))
+            Assert.Equal("投票||qrrewm|生成成功|2099-01-01 00:00:00|" & #5/6/2024 7:08:09 AM# & "|", Texts(writing))
             Assert.Equal("1|A,2|B", String.Join(",", f.F1CheckBox3.Cast(Of CheckBox).Select(Function(c) c.Text)))
             Assert.Equal("", Sql("lrtd_Log.mdb", "select Title from sys_Error"))
         End Using
@@ -74,7 +79,7 @@ Public Class Form1JobListTests
             Assert.Equal(n, f.GetResultList().Items.Count)
             Dialogs.AnswerNext(DialogResult.OK)
             f.Button5.PerformClick()
-            Assert.Equal("2021-01-01 10:00:00|", Sql("雷当日志.mdb", "select 任务时间 from 工单任务库"))
+            Assert.Equal(#1/1/2021 10:00:00 AM# & "|", Sql("雷当日志.mdb", "select 任务时间 from 工单任务库"))
             For Each i In {n - 2, n - 3}
                 f.GetResultList().Items(i).Selected = True
                 Dialogs.AnswerNext(DialogResult.OK)
@@ -110,12 +115,15 @@ Public Class Form1JobListTests
             stopped.Selected = True
             f.GetStartButton3().PerformClick()
             Assert.Equal("正在执行", stopped.SubItems(3).Text)
-            finished.Selected = True
-            Dialogs.AnswerNext(DialogResult.OK)
-            f.GetStartButton3().PerformClick()
-            Assert.Equal("已停止", finished.SubItems(3).Text)
-            ' The pause request as the running job reads it: its list row in braces, then Stop.
-            Assert.Equal(New Object() {"{" & finished.Index & "}Stop"}, Form1.Stopjob)
+            For Each r In {finished, stopped}
+                r.SubItems(3).Text = "已完成"
+                r.Selected = True
+                Dialogs.AnswerNext(DialogResult.OK)
+                f.GetStartButton3().PerformClick()
+                Assert.Equal("已停止", r.SubItems(3).Text)
+            Next
+            ' The pause requests as the running jobs read them: the list row in braces, then Stop.
+            Assert.Equal(New Object() {"{" & finished.Index & "}Stop", "{" & stopped.Index & "}Stop"}, Form1.Stopjob)
             Assert.Equal("", Sql("Data.mdb", "select 错误原因 from 错误日志"))
         End Using
         Form1.Stopjob = Nothing
@@ -149,14 +157,14 @@ Public Class Form1JobListTests
             Run(f, "ShowStatus", "完成")
             Dim s = Application.OpenForms.OfType(Of formstatus).Last()
             Assert.Equal("完成", s.Label4.Text)
-            Assert.Equal((s.Width - s.Label4.Width) \ 2, s.Label4.Left, 1)
+            Assert.Equal(CInt((s.Width - s.Label4.Width) / 2), s.Label4.Left)
             s.Button12.PerformClick()
             Assert.True(s.IsDisposed)
         End Using
     End Sub
 
     Private Shared Sub Run(ByVal f As Form1, ByVal name As String, ByVal ParamArray args As Object())
-        GetType(Form1).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, args)
+        GetType(Form1).GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, args)
     End Sub
 
     Private Shared Function Row(ByVal f As Form1, ByVal ParamArray texts As String()) As ListViewItem
