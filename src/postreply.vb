@@ -17,12 +17,44 @@ Partial Public Class postreply
     End Sub
 
     ''' <summary>
-    ''' The reply job: it waits for its time.
+    ''' The reply job: at its time it replies to the thread of every reply task in 网站数据.mdb
+    ''' 回帖帖子 whose address lies on a site of the site list (its host in postreplypb, as getArt
+    ''' checks a site), through the reply form of the thread page: the form token and the thread cut
+    ''' from it with ExtractBetween, the subject (主题, Base64) and the contents (内容1, 内容2)
+    ''' encoded by EncodeForUrlStrict. The tasks stay as they are, to be replied again at the next
+    ''' time. It pauses, ends and reports as postArt does.
     ''' </summary>
     Private Sub RunReplyJob()
-        Do While Now < postreplytime
-            Thread.Sleep(500)
-        Loop
+        Dim conn As New ADODB.Connection
+        Dim rs As New ADODB.Recordset
+        Dim cookie As New System.Net.CookieContainer
+        Dim address, page, subject, content As String
+        Try
+            Do While Now < postreplytime
+                Thread.Sleep(500)
+            Loop
+            conn.Open("provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Application.StartupPath & "\网站数据.mdb")
+            rs.Open("select * from 回帖帖子", conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+            Do While Not rs.EOF And Not rs.BOF
+                If postArt.JobClosed(postreplyItemId) Then Exit Do
+                address = rs("帖子地址").Value & ""
+                If address <> "" And InStr(postreplypb, "http") <> 0 AndAlso InStr(postreplypb, Split(Replace(address, "http://", ""), "/")(0)) <> 0 Then
+                    page = New System.Net.WebClient().DownloadString(address)
+                    subject = System.Text.Encoding.GetEncoding("GB2312").GetString(Convert.FromBase64String(rs("主题").Value & ""))
+                    content = rs("内容1").Value & rs("内容2").Value & ""
+                    getArt.SendDataByPost(ExtractBetween(page, "<form method=""post"" action=""", """"), address, "gb2312", "tid=" & ExtractBetween(page, "name=""tid"" value=""", """") & _
+                        "&subject=" & EncodeForUrlStrict(subject) & "&content=" & EncodeForUrlStrict(content) & "&formhash=" & ExtractBetween(page, "name=""formhash"" value=""", """"), cookie)
+                End If
+                rs.MoveNext()
+            Loop
+            rs.Close()
+            conn.Close()
+            postArt.ReportRow(postreplyItemId, "已完成")
+        Catch ex As Exception
+            If conn.State = ADODB.ObjectStateEnum.adStateOpen Then conn.Close()
+            postArt.LogError(ex, "自动回帖")
+            postArt.ReportRow(postreplyItemId, "异常退出")
+        End Try
     End Sub
 
     ''' <summary>
@@ -84,10 +116,10 @@ Partial Public Class postreply
 232:        Next i
 233:    Catch ex As Exception
 234:        Dim g_uld As New Guid("2F122E9A-377F-4295-B530-7710EC8BB206")
-235:        Dim cn_xtr As ADODB.Connection = Activator.CreateInstance(Type.GetTypeFromCLSID(g_uld))
+235:        Dim cn_xtr As ADODB.Connection = New ADODB.Connection
 
 236:        g_uld = New Guid("CAEB7CA4-C9D7-4969-9354-4680B81A5027")
-237:        Dim nr_yrr As ADODB.Recordset = Activator.CreateInstance(Type.GetTypeFromCLSID(g_uld))
+237:        Dim nr_yrr As ADODB.Recordset = New ADODB.Recordset
 
 238:        cn_xtr.Open("Provider = Microsoft.Jet.OLEDB.4.0;Data Source=" & Application.StartupPath & "\log.mdb")
 239:        Dim strSQL As String = "select * from tb_loger"
@@ -143,10 +175,10 @@ End Function
 328:        Next i
 329:    Catch ex As Exception
 330:        Dim g_uld As New Guid("2F122E9A-377F-4295-B530-7710EC8BB206")
-331:        Dim cn_xtr As ADODB.Connection = Activator.CreateInstance(Type.GetTypeFromCLSID(g_uld))
+331:        Dim cn_xtr As ADODB.Connection = New ADODB.Connection
 
 332:        g_uld = New Guid("CAEB7CA4-C9D7-4969-9354-4680B81A5027")
-333:        Dim nr_yrr As ADODB.Recordset = Activator.CreateInstance(Type.GetTypeFromCLSID(g_uld))
+333:        Dim nr_yrr As ADODB.Recordset = New ADODB.Recordset
 
 334:        cn_xtr.Open("Provider = Microsoft.Jet.OLEDB.4.0;Data Source=" & Application.StartupPath & "\log.mdb")
 335:        Dim strSQL As String = "select * from tb_loger"
