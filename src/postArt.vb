@@ -28,25 +28,28 @@ Public Class postArt
 
     ''' <summary>
     ''' The posting job: at its time it posts the waiting articles of every account, account by
-    ''' account, and ends early when Form1 closes its row; the row then shows 已完成, or 异常退出
-    ''' after an error, which goes to the error log as getArt's do.
+    ''' account; before each article it waits while Form1 pauses its row and ends once Form1 closes
+    ''' it. Its row shows 已完成 when it has run to its end, 异常退出 after an error, which goes to
+    ''' the error log as getArt's do.
     ''' </summary>
     Private Sub RunPostJob()
         Dim accountConn As New ADODB.Connection
         Dim accountRs As New ADODB.Recordset
         Dim articleConn As New ADODB.Connection
         Dim articleRs As New ADODB.Recordset
+        Dim closed As Boolean = False
         Try
             Do While Now < postarttime
                 Thread.Sleep(500)
             Loop
             accountConn.Open("provider=microsoft.jet.oledb.4.0;data source=" & Application.StartupPath & "\原始库.mdb")
             accountRs.Open("select * from 文章库", accountConn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
-            Do While Not accountRs.EOF And Not accountRs.BOF
+            Do While Not accountRs.EOF And Not accountRs.BOF And Not closed
                 articleConn.Open("provider=microsoft.jet.oledb.4.0;data source=" & Application.StartupPath & "\文章库\" & accountRs("账号").Value & ".mdb")
                 articleRs.Open("select * from 文章库", articleConn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                 Do While Not articleRs.EOF And Not articleRs.BOF
-                    If JobClosed(postItemId) Then Exit Do
+                    closed = JobClosed(postItemId)
+                    If closed Then Exit Do
                     ' A NULL or 0 in 是否群发 marks an article still waiting.
                     If IsDBNull(articleRs("是否群发").Value) OrElse articleRs("是否群发").Value = 0 Then
                         Dim posted As Boolean = False
@@ -66,7 +69,8 @@ Public Class postArt
             Loop
             accountRs.Close()
             accountConn.Close()
-            ReportRow(postItemId, "已完成")
+            ' A closed row has left the list, so only a job that ran to its end reports.
+            If Not closed Then ReportRow(postItemId, "已完成")
         Catch ex As Exception
             If articleConn.State = ADODB.ObjectStateEnum.adStateOpen Then articleConn.Close()
             If accountConn.State = ADODB.ObjectStateEnum.adStateOpen Then accountConn.Close()
@@ -78,11 +82,19 @@ Public Class postArt
     ''' <summary>
     ''' Posts one article as a new thread through the new-thread form on the site's page: its
     ''' hidden fields (the board, the form token), the subject and the content, GBK-encoded as the
-    ''' forms getArt posts. True when the forum took it; a refusal is logged by SendDataByPost.
+    ''' forms getArt posts. True when the forum took it; a refusal is logged by SendDataByPost, an
+    ''' unreachable site here.
     ''' </summary>
     Private Function PostThread(ByVal site As String, ByVal title As String, ByVal content As String) As Boolean
         Dim gbk As Text.Encoding = Text.Encoding.GetEncoding("gb2312")
-        Dim page As String = New Net.WebClient().DownloadString(site)
+        Dim page As String
+        Try
+            page = New Net.WebClient().DownloadString(site)
+        Catch ex As Net.WebException
+            ' A site that cannot be reached is logged and passed over.
+            LogError(ex, site)
+            Return False
+        End Try
         Dim action As String = Text.RegularExpressions.Regex.Match(page, "<form method=""post"" action=""([^""]*)""").Groups(1).Value
         Dim postData As String = ""
         For Each hidden As Text.RegularExpressions.Match In Text.RegularExpressions.Regex.Matches(page, "type=""hidden"" name=""([^""]*)"" value=""([^""]*)""")

@@ -29,6 +29,7 @@ Partial Public Class postreply
         Dim rs As New ADODB.Recordset
         Dim cookie As New System.Net.CookieContainer
         Dim address, page, subject, content As String
+        Dim closed As Boolean = False
         Try
             Do While Now < postreplytime
                 Thread.Sleep(500)
@@ -36,7 +37,8 @@ Partial Public Class postreply
             conn.Open("provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Application.StartupPath & "\网站数据.mdb")
             rs.Open("select * from 回帖帖子", conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             Do While Not rs.EOF And Not rs.BOF
-                If postArt.JobClosed(postreplyItemId) Then Exit Do
+                closed = postArt.JobClosed(postreplyItemId)
+                If closed Then Exit Do
                 address = rs("帖子地址").Value & ""
                 If address <> "" And InStr(postreplypb, "http") <> 0 AndAlso InStr(postreplypb, Split(Replace(address, "http://", ""), "/")(0)) <> 0 Then
                     page = New System.Net.WebClient().DownloadString(address)
@@ -49,7 +51,7 @@ Partial Public Class postreply
             Loop
             rs.Close()
             conn.Close()
-            postArt.ReportRow(postreplyItemId, "已完成")
+            If Not closed Then postArt.ReportRow(postreplyItemId, "已完成")
         Catch ex As Exception
             If conn.State = ADODB.ObjectStateEnum.adStateOpen Then conn.Close()
             postArt.LogError(ex, "自动回帖")
@@ -167,7 +169,7 @@ End Function
 320:            ElseIf Asc(Wc) = 32 Then
 321:                strResult = strResult & "%20"
 322:            ElseIf Asc(Wc) = 13 Or Asc(Wc) <= 10 Then
-323:                strResult = strResult & "%" & Hex(Asc(Wc))
+323:                strResult = strResult & "%0" & Hex(Asc(Wc))
 324:            Else
 325:                strResult = strResult & "%" & Hex(Asc(Wc))
 326:            End If
