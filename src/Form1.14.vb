@@ -84,9 +84,8 @@ Partial Public Class Form1
                         ' xxx4 counts the list entries found in the database. A ticked entry
                         ' beyond the limit aborts the whole save with nothing written.
                         If xxx4 < CInt(GetCategoryCombo().Text) Then
-                            ' The numeric id is the text before "~". Text without "~" gives
-                            ' Substring a length of -1, which throws into the catch.
-                            yyy = CInt(DirectCast(F1CheckBox4.Item(yyy4), CheckBox).Text.Substring(0, InStr(DirectCast(F1CheckBox4.Item(yyy4), CheckBox).Text, "~") - 1))
+                            ' The numeric id is the text before "|", as the article list writes it.
+                            yyy = CInt(DirectCast(F1CheckBox4.Item(yyy4), CheckBox).Text.Substring(0, InStr(DirectCast(F1CheckBox4.Item(yyy4), CheckBox).Text, "|") - 1))
                             sqls = ModX.CodeX.A("A1") & yyy
 
 

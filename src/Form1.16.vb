@@ -42,7 +42,9 @@ Partial Public Class Form1
                     F1CheckBox5.Item(l).Left = F1CheckBox5.Item(l - 1).Left + F1CheckBox5.Item(l - 1).Width + 5
                 End If
 
-                F1CheckBox5.Item(l).Text = rs.Fields("时间").Value & " " & rs.Fields("证书").Value
+                ' "12) 已完成发帖 <time>_12": the click handler and the delete take the ID before
+                ' ") 已完成发帖", the forward queue takes its queue name after the "_".
+                F1CheckBox5.Item(l).Text = rs.Fields("证书").Value & ") 已完成发帖 " & rs.Fields("时间").Value & "_" & rs.Fields("证书").Value
                 F1CheckBox5.Item(l).Checked = True
 
                 l += 1

@@ -45,7 +45,7 @@ Partial Public Class Form1
                         postsecondRtepeatCon.Open("provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Application.StartupPath & "\网站数据.mdb")
                         ' Doubling single quotes keeps an apostrophe in the ID from ending the Jet
                         ' string literal.
-                        postsecondsql = "select * from 回帖帖子 where ID='" & Replace(postRawText.Substring(0, postsecondRtepeatPos - 1), "'", "''")
+                        postsecondsql = "select * from 回帖帖子 where ID='" & Replace(postRawText.Substring(0, postsecondRtepeatPos - 1), "'", "''") & "'"
                         ' A static cursor supports the EOF/BOF test below and needs no further
                         ' round trips while the fields are read.
                         checkpostsecondrtepeatrecord.Open(postsecondsql, postsecondRtepeatCon, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)

@@ -25,9 +25,9 @@ Partial Public Class Form1
                     ' index, so F1CheckBox6 must hold only this panel's boxes.
                     F1CheckBox6(c).Top = F1CheckBox6(c - 1).Top + F1CheckBox6(c - 1).Height + 5
                 End If
-                ' The click handler splits this text on a full-width colon, so a colon must follow
-                ' the title for double-click editing to work.
-                F1CheckBox6(c).Text = rs.Fields("Title").Value & "" & rs.Fields("Content").Value
+                ' The title, a full-width colon, then the content: the click handler takes the
+                ' title before the colon, the forward queue the address after it.
+                F1CheckBox6(c).Text = rs.Fields("Title").Value & "：" & rs.Fields("Content").Value
                 F1CheckBox6(c).TabStop = True
                 c = c + 1
                 AddHandler oneRd.Click, AddressOf FirstreplycheckBox_Click
@@ -214,10 +214,9 @@ Partial Public Class Form1
                             Dim detele As Short
                             Dim tmpstr As String
                             Dim execstr As String
-                            ' Each template's text must begin with its numeric ID followed by a
-                            ' full-width colon. That prefix is what CInt turns into the row to
-                            ' delete.
-                            detele = InStr(1, CType(F1CheckBox5(i), CheckBox).Text, "：")
+                            ' Each entry begins with its numeric ID followed by ") 已完成发帖".
+                            ' That prefix is what CInt turns into the row to delete.
+                            detele = InStr(1, CType(F1CheckBox5(i), CheckBox).Text, ") 已完成发帖")
                             tmpstr = CType(F1CheckBox5(i), CheckBox).Text.Substring(0, detele - 1)
                             execstr = "delete from firstreply where id=" & CInt(tmpstr)
                             ' Opening the recordset with a DELETE statement runs it without

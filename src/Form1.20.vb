@@ -16,10 +16,10 @@ Partial Public Class Form1
     mytemp = New ADODB.Recordset
 
     Dim mylddateto As String
-    ' The two text boxes are joined with "-" and formatted with GeneralDate. The same string is
+    ' The date and time boxes are joined with a space and formatted with GeneralDate. The same string is
     ' written to 发布日期 and used as the key in the lookups below, so every insert and query must use
     ' this one value.
-    mylddateto = FormatDateTime(Trim(GetLinkBox.Text) & "-" & Trim(GetKeywordBox.Text), DateFormat.GeneralDate)
+    mylddateto = FormatDateTime(Trim(GetLinkBox.Text) & " " & Trim(GetKeywordBox.Text), DateFormat.GeneralDate)
 
     uu = ""
 
@@ -34,11 +34,11 @@ Partial Public Class Form1
 
         For mqfd = 0 To F1CheckBox6.Count - 1
           If CType(F1CheckBox6.Item(mqfd), CheckBox).CheckState = CheckState.Checked Then
-            ' This keeps the text after the first "_". InStr is 1-based, so its result used as a
-            ' 0-based Substring start points just past the underscore. For example, "3_abc" gives
-            ' InStr 2 and Substring(2, 3), which is "abc". With no underscore InStr is 0 and the
-            ' whole text is kept.
-            dump(mqs) = CType(F1CheckBox6.Item(mqfd), CheckBox).Text.Substring(InStr(CType(F1CheckBox6.Item(mqfd), CheckBox).Text, "_"), CType(F1CheckBox6.Item(mqfd), CheckBox).Text.Length - InStr(CType(F1CheckBox6.Item(mqfd), CheckBox).Text, "_"))
+            ' This keeps the address after the title's full-width colon. InStr is 1-based, so its
+            ' result used as a 0-based Substring start points just past the colon. For example,
+            ' "A：abc" gives InStr 2 and Substring(2, 3), which is "abc". With no colon InStr is 0
+            ' and the whole text is kept.
+            dump(mqs) = CType(F1CheckBox6.Item(mqfd), CheckBox).Text.Substring(InStr(CType(F1CheckBox6.Item(mqfd), CheckBox).Text, "："), CType(F1CheckBox6.Item(mqfd), CheckBox).Text.Length - InStr(CType(F1CheckBox6.Item(mqfd), CheckBox).Text, "："))
             mqs += 1
           End If
         Next
@@ -80,7 +80,7 @@ Partial Public Class Form1
               Next
               If uu <> "" Then 'At317 add
 
-                ' The queue's table name is its checkbox text plus "_转发队列". Any "]" is removed so
+                ' The queue's table name is its checkbox text after the first "_" plus "_转发队列". Any "]" is removed so
                 ' the name cannot end the bracketed identifier early.
                 uu1 = "select * from [" & Replace(rs, "]", "") & "_转发队列]"
                 ' Cursor type 3 is static and lock type 3 is optimistic, which allows the

@@ -1,0 +1,1 @@
+CREATE TABLE ExceptionLog (Message TEXT, Source TEXT, NowDateTime DATETIME);
