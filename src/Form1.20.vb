@@ -16,9 +16,9 @@ Partial Public Class Form1
     mytemp = New ADODB.Recordset
 
     Dim mylddateto As String
-    ' The date and time boxes are joined with a space and formatted with GeneralDate. The same string is
-    ' written to 发布日期 and used as the key in the lookups below, so every insert and query must use
-    ' this one value.
+    ' The date and time boxes are joined with a space and formatted with GeneralDate. The same string
+    ' is written to 发布日期 and used as the key in the lookups below, so every insert and query must
+    ' use this one value.
     mylddateto = FormatDateTime(Trim(GetLinkBox.Text) & " " & Trim(GetKeywordBox.Text), DateFormat.GeneralDate)
 
     uu = ""
@@ -80,8 +80,8 @@ Partial Public Class Form1
               Next
               If uu <> "" Then 'At317 add
 
-                ' The queue's table name is its checkbox text after the first "_" plus "_转发队列". Any "]" is removed so
-                ' the name cannot end the bracketed identifier early.
+                ' The queue's table name is its checkbox text after the first "_" plus "_转发队列". Any
+                ' "]" is removed so the name cannot end the bracketed identifier early.
                 uu1 = "select * from [" & Replace(rs, "]", "") & "_转发队列]"
                 ' Cursor type 3 is static and lock type 3 is optimistic, which allows the
                 ' AddNew/Update calls. Option -1 leaves the command type unspecified.
