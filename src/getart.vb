@@ -224,7 +224,7 @@ Partial Public Class getArt
                             Else
                                 For xw As Integer = 0 To UBound(Form1.Stopjob)
 
-                                    If Replace(Replace(Form1.Stopjob(xw), "{", "", 1, -1, CompareMethod.Binary), "}", "", 1, -1, CompareMethod.Binary) = CStr(ItemId) And InStr(Form1.Stopjob(xw), "Stop") Then
+                                    If Replace(Replace(Form1.Stopjob(xw), "{", "", 1, -1, CompareMethod.Binary), "}", "", 1, -1, CompareMethod.Binary) = CStr(ItemId) & "Stop" Then
                                         ' A matching Stop entry pauses the job here. The loop
                                         ' polls once a second until a Close entry for the same
                                         ' item ends the pause, or a close request ends the job.
@@ -241,7 +241,7 @@ Partial Public Class getArt
                                                 Next
                                             End If
 
-                                            If Replace(Replace(Form1.Stopjob(xw), "{", "", 1, -1, CompareMethod.Binary), "}", "", 1, -1, CompareMethod.Binary) = CStr(ItemId) And InStr(Form1.Stopjob(xw), "Close") Then
+                                            If Replace(Replace(Form1.Stopjob(xw), "{", "", 1, -1, CompareMethod.Binary), "}", "", 1, -1, CompareMethod.Binary) = CStr(ItemId) & "Close" Then
                                                 Exit Do
                                             End If
                                             Thread.Sleep(1000)

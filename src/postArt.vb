@@ -105,7 +105,7 @@ Public Class postArt
     End Function
 
     ''' <summary>
-    ''' Form1's pause and close lists as Form1 writes them: while Stopjob holds "Job_" and the
+    ''' Form1's pause and close lists as Form1 writes them: while Stopjob holds "{row}Stop" for the
     ''' job's row, the job waits; once Closejobitem holds the row, the job is to end, and the
     ''' request is taken off (-1) as getArt's close does.
     ''' </summary>
@@ -119,7 +119,7 @@ Public Class postArt
                     End If
                 Next
             End If
-            If Form1.Stopjob Is Nothing OrElse Array.IndexOf(Form1.Stopjob, "Job_" & item) < 0 Then Return False
+            If Form1.Stopjob Is Nothing OrElse Array.IndexOf(Form1.Stopjob, "{" & item & "}Stop") < 0 Then Return False
             Thread.Sleep(1000)
         Loop
     End Function

@@ -68,7 +68,7 @@ Public Class PostingTests
         Dim forum As Process = StartForum()
         Try
             StoreArticles("Alpha")
-            Form1.Stopjob = New Object() {"Job_7"}
+            Form1.Stopjob = New Object() {"{7}Stop"}
             Dim job As New postArt With {.postarttime = Now, .postItemId = 7, .postpbweb = Board}
             job.postarticlestart()
             Thread.Sleep(2000)
