@@ -4,6 +4,8 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
     Public articleCheckTime As DateTime
+    ' The account part of the entry picked last; the save mode in GetPriceLabel is another thing.
+    Public articleCheckItem As String
 
     ''' <summary>
     ''' Two picks of the same account within the time window load its profile; any other pick only
@@ -24,11 +26,11 @@ Partial Public Class Form1
         Try
 
             strValue = CType(sender, CheckBox).Text
-            ' InStr is 1-based, so for "abc---x" it returns 4 and Substring(0, 3) yields "abc".
-            ' Text without "---" is ignored.
-            intIndex = InStr(strValue, "---")
+            ' The lists write "ID|title": InStr is 1-based, so for "12|x" it returns 3 and
+            ' Substring(0, 2) yields "12". Text without "|" is ignored.
+            intIndex = InStr(strValue, "|")
             If intIndex > 0 Then
-                If strValue.Substring(0, intIndex - 1) = GetPriceLabel().Text Then
+                If strValue.Substring(0, intIndex - 1) = articleCheckItem Then
                     ' DateDiff("n") counts minute boundaries crossed, so up to almost two real
                     ' minutes pass the check. Gaps over 32767 minutes overflow CShort and end in
                     ' the Catch block.
@@ -63,12 +65,12 @@ Partial Public Class Form1
                         tuiguangRs.Close()
                         tuiguangConn.Close()
                     Else
-                        GetPriceLabel().Text = strValue.Substring(0, intIndex - 1)
+                        articleCheckItem = strValue.Substring(0, intIndex - 1)
                         GetTimeLabel2().Text = sender.Text
                         articleCheckTime = Now
                     End If
                 Else
-                    GetPriceLabel().Text = strValue.Substring(0, intIndex - 1)
+                    articleCheckItem = strValue.Substring(0, intIndex - 1)
                     GetTimeLabel2().Text = sender.Text
                     articleCheckTime = Now
                 End If

@@ -26,10 +26,10 @@ Partial Public Class Form1
                     For grid = 0 To Int(GetDateLabel().Text) - 1
                         If CType(F1CheckBox3(grid), CheckBox).CheckState = CheckState.Checked Then
                             ' InStr is 1-based and gives 0 when the marker is missing. So
-                            ' Substring(0, j - 1) keeps the text before "本组共有", for example
-                            ' "12本组共有贴吧5" gives j=3 and fn="12". A missing marker gives length
+                            ' Substring(0, j - 1) keeps the text before "|", for example
+                            ' "12|title" gives j=3 and fn="12". A missing marker gives length
                             ' -1, which throws and is logged below.
-                            Dim j As Short = InStr(1, CType(F1CheckBox3(grid), CheckBox).Text, "本组共有")
+                            Dim j As Short = InStr(1, CType(F1CheckBox3(grid), CheckBox).Text, "|")
                             Dim fn As String = CType(F1CheckBox3(grid), CheckBox).Text.Substring(0, j - 1)
                             ' CInt(fn) requires the group name to be numeric. Otherwise it
                             ' throws before any delete runs.
@@ -153,8 +153,8 @@ Partial Public Class Form1
                     ' gives 34.
                     F1CheckBox2(grid).Top = F1CheckBox2(grid - 1).Top + F1CheckBox2(grid - 1).Height + 5 '设置第二个分组
                 End If
-                ' The delete handler parses this text and takes everything before "本组共有" as
-                ' the group name.
+                ' The site-delete and click handlers take everything before "本组共有" as the
+                ' group name, which the site-delete handler reads as the site id.
                 F1CheckBox2(grid).Text = rs2.Fields("分组名称").Value & "本组共有贴吧" & rs2.Fields("功效").Value
                 F1CheckBox2(grid).Visible = True
                 grid = grid + 1

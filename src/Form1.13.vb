@@ -6,13 +6,15 @@ Partial Public Class Form1
     ''' against this time.
     ''' </summary>
     Public articlepostCheckTime As Date
+    ' The category picked last; the save mode in GetPriceLabel is another thing.
+    Public articlepostCheckItem As String
 
 
 
     ''' <summary>
     ''' Treats two clicks on the same category caption as a request to preview that category's
-    ''' stored page. Only the caption text before the first "(" counts as the category name, so a
-    ''' caption without "(" does nothing here.
+    ''' stored page. Only the caption text before the first "|" counts as the category name, so a
+    ''' caption without "|" does nothing here.
     ''' </summary>
     Public Sub articlepostcheckBox_Click(ByVal sender As Object, ByVal e As EventArgs)
         Dim aa As String
@@ -31,9 +33,9 @@ Partial Public Class Form1
         Try
             '读取当前分类
             aa = CType(sender, CheckBox).Text
-            checkedInt = InStr(aa, "(")
+            checkedInt = InStr(aa, "|")
             If checkedInt > 0 Then
-                If aa.Substring(0, checkedInt - 1) = Me.GetPriceLabel.Text Then
+                If aa.Substring(0, checkedInt - 1) = articlepostCheckItem Then
                     '判断是否在1秒内双击
                     secondsSinceCheck = DateDiff("s", articlepostCheckTime, Now)
                     If secondsSinceCheck <= 1 Then
@@ -81,14 +83,14 @@ Partial Public Class Form1
                         postItem.Close()
 
                     Else
-                        Me.GetPriceLabel.Text = aa.Substring(0, checkedInt - 1)
+                        articlepostCheckItem = aa.Substring(0, checkedInt - 1)
                         ' Stores the box's checked state as text, "True" or "False".
                         Me.GetTimeLabel2.Text = sender.Checked
                         articlepostCheckTime = Now()
                     End If
                 Else
 
-                    Me.GetPriceLabel.Text = aa.Substring(0, checkedInt - 1)
+                    articlepostCheckItem = aa.Substring(0, checkedInt - 1)
                     Me.GetTimeLabel2.Text = sender.Checked
                     articlepostCheckTime = Now()
                 End If
@@ -158,9 +160,9 @@ Partial Public Class Form1
                     ' count, or the index throws into the Catch block.
                     For ScanI = 0 To Int(Me.ScanMaxCountTextBox.Text) - 1  '循环删除控件
                         If CType(F1CheckBox2(ScanI), CheckBox).CheckState = CheckState.Checked Then
-                            checkedInt = InStr(1, CType(F1CheckBox2(ScanI), CheckBox).Text, "(")
+                            checkedInt = InStr(1, CType(F1CheckBox2(ScanI), CheckBox).Text, "本组共有")
                             Getsite = CType(F1CheckBox2(ScanI), CheckBox).Text.Substring(0, checkedInt - 1)
-                            ' The caption text before "(" must convert to an integer site id.
+                            ' The caption text before "本组共有" must convert to an integer site id.
                             ' Opening a recordset with a DELETE statement just executes it.
                             GetsiteSQL = "delete from iWebSite where wSiteID=" & CInt(Getsite)
                             webIDrecordset.Open(GetsiteSQL, webID, ADODB.CursorTypeEnum.adOpenUnspecified, ADODB.LockTypeEnum.adLockUnspecified)

@@ -1,0 +1,1 @@
+CREATE TABLE MemberInfo1 (nickname TEXT, touxiang TEXT);

@@ -1,0 +1,2 @@
+CREATE TABLE [1] (id INTEGER, 结束状态 INTEGER, 作品题目 TEXT, 首发站点 INTEGER);
+CREATE TABLE 任务 (ID TEXT, 作品题目 TEXT, 首发站点 INTEGER);

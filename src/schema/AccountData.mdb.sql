@@ -1,0 +1,1 @@
+CREATE TABLE userdata (userid INTEGER, username TEXT, nickname TEXT);

@@ -1,0 +1,1 @@
+CREATE TABLE errorinfo (error TEXT, username TEXT, time DATETIME);

@@ -1,0 +1,1 @@
+CREATE TABLE [1] (标记 TEXT, 收获1 TEXT, 操作时间 DATETIME);

@@ -1,0 +1,1 @@
+CREATE TABLE iWebSite (wSiteID INTEGER, wSiteHTML TEXT);

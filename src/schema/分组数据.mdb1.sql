@@ -1,0 +1,1 @@
+CREATE TABLE [1] (贴吧 TEXT);
