@@ -88,16 +88,4 @@ Public Class CollectTests
         File.Delete(Path.Combine(Application.StartupPath, "文章库", "只W.mdb"))
     End Sub
 
-    ' The rows of a select in the database beside the program, each column followed by "|".
-    Private Function Query(ByVal db As String, ByVal sql As String) As String
-        Dim conn As New ADODB.Connection, text As String = ""
-        conn.Open("data source=" & Application.StartupPath & "\" & db)
-        Dim rs As ADODB.Recordset = conn.Execute(sql)
-        Do While rs.State = 1 AndAlso Not rs.EOF
-            text &= rs(0).Value & "|"
-            rs.MoveNext()
-        Loop
-        conn.Close()
-        Return text
-    End Function
 End Class

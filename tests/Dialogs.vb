@@ -40,3 +40,18 @@ Public Module Dialogs
         watcher.Start()
     End Sub
 End Module
+
+''' <summary>Runs sql on a database beside the program; a select gives each row's first column and "|".</summary>
+Public Module Databases
+    Public Function Query(ByVal db As String, ByVal sql As String) As String
+        Dim conn As New ADODB.Connection, text As String = ""
+        conn.Open("data source=" & Application.StartupPath & "\" & db)
+        Dim rs As ADODB.Recordset = conn.Execute(sql)
+        Do While rs.State = 1 AndAlso Not rs.EOF
+            text &= rs(0).Value & "|"
+            rs.MoveNext()
+        Loop
+        conn.Close()
+        Return text
+    End Function
+End Module

@@ -1,9 +1,9 @@
 Public Class Form1JobListTests
     <Fact>
     Public Sub LoadListsTheLicenceRowsAndEmptiesImages()
-        Sql("Data\JiHuo.mdb", "delete from UserInfo")
-        Sql("Data\JiHuo.mdb", "insert into UserInfo values ('S1', 3, 5, 1, '2030-01-02 00:00:00', 'I1'), ('S2', 4, 6, 0, NULL, 'I2')")
-        Sql("Data\Error.mdb", "delete from ErrList")
+        Query("Data\JiHuo.mdb", "delete from UserInfo")
+        Query("Data\JiHuo.mdb", "insert into UserInfo values ('S1', 3, 5, 1, '2030-01-02 00:00:00', 'I1'), ('S2', 4, 6, 0, NULL, 'I2')")
+        Query("Data\Error.mdb", "delete from ErrList")
         Dim images = Path.Combine(Application.StartupPath, "Images")
         File.WriteAllText(Path.Combine(images, "old.jpg"), "x")
         Using f As New Form1
@@ -16,7 +16,7 @@ Public Class Form1JobListTests
             Assert.Empty(Directory.GetFiles(images))
             Assert.Equal("微信@威信", Form1.WeiCodeArr(0))
             Assert.Equal(Drawing.Color.FromArgb(240, 240, 240), f.TextBox10.BackColor)
-            Assert.Equal("", Sql("Data\Error.mdb", "select 错误描述 from ErrList"))
+            Assert.Equal("", Query("Data\Error.mdb", "select 错误描述 from ErrList"))
         End Using
         ' Without the picture folder the load stops there and logs why.
         Directory.Delete(images)
@@ -24,7 +24,7 @@ Public Class Form1JobListTests
             f.Show()
         End Using
         Directory.CreateDirectory(images)
-        Assert.Equal("加载主程序|", Sql("Data\Error.mdb", "select 来源 from ErrList"))
+        Assert.Equal("加载主程序|", Query("Data\Error.mdb", "select 来源 from ErrList"))
     End Sub
 
     <Fact>
@@ -43,29 +43,29 @@ Public Class Form1JobListTests
 
     <Fact>
     Public Sub PollingStartsDueJobsTakesWrittenStatesAndAppendsNewArticles()
-        Sql("lrtd_sfws.mdb", "delete from lrtd_citiao_toupiao") : Sql("lrtd_sfws.mdb", "delete from lrtd_citiao_dc")
-        Sql("lrtd_sfws.mdb", "insert into lrtd_citiao_dc values ('2020-01-01 10:00:00', '2099-01-01 00:00:00', 0, '')")
-        Sql("lrtd_sfws.mdb", "insert into lrtd_citiao_toupiao values ('2099-01-01 00:00:00', '2024-05-06 07:08:09', 1, 'qr')")
-        Sql("lrtd_Log.mdb", "delete from sys_Error")
-        Sql("RmRwData.mdb", "delete from lrtd_text")
-        Sql("RmRwData.mdb", "insert into lrtd_text values (1, 'A')")
+        Query("lrtd_sfws.mdb", "delete from lrtd_citiao_toupiao") : Query("lrtd_sfws.mdb", "delete from lrtd_citiao_dc")
+        Query("lrtd_sfws.mdb", "insert into lrtd_citiao_dc values ('2020-01-01 10:00:00', '2099-01-01 00:00:00', 0, '')")
+        Query("lrtd_sfws.mdb", "insert into lrtd_citiao_toupiao values ('2099-01-01 00:00:00', '2024-05-06 07:08:09', 1, 'qr')")
+        Query("lrtd_Log.mdb", "delete from sys_Error")
+        Query("RmRwData.mdb", "delete from lrtd_text")
+        Query("RmRwData.mdb", "insert into lrtd_text values (1, 'A')")
         Using f As New Form1
             f.Show()
             Dim due = Row(f, "订餐", "", "", "生成成功", "2020-01-01 10:00:00")
             Dim writing = Row(f, "投票", "", "", "写入中", "2099-01-01 00:00:00")
-            Sql("RmRwData.mdb", "insert into lrtd_text values (2, 'B')")
+            Query("RmRwData.mdb", "insert into lrtd_text values (2, 'B')")
             Run(f, "RefreshArticleStatus_Click", f, EventArgs.Empty)
             Assert.Equal("订餐|||写入中。。跳过|2020-01-01 10:00:00|", Texts(due))
             Assert.Equal("投票||qrrewm|生成成功|2099-01-01 00:00:00|" & #5/6/2024 7:08:09 AM# & "|", Texts(writing))
             Assert.Equal("1|A,2|B", String.Join(",", f.F1CheckBox3.Cast(Of CheckBox).Select(Function(c) c.Text)))
-            Assert.Equal("", Sql("lrtd_Log.mdb", "select Title from sys_Error"))
+            Assert.Equal("", Query("lrtd_Log.mdb", "select Title from sys_Error"))
         End Using
     End Sub
 
     <Fact>
     Public Sub DeleteAsksThenDeletesByTypeOrClosesRunningJobs()
-        Sql("雷当日志.mdb", "delete from 工单任务库")
-        Sql("雷当日志.mdb", "insert into 工单任务库 values ('2020-01-01 10:00:00'), ('2021-01-01 10:00:00')")
+        Query("雷当日志.mdb", "delete from 工单任务库")
+        Query("雷当日志.mdb", "insert into 工单任务库 values ('2020-01-01 10:00:00'), ('2021-01-01 10:00:00')")
         Form1.Closejobitem = Nothing
         Using f As New Form1
             f.Show()
@@ -79,7 +79,7 @@ Public Class Form1JobListTests
             Assert.Equal(n, f.GetResultList().Items.Count)
             Dialogs.AnswerNext(DialogResult.OK)
             f.Button5.PerformClick()
-            Assert.Equal(#1/1/2021 10:00:00 AM# & "|", Sql("雷当日志.mdb", "select 任务时间 from 工单任务库"))
+            Assert.Equal(#1/1/2021 10:00:00 AM# & "|", Query("雷当日志.mdb", "select 任务时间 from 工单任务库"))
             For Each i In {n - 2, n - 3}
                 f.GetResultList().Items(i).Selected = True
                 Dialogs.AnswerNext(DialogResult.OK)
@@ -104,9 +104,9 @@ Public Class Form1JobListTests
 
     <Fact>
     Public Sub StoppedJobStartsAndFinishedJobRequestsThePause()
-        Sql("Data08A01.mdb", "delete from 任务总")
-        Sql("Data08A01.mdb", "insert into 任务总 (编号, 任务总可投数, 任务总实投数) values (1, 3, 1)")
-        Sql("Data.mdb", "delete from 错误日志")
+        Query("Data08A01.mdb", "delete from 任务总")
+        Query("Data08A01.mdb", "insert into 任务总 (编号, 任务总可投数, 任务总实投数) values (1, 3, 1)")
+        Query("Data.mdb", "delete from 错误日志")
         Form1.Stopjob = Nothing
         Using f As New Form1
             f.Show()
@@ -124,16 +124,16 @@ Public Class Form1JobListTests
             Next
             ' The pause requests as the running jobs read them: the list row in braces, then Stop.
             Assert.Equal(New Object() {"{" & finished.Index & "}Stop", "{" & stopped.Index & "}Stop"}, Form1.Stopjob)
-            Assert.Equal("", Sql("Data.mdb", "select 错误原因 from 错误日志"))
+            Assert.Equal("", Query("Data.mdb", "select 错误原因 from 错误日志"))
         End Using
         Form1.Stopjob = Nothing
     End Sub
 
     <Fact>
     Public Sub NothingToRunIsReportedAndNotStartedTasksAreReset()
-        Sql("Data08A01.mdb", "delete from 任务总") : Sql("Data08A01.mdb", "delete from txt词库")
-        Sql("Data08A01.mdb", "insert into 任务总 values (1, 0, 2, 5, '已完成', 'x')")
-        Sql("Data08A01.mdb", "insert into txt词库 values (1, 1)")
+        Query("Data08A01.mdb", "delete from 任务总") : Query("Data08A01.mdb", "delete from txt词库")
+        Query("Data08A01.mdb", "insert into 任务总 values (1, 0, 2, 5, '已完成', 'x')")
+        Query("Data08A01.mdb", "insert into txt词库 values (1, 1)")
         Using f As New Form1
             f.Show()
             Dim empty = Row(f, "文本关键词查询", "", "", "已完成", "1")
@@ -145,8 +145,8 @@ Public Class Form1JobListTests
             Dim reset = Row(f, "文本关键词查询", "", "5", "未开始", "1", "y")
             reset.Selected = True
             f.GetStartButton3().PerformClick()
-            Assert.Equal("未开始|0||", Sql("Data08A01.mdb", "select 任务总投入状态 || '|' || 任务总已投数 || '|' || ifnull(任务总对象, '') from 任务总"))
-            Assert.Equal("False|", Sql("Data08A01.mdb", "select 是否投入 from txt词库"))
+            Assert.Equal("未开始|0||", Query("Data08A01.mdb", "select 任务总投入状态 || '|' || 任务总已投数 || '|' || ifnull(任务总对象, '') from 任务总"))
+            Assert.Equal("False|", Query("Data08A01.mdb", "select 是否投入 from txt词库"))
             Assert.Equal("文本关键词查询||0|未开始|1||", Texts(reset))
         End Using
     End Sub
@@ -179,16 +179,4 @@ Public Class Form1JobListTests
         Return New Date(f.GetPriceLabel2().Text, f.GetDateLabel2().Text, f.GetVersionLabel().Text, f.GetNoteLabel().Text, f.GetHintLabel().Text, f.GetCountLabel().Text)
     End Function
 
-    ' Runs text on the database beside the program; a select's rows come back, each followed by "|".
-    Private Shared Function Sql(ByVal db As String, ByVal text As String) As String
-        Dim conn As New ADODB.Connection
-        conn.Open("data source=" & Application.StartupPath & "\" & db)
-        Dim rs As ADODB.Recordset = conn.Execute(text)
-        Sql = ""
-        Do While rs.State = 1 AndAlso Not rs.EOF
-            Sql &= rs(0).Value & "|"
-            rs.MoveNext()
-        Loop
-        conn.Close()
-    End Function
 End Class

@@ -6,25 +6,25 @@ Public Class Form1ReplyTests
 
     ' Sent-history rows (证书 and 时间) and first-reply rows (ID, title, content) as the load reads them.
     Private Sub Rows(ByVal history As String(), ByVal replies As String())
-        Db("历史结果.mdb", "delete from 记录")
-        Db("pellaren.mdb", "delete from FirstReply")
+        Query("历史结果.mdb", "delete from 记录")
+        Query("pellaren.mdb", "delete from FirstReply")
         For i As Integer = 0 To history.Length - 1
-            Db("历史结果.mdb", "insert into 记录 values ('2024-01-0" & (i + 1) & " 10:00:00', '" & history(i) & "')")
+            Query("历史结果.mdb", "insert into 记录 values ('2024-01-0" & (i + 1) & " 10:00:00', '" & history(i) & "')")
         Next
         For Each r As String() In replies.Select(Function(x) x.Split("|"c))
-            Db("pellaren.mdb", "insert into FirstReply values (" & r(0) & ", '" & r(1) & "', '" & r(2) & "', 'at" & r(0) & "', 'pic" & r(0) & "')")
+            Query("pellaren.mdb", "insert into FirstReply values (" & r(0) & ", '" & r(1) & "', '" & r(2) & "', 'at" & r(0) & "', 'pic" & r(0) & "')")
         Next
     End Sub
 
     <Fact>
     Public Sub HistoryListsNewestFirstAndASecondClickOpensTheReplyTaskInForm4()
         Rows({"11", "12"}, {})
-        Db("网站数据.mdb", "delete from 回帖帖子")
-        Db("Debug.mdb", "delete from ExceptionLog")
+        Query("网站数据.mdb", "delete from 回帖帖子")
+        Query("Debug.mdb", "delete from ExceptionLog")
         Using f As New Form1
             f.Show()
             Dim key As String = f.GetType().GetField("StoredText", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
-            Db("网站数据.mdb", "insert into 回帖帖子 (ID, 楼号, 主题, 主题插入1, 待发帖插入编辑1) values ('12', 3, '" & Convert.ToBase64String(Text.Encoding.UTF8.GetBytes("标题")) & "', 'a', '" & New getpcinfo().EnRijdeal("编辑", key, "YOUR_KEY_HERE") & "')")
+            Query("网站数据.mdb", "insert into 回帖帖子 (ID, 楼号, 主题, 主题插入1, 待发帖插入编辑1) values ('12', 3, '" & Convert.ToBase64String(Text.Encoding.UTF8.GetBytes("标题")) & "', 'a', '" & New getpcinfo().EnRijdeal("编辑", key, "YOUR_KEY_HERE") & "')")
             Assert.Equal("2", f.GetSendCountLabel().Text)
             Assert.StartsWith("12) 已完成发帖", f.F1CheckBox5(0).Text)
             Forms.Form4.GetSixthButton().Text = ""
@@ -33,7 +33,7 @@ Public Class Form1ReplyTests
             Press(f.F1CheckBox5(0))
             Assert.Equal("修改", Forms.Form4.GetSixthButton().Text)
             Assert.Equal("标题|3|编辑|True", Forms.Form4.GetEighthTextBox().Text & "|" & Forms.Form4.GetEleventhLabel().Text & "|" & Forms.Form4.GetInputBox8().Text & "|" & Forms.Form4.GetCheckBox5().Checked)
-            Assert.Equal("", Db("Debug.mdb", "select Message from ExceptionLog"))
+            Assert.Equal("", Query("Debug.mdb", "select Message from ExceptionLog"))
         End Using
     End Sub
 
@@ -70,10 +70,10 @@ Public Class Form1ReplyTests
             f.Show()
             Dialogs.AnswerNext(DialogResult.Cancel)
             Press(f.Button31)
-            Assert.Equal("1|2|3|", Db("pellaren.mdb", "select ID from FirstReply order by ID"))
+            Assert.Equal("1|2|3|", Query("pellaren.mdb", "select ID from FirstReply order by ID"))
             Dialogs.AnswerNext(DialogResult.OK)
             Press(f.Button31)
-            Assert.Equal("1甲|2丙|", Db("pellaren.mdb", "select ID || Title from FirstReply order by ID"))
+            Assert.Equal("1甲|2丙|", Query("pellaren.mdb", "select ID || Title from FirstReply order by ID"))
             Assert.Equal(1, f.F1CheckBox5.Count)
             Assert.Equal("0", f.GetTimeLabel().Text)
         End Using
@@ -82,10 +82,10 @@ Public Class Form1ReplyTests
     ' The reset runs a hidden query after Yes, so only its cancelled question can be followed.
     <Fact>
     Public Sub ResetCancelledLeavesTargetsAndArticlesAsTheyAre()
-        Db("user.mdb", "delete from 分组数据库")
-        Db("user.mdb", "insert into 分组数据库 values (1, '组', '3', '')")
-        Db("RmRwData.mdb", "delete from lrtd_text")
-        Db("RmRwData.mdb", "insert into lrtd_text values (5, '文章')")
+        Query("user.mdb", "delete from 分组数据库")
+        Query("user.mdb", "insert into 分组数据库 values (1, '组', '3', '')")
+        Query("RmRwData.mdb", "delete from lrtd_text")
+        Query("RmRwData.mdb", "insert into lrtd_text values (5, '文章')")
         Using f As New Form1
             f.Show()
             Dim boxes As CheckBox() = {f.F1CheckBox2(0), f.F1CheckBox4(0)}
@@ -102,11 +102,11 @@ Public Class Form1ReplyTests
     <Fact>
     Public Sub ForwardQueueIsCreatedOnceADayFromTheTickedQueuesAndAddresses()
         Rows({"7"}, {"1|站|http://a.example/login"})
-        Db("登陆跳转地址.mdb", "delete from 待转发任务表")
-        Db("登陆跳转地址.mdb", "drop table if exists [7_转发队列]")
-        Db("登陆跳转地址.mdb", "create table [7_转发队列] as select * from 待转发任务表 where 0")
-        Db("登陆跳转地址.mdb", "insert into [7_转发队列] (队列名称, 目标网址) values ('队列A', 'http://q.example/')")
-        Db("系统错误信息.mdb", "delete from 系统错误信息")
+        Query("登陆跳转地址.mdb", "delete from 待转发任务表")
+        Query("登陆跳转地址.mdb", "drop table if exists [7_转发队列]")
+        Query("登陆跳转地址.mdb", "create table [7_转发队列] as select * from 待转发任务表 where 0")
+        Query("登陆跳转地址.mdb", "insert into [7_转发队列] (队列名称, 目标网址) values ('队列A', 'http://q.example/')")
+        Query("系统错误信息.mdb", "delete from 系统错误信息")
         Using f As New Form1
             f.Show()
             f.GetAutoReplyCheck().Checked = True
@@ -114,17 +114,17 @@ Public Class Form1ReplyTests
             f.GetKeywordBox().Text = "10:00:00"
             ' No address ticked: nothing is queued.
             Press(f._forwardQueueButton)
-            Assert.Equal("", Db("登陆跳转地址.mdb", "select ID from 待转发任务表"))
+            Assert.Equal("", Query("登陆跳转地址.mdb", "select ID from 待转发任务表"))
             f.F1CheckBox6(0).Checked = True
             Press(f._forwardQueueButton)
-            Assert.Equal("队列A http://q.example/ 1 http://a.example/login@|", Db("登陆跳转地址.mdb", "select 队列名称 || ' ' || 目标网址 || ' ' || 登陆跳转队列 || ' ' || 登陆跳转地址 from 待转发任务表"))
+            Assert.Equal("队列A http://q.example/ 1 http://a.example/login@|", Query("登陆跳转地址.mdb", "select 队列名称 || ' ' || 目标网址 || ' ' || 登陆跳转队列 || ' ' || 登陆跳转地址 from 待转发任务表"))
             Assert.Equal("立即录入目标新闻网站", f.GetResultList().Items(f.GetResultList().Items.Count - 1).Text)
             ' The same day at another time: the queue is reported, its new row taken off.
             f.GetKeywordBox().Text = "11:00:00"
             Press(f._forwardQueueButton)
-            Assert.Equal("1|", Db("登陆跳转地址.mdb", "select count(*) from 待转发任务表"))
+            Assert.Equal("1|", Query("登陆跳转地址.mdb", "select count(*) from 待转发任务表"))
             Assert.Contains("队列A", Application.OpenForms.OfType(Of formstatus)().Last(Function(s) s.GetUrlTextBox().Visible).GetUrlTextBox().Text)
-            Assert.Equal("", Db("系统错误信息.mdb", "select 系统错误 from 系统错误信息"))
+            Assert.Equal("", Query("系统错误信息.mdb", "select 系统错误 from 系统错误信息"))
         End Using
     End Sub
 
@@ -162,16 +162,4 @@ Public Class Form1ReplyTests
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, New Object() {EventArgs.Empty})
     End Sub
 
-    ' Runs sql on the database beside the program; a select gives each row's first column and "|".
-    Private Shared Function Db(ByVal file As String, ByVal sql As String) As String
-        Dim conn As New ADODB.Connection, text As String = ""
-        conn.Open("data source=" & Application.StartupPath & "\" & file)
-        Dim rs As ADODB.Recordset = conn.Execute(sql)
-        Do While rs.State = 1 AndAlso Not rs.EOF
-            text &= rs(0).Value & "|"
-            rs.MoveNext()
-        Loop
-        conn.Close()
-        Return text
-    End Function
 End Class
