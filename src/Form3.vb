@@ -141,7 +141,8 @@ Partial Public Class Form3
             Dim requestStream As Stream = request.GetRequestStream()
             Dim responseStream As Stream
             Dim responseReader As StreamReader
-            Dim requestWriter As New StreamWriter(requestStream, Encoding.GetEncoding("utf-8"))
+            ' UTF-8 without a byte-order mark, so the body is the ContentLength bytes set above.
+            Dim requestWriter As New StreamWriter(requestStream, New UTF8Encoding(False))
             requestWriter.Write(postdata)
             requestWriter.Close()
             Dim myHttpWebResponse As HttpWebResponse

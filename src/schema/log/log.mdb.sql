@@ -1,0 +1,1 @@
+CREATE TABLE log (wrongmessage TEXT, fromwhere TEXT, times DATETIME);
