@@ -812,7 +812,7 @@ Partial Class Form2
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(760, 560)
+        Me.ClientSize = New System.Drawing.Size(800, 560)
         Me.Controls.Add(Me.TabControl1)
         Me.Name = "Form2"
         Me.Text = "采集发布规则"

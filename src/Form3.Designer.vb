@@ -632,7 +632,7 @@ Partial Class Form3
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(760, 560)
+        Me.ClientSize = New System.Drawing.Size(800, 560)
         Me.Controls.Add(Me.TabControl1)
         Me.Name = "Form3"
         Me.Text = "账号与发帖内容"

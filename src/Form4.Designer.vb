@@ -1167,7 +1167,7 @@ Partial Class Form4
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(800, 600)
+        Me.ClientSize = New System.Drawing.Size(880, 600)
         Me.Controls.Add(Me.TabControl1)
         Me.Name = "Form4"
         Me.Text = "回帖任务"

@@ -107,7 +107,7 @@ Public Class reply
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(560, 400)
+        Me.ClientSize = New System.Drawing.Size(580, 400)
         Me.Controls.Add(Me.TabControl1)
         Me.Name = "reply"
         Me.Text = "回帖"
