@@ -6,8 +6,8 @@ Partial Public Class Form1
     Public F1CheckBox4 As ArrayList
 
     ''' <summary>
-    ''' Rebuilds both article lists from lrtd_text, one box a row in each, written as the refresh
-    ''' writes new rows; the article count label holds how many there are.
+    ''' Rebuilds both article lists from lrtd_text: empties them, sets the article count to 0 and
+    ''' appends every row as the refresh appends new ones.
     ''' </summary>
     Private Sub LoadArticleCheckBoxes()
         Dim myconn As New ADODB.Connection
@@ -17,35 +17,8 @@ Partial Public Class Form1
             Me.F1CheckBox4.Clear()
             Me.GetSettingsPanel2().Controls.Clear()
             Me.GetContentPanel().Controls.Clear()
-            myconn.Open("provider=microsoft.jet.oledb.4.0;data source=" & Application.StartupPath & "\RmRwData.mdb")
-            myrs.Open("SELECT *  FROM [lrtd_text]", myconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
-            Dim g As Integer = 0
-            Do While Not myrs.EOF And Not myrs.BOF
-                Dim z As New CheckBox
-                Dim aa As New CheckBox
-                Me.GetSettingsPanel2().Controls.Add(z)
-                Me.F1CheckBox3.Add(z)
-                Me.GetContentPanel().Controls.Add(aa)
-                Me.F1CheckBox4.Add(aa)
-                If g = 0 Then
-                    z.Top = 5
-                    aa.Top = 5
-                Else
-                    z.Top = Me.F1CheckBox3(g - 1).Top + Me.F1CheckBox3(g - 1).Height + 5
-                    aa.Top = Me.F1CheckBox4(g - 1).Top + Me.F1CheckBox4(g - 1).Height + 5
-                End If
-                z.Text = myrs.Fields("ID").Value & "|" & myrs.Fields("推广标题").Value
-                z.AutoSize = True
-                aa.Text = z.Text
-                aa.AutoSize = True
-                g = g + 1
-                AddHandler z.Click, AddressOf articleFirstcheckBox_Click
-                AddHandler aa.Click, AddressOf articlepostcheckBox_Click
-                myrs.MoveNext()
-            Loop
-            Me.GetDateLabel().Text = CStr(g)
-            myrs.Close()
-            myconn.Close()
+            Me.GetDateLabel().Text = "0"
+            AppendArticleCheckBoxes(myconn, myrs)
         Catch f As Exception
             If myconn.State = ADODB.ObjectStateEnum.adStateOpen Then myconn.Close()
             myconn.Open("provider=microsoft.jet.oledb.4.0;data source=" & Application.StartupPath & "\lrtd_Log.mdb")
@@ -59,6 +32,62 @@ Partial Public Class Form1
             myconn.Close()
             Me.ShowStatus("错误：" & f.Message)
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Appends to both article lists a box for each lrtd_text row after the last one listed, through
+    ''' the caller's connection and recordset, so that the caller's error handling closes them.
+    ''' </summary>
+    Private Sub AppendArticleCheckBoxes(ByVal myconn1 As ADODB.Connection, ByVal myrs1 As ADODB.Recordset)
+        ' The label holds how many article checkboxes already exist; 0 loads every article,
+        ' otherwise numbering continues after the existing boxes.
+        Dim g As Integer = Me.GetDateLabel().Text
+        Dim sql_rs As String
+        If g = 0 Then
+            sql_rs = "SELECT *  FROM [lrtd_text]"
+        Else
+            ' The text before the first "|" must convert to an integer, or the conversion
+            ' throws into the catch block.
+            Dim q As Integer = Me.F1CheckBox3(g - 1).Text.Substring(0, InStr(Me.F1CheckBox3(g - 1).Text, "|") - 1)
+            sql_rs = "SELECT *  FROM [lrtd_text] where ID>" & CStr(q)
+        End If
+
+        myconn1.Open("provider=microsoft.jet.oledb.4.0;data source=" & Application.StartupPath & "\RmRwData.mdb")
+        myrs1.Open(sql_rs, myconn1, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+        Do While Not myrs1.EOF And Not myrs1.BOF
+            Dim z As CheckBox = New CheckBox()
+            Dim aa As CheckBox = New CheckBox()
+            Me.GetSettingsPanel2().Controls.Add(z)
+            Me.F1CheckBox3.Add(z)
+            Me.GetContentPanel().Controls.Add(aa)
+            Me.F1CheckBox4.Add(aa)
+            If g = 0 Then
+                ' Indexing by g assumes both lists already hold exactly g boxes, matching the
+                ' label count.
+                Me.F1CheckBox3(g).Top = 5
+                Me.F1CheckBox4(g).Top = 5
+            Else
+                ' Each box sits 5 pixels below the previous one, e.g. previous Top 5 and
+                ' Height 17 gives Top 27.
+                Me.F1CheckBox3(g).Top = Me.F1CheckBox3(g - 1).Top + Me.F1CheckBox3(g - 1).Height + 5
+                Me.F1CheckBox4(g).Top = Me.F1CheckBox4(g - 1).Top + Me.F1CheckBox4(g - 1).Height + 5
+            End If
+            Me.F1CheckBox3(g).Text = myrs1.Fields("ID").Value & "|" & myrs1.Fields("推广标题").Value
+            Me.F1CheckBox3(g).AutoSize = True
+            Me.F1CheckBox4(g).Text = myrs1.Fields("ID").Value & "|" & myrs1.Fields("推广标题").Value
+            Me.F1CheckBox4(g).AutoSize = True
+            g = g + 1
+            AddHandler z.Click, AddressOf articleFirstcheckBox_Click
+            AddHandler aa.Click, AddressOf articlepostcheckBox_Click
+            myrs1.MoveNext()
+            ' Stored each row so the next refresh appends instead of rebuilding.
+            Me.GetDateLabel().Text = CStr(g)
+            Me.GetSettingsPanel2().Refresh()
+            Me.GetContentPanel().Refresh()
+            Application.DoEvents()
+        Loop
+        myrs1.Close()
+        myconn1.Close()
     End Sub
 
     Private Sub RefreshArticleStatus_Click(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -140,55 +169,7 @@ Partial Public Class Form1
 
             Next
             myconn.Close()
-            ' The label holds how many article checkboxes already exist; 0 loads every article,
-            ' otherwise numbering continues after the existing boxes.
-            Dim g As Integer = Me.GetDateLabel().Text
-            Dim sql_rs As String
-            If g = 0 Then
-                sql_rs = "SELECT *  FROM [lrtd_text]"
-            Else
-                ' The text before the first "|" must convert to an integer, or the conversion
-                ' throws into the catch block.
-                Dim q As Integer = Me.F1CheckBox3(g - 1).Text.Substring(0, InStr(Me.F1CheckBox3(g - 1).Text, "|") - 1)
-                sql_rs = "SELECT *  FROM [lrtd_text] where ID>" & CStr(q)
-            End If
-
-            myconn1.Open("provider=microsoft.jet.oledb.4.0;data source=" & Application.StartupPath & "\RmRwData.mdb")
-            myrs1.Open(sql_rs, myconn1, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
-            Do While Not myrs1.EOF And Not myrs1.BOF
-                Dim z As CheckBox = New CheckBox()
-                Dim aa As CheckBox = New CheckBox()
-                Me.GetSettingsPanel2().Controls.Add(z)
-                Me.F1CheckBox3.Add(z)
-                Me.GetContentPanel().Controls.Add(aa)
-                Me.F1CheckBox4.Add(aa)
-                If g = 0 Then
-                    ' Indexing by g assumes both lists already hold exactly g boxes, matching the
-                    ' label count.
-                    Me.F1CheckBox3(g).Top = 5
-                    Me.F1CheckBox4(g).Top = 5
-                Else
-                    ' Each box sits 5 pixels below the previous one, e.g. previous Top 5 and
-                    ' Height 17 gives Top 27.
-                    Me.F1CheckBox3(g).Top = Me.F1CheckBox3(g - 1).Top + Me.F1CheckBox3(g - 1).Height + 5
-                    Me.F1CheckBox4(g).Top = Me.F1CheckBox4(g - 1).Top + Me.F1CheckBox4(g - 1).Height + 5
-                End If
-                Me.F1CheckBox3(g).Text = myrs1.Fields("ID").Value & "|" & myrs1.Fields("推广标题").Value
-                Me.F1CheckBox3(g).AutoSize = True
-                Me.F1CheckBox4(g).Text = myrs1.Fields("ID").Value & "|" & myrs1.Fields("推广标题").Value
-                Me.F1CheckBox4(g).AutoSize = True
-                g = g + 1
-                AddHandler z.Click, AddressOf articleFirstcheckBox_Click
-                AddHandler aa.Click, AddressOf articlepostcheckBox_Click
-                myrs1.MoveNext()
-                ' Stored each row so the next refresh appends instead of rebuilding.
-                Me.GetDateLabel().Text = CStr(g)
-                Me.GetSettingsPanel2().Refresh()
-                Me.GetContentPanel().Refresh()
-                Application.DoEvents()
-            Loop
-            myrs1.Close()
-            myconn1.Close()
+            AppendArticleCheckBoxes(myconn1, myrs1)
         Catch f As Exception
             ' The same connection object is reused for the log database, so it must be closed
             ' first.
