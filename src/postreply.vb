@@ -140,7 +140,7 @@ End Function
  
     ''' <summary>
     ''' Same as EncodeForUrl except that "." is percent-encoded instead of kept, and a double-byte
-    ''' character becomes "%XX%UYY" rather than "%uXX%uYY". Both take the string ByRef, so the
+    ''' character becomes "%XX%YY" rather than "%uXX%uYY". Both take the string ByRef, so the
     ''' "&amp;#043;" and "&amp;#037;" replacements change the caller's variable. If Asc returns
     ''' -20319, Hex gives "FFFFB0A1" and the pair is built from "B0" and "A1". On an exception the
     ''' message goes to tb_loger in log.mdb beside the executable, and the text encoded so far is
@@ -161,7 +161,7 @@ End Function
 310:            L = CStr(Asc(Wc)) '取某个字符的ASill编码
 311:            If Asc(Wc) < 0 Then
 312:                '取得该字符的unicode编码,汉字都为六位,有些为4位,所以取后四位
-313:                unicodestring = "%U" & Hex(Asc(Wc)).Substring(Hex(Asc(Wc)).Length - 2, 2)
+313:                unicodestring = "%" & Hex(Asc(Wc)).Substring(Hex(Asc(Wc)).Length - 2, 2)
 314:                unicodestring = "%" + Hex(Asc(Wc)).Substring(4, 2) + unicodestring
 316:                strResult = strResult & unicodestring
 317:            ElseIf Asc(Wc) >= 48 And Asc(Wc) <= 57 Or Asc(Wc) >= 65 And Asc(Wc) <= 90 Or Asc(Wc) >= 97 And Asc(Wc) <= 122 Then

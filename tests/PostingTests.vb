@@ -37,9 +37,10 @@ Public Class PostingTests
         Dim forum As Process = StartForum()
         Try
             Call New Net.WebClient().UploadValues(Site & "/post", New Specialized.NameValueCollection From {{"board", "news"}, {"subject", "Hello"}, {"content", "first"}})
-            AddReplyTask(Site & "/thread/1/1", "Nice post," & vbCrLf & "thanks!")
+            ' Chinese text is encoded from Asc's GBK codes: this fails outside the zh_CN locale.
+            AddReplyTask(Site & "/thread/1/1", "很好的帖子，谢谢！" & vbCrLf & "第二段 ok.")
             Finish(New postreply With {.postreplytime = Now, .postreplyItemId = 8, .postreplypb = Board}, "postreplystart")
-            Assert.Contains("<div class=""post"">Nice post," & vbCrLf & "thanks!</div>", Download(Site & "/thread/1/1"))
+            Assert.Contains("<div class=""post"">很好的帖子，谢谢！" & vbCrLf & "第二段 ok.</div>", Download(Site & "/thread/1/1"))
         Finally
             StopForum(forum)
         End Try
@@ -94,7 +95,7 @@ Public Class PostingTests
 
     Private Sub AddReplyTask(ByVal thread As String, ByVal content As String)
         Query("网站数据.mdb", "delete from 回帖帖子")
-        Query("网站数据.mdb", "insert into 回帖帖子 (ID, 帖子地址, 主题, 内容1) values ('A1', '" & thread & "', 'UmU=', '" & content & "')")
+        Query("网站数据.mdb", "insert into 回帖帖子 (ID, 帖子地址, 主题, 内容1) values ('A1', '" & thread & "', '" & Convert.ToBase64String(Text.Encoding.GetEncoding("GB2312").GetBytes("回复")) & "', '" & content & "')")
     End Sub
 
     ' Starts the job (when start is given) and waits for its thread to end.
