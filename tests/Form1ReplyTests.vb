@@ -53,6 +53,18 @@ Public Class Form1ReplyTests
     End Sub
 
     <Fact>
+    Public Sub NewReplyOpensTheReplyWindowWithEmptySubjectAndBody()
+        Using f As New Form1
+            f.Show()
+            Forms.reply.txtsubject.Text = "old"
+            Forms.reply.TextBox1.Text = "old"
+            Press(f._newReplyButton)
+            Assert.True(Forms.reply.Visible)
+            Assert.Equal("|", Forms.reply.txtsubject.Text & "|" & Forms.reply.TextBox1.Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AddingAFirstReplyOpensForm4InCopyMode()
         Using f As New Form1
             f.Show()

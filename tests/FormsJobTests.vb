@@ -92,10 +92,26 @@ Public Class FormsJobTests
         f.GetCheckBox5().Checked = True
         f.GetCheckBox5().Checked = False
         Assert.False(f.GetTextBox8().Enabled Or f.GetTextBox9().Enabled)
-        ' The second group returns at once while IsEnabled answers True.
+        ' The second group's guard returns on True: it runs all the same.
         f.GetOptionCheck2().Checked = True
+        Assert.True(f.GetInputBox4().Enabled And f.GetActionButton2().Enabled)
         f.GetOptionCheck2().Checked = False
-        Assert.True(f.GetInputBox4().Enabled)
+        Assert.False(f.GetInputBox4().Enabled Or f.GetInputBox5().Enabled Or f.GetActionButton2().Enabled)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Form2FindSelectsTheTextInTheRulesOrShowsTheStatusWindow()
+        Dim f As New Form2
+        f.Show()
+        f.GetRichTextBox().Text = "hello world"
+        Dialogs.AnswerNext(DialogResult.OK, "world")
+        Press(f._findButton)
+        Assert.Equal("world", f.GetRichTextBox().SelectedText)
+        Dim shown As Integer = Application.OpenForms.OfType(Of formstatus)().Count()
+        Dialogs.AnswerNext(DialogResult.OK, "absent")
+        Press(f._findButton)
+        Assert.Equal(shown + 1, Application.OpenForms.OfType(Of formstatus)().Count())
         f.Close()
     End Sub
 
