@@ -2,8 +2,9 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Pending stop requests as "{&lt;row index&gt;}Stop" strings. It stays Nothing until the first
-    ''' request and grows by one slot for each request.
+    ''' Pause requests as "{&lt;row index&gt;}Stop" strings, which become "{&lt;row index&gt;}Close" when
+    ''' the row resumes. It stays Nothing until the first request and grows by one slot for each
+    ''' request.
     ''' </summary>
     Public Shared Stopjob() As Object
 
@@ -15,6 +16,7 @@ Partial Public Class Form1
         Dim Jobconn As New ADODB.Connection
         Dim JobRec As New ADODB.Recordset
         Dim exit1 As Short
+        Dim paused As Integer
         Dim mysql As String
         Try
             ' With nothing selected, no connection is opened and nothing changes.
@@ -25,7 +27,12 @@ Partial Public Class Form1
                 GetRefreshTimer().Enabled = False
                 If GetResultList().SelectedItems.Item(0).SubItems.Item(3).Text = "已停止" Then
                     GetResultList().SelectedItems.Item(0).SubItems.Item(3).Text = "正在执行"
-                    If GetResultList().SelectedItems.Item(0).SubItems.Item(0).Text = "文本关键词查询" Then
+                    ' A row paused below resumes its own job: its Stop entry becomes the Close
+                    ' entry that ends the pause, and no second job is started.
+                    paused = If(Stopjob Is Nothing, -1, Array.IndexOf(Stopjob, "{" & GetResultList().SelectedIndices.Item(0) & "}Stop"))
+                    If paused >= 0 Then
+                        Stopjob(paused) = "{" & GetResultList().SelectedIndices.Item(0) & "}Close"
+                    ElseIf GetResultList().SelectedItems.Item(0).SubItems.Item(0).Text = "文本关键词查询" Then
                         ' CLng turns the job id in column 4 into a number before it is placed in
                         ' the SQL. Text that is not numeric raises an exception and ends in the
                         ' error log.
@@ -72,14 +79,15 @@ Partial Public Class Form1
                             Else
                                 ReDim Preserve Stopjob(0 To UBound(Stopjob) + 1)
                             End If
-                            ' Stop requests name a job by its list row index, for example row 2
-                            ' gives "{2}Stop", so the row must keep its position for the request to
-                            ' point at the same job.
-                            Stopjob(UBound(Stopjob)) = "{" & GetResultList().SelectedIndices.Item(0) & "}Stop"
+                            ' Requests name a job by its list row index, for example row 2 gives
+                            ' "{2}Close", so the row must keep its position for the request to
+                            ' point at the same job. A re-run leaves the row unpaused (Close), so
+                            ' the job that 开始作业 starts next does not wait.
+                            Stopjob(UBound(Stopjob)) = "{" & GetResultList().SelectedIndices.Item(0) & "}Close"
                             GetResultList().SelectedItems.Item(0).SubItems.Item(3).Text = "已停止"
                         End If
                     End If
-                ElseIf GetResultList().SelectedItems.Item(0).SubItems.Item(3).Text = "已停止" Then
+                ElseIf GetResultList().SelectedItems.Item(0).SubItems.Item(3).Text = "正在执行" Then
                     mysql = "select * from 任务总 where 编号=" & CLng(GetResultList().SelectedItems.Item(0).SubItems.Item(4).Text) & ""
                     JobRec.Open(mysql, Jobconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                     If JobRec.Fields.Item("任务总可投数").Value = "0" Then

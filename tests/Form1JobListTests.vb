@@ -122,8 +122,8 @@ Public Class Form1JobListTests
                 f.GetStartButton3().PerformClick()
                 Assert.Equal("已停止", r.SubItems(3).Text)
             Next
-            ' The pause requests as the running jobs read them: the list row in braces, then Stop.
-            Assert.Equal(New Object() {"{" & finished.Index & "}Stop", "{" & stopped.Index & "}Stop"}, Form1.Stopjob)
+            ' A re-run leaves its row unpaused: the list row in braces, then Close.
+            Assert.Equal(New Object() {"{" & finished.Index & "}Close", "{" & stopped.Index & "}Close"}, Form1.Stopjob)
             Assert.Equal("", Query("Data.mdb", "select 错误原因 from 错误日志"))
         End Using
         Form1.Stopjob = Nothing

@@ -83,6 +83,54 @@ Public Class PostingTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub StartButtonPausesAWaitingJobResumesItAndRunsACompletedRowAgain()
+        Dim forum As Process = StartForum()
+        Try
+            StoreArticles("Alpha", "Beta")
+            Query("Data08A01.mdb", "delete from 任务总")
+            Query("Data08A01.mdb", "insert into 任务总 (编号, 任务总可投数, 任务总实投数) values (1, 3, 0)")
+            Global.elravik.My.MyProject.Forms.login.pbweb = Board
+            Using main As New Form1
+                main.Show()
+                Dim row As ListViewItem = main.GetResultList().Items.Add(New ListViewItem({"网页关键词查询", "", "", "正在执行", "1"}))
+                row.Selected = True
+                ' The job the timer starts waits for its time; 开始作业 pauses it meanwhile.
+                main.GetType().GetMethod("SchedulePostArticle", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main, New Object() {Now.AddSeconds(1), CShort(row.Index)})
+                main.GetStartButton3().PerformClick()
+                Assert.Equal("已停止", row.SubItems(3).Text)
+                Assert.False(WaitFor(row, "已完成", 3))
+                Assert.DoesNotContain(">Alpha<", Download(Board))
+                main.GetStartButton3().PerformClick()
+                Assert.True(WaitFor(row, "已完成", 20))
+                Dim page As String = Download(Board)
+                Assert.Equal(1, Split(page, ">Alpha<").Length - 1)
+                Assert.Equal(1, Split(page, ">Beta<").Length - 1)
+                ' Re-run: OK, then 开始作业 runs the job anew.
+                Query("文章库\只W.mdb", "update 文章库 set 是否群发 = 0 where 标题 = 'Beta'")
+                Dialogs.AnswerNext(DialogResult.OK)
+                main.GetStartButton3().PerformClick()
+                Assert.Equal("已停止", row.SubItems(3).Text)
+                main.GetStartButton3().PerformClick()
+                Assert.Equal("正在执行", row.SubItems(3).Text)
+                Assert.True(WaitFor(row, "已完成", 20))
+                Assert.Equal(2, Split(Download(Board), ">Beta<").Length - 1)
+            End Using
+        Finally
+            StopForum(forum)
+        End Try
+    End Sub
+
+    ' Lets the window run until the row shows the state, at most the given seconds.
+    Private Function WaitFor(ByVal row As ListViewItem, ByVal state As String, ByVal seconds As Integer) As Boolean
+        Dim deadline As Date = Now.AddSeconds(seconds)
+        Do While row.SubItems(3).Text <> state And Now < deadline
+            Application.DoEvents()
+            Thread.Sleep(50)
+        Loop
+        Return row.SubItems(3).Text = state
+    End Function
+
     ' Stores the articles for the account through the collection job's own Saveone.
     Private Sub StoreArticles(ByVal ParamArray titles As String())
         Query("原始库.mdb", "delete from 文章库")
