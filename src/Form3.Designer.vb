@@ -130,7 +130,7 @@ Partial Class Form3
         Me.TabControl1.Controls.Add(Me.AccountTab)
         Me._lbl3.AutoSize = True
         Me._lbl3.Location = New System.Drawing.Point(10, 14)
-        Me._lbl3.Text = "账号"
+        Me._lbl3.Text = "密码"
         Me.AccountTab.Controls.Add(Me._lbl3)
         '
         '_inputTextBox11
@@ -138,10 +138,11 @@ Partial Class Form3
         Me._inputTextBox11.Location = New System.Drawing.Point(130, 10)
         Me._inputTextBox11.Name = "_inputTextBox11"
         Me._inputTextBox11.Size = New System.Drawing.Size(240, 21)
+        Me._inputTextBox11.PasswordChar = "*"c
         Me.AccountTab.Controls.Add(Me._inputTextBox11)
         Me._lbl5.AutoSize = True
         Me._lbl5.Location = New System.Drawing.Point(384, 14)
-        Me._lbl5.Text = "验证码"
+        Me._lbl5.Text = "注册邮箱"
         Me.AccountTab.Controls.Add(Me._lbl5)
         '
         '_inputTextBox12
@@ -608,6 +609,7 @@ Partial Class Form3
         Me._logMenu.Items.Add(Me._cutItem)
         AddHandler Me._cutItem.Click, AddressOf CutSelection
         Me._logTextBox.ContextMenuStrip = Me._logMenu
+        Me._logTextBox.ContextMenu = Nothing
         AddHandler Me.Load, AddressOf LoadStoredSettings
         AddHandler Me._getOptionCheckBox03.CheckedChanged, AddressOf OnOption1CheckedChanged
         AddHandler Me._getOptionCheckBox02.CheckedChanged, AddressOf OnOption2CheckedChanged

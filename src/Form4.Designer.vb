@@ -1132,6 +1132,7 @@ Partial Class Form4
         Me._contentMenu.Items.Add(Me._cutItem)
         AddHandler Me._cutItem.Click, AddressOf CutSelectedText
         Me._contentTextBox.ContextMenuStrip = Me._contentMenu
+        Me._contentTextBox.ContextMenu = Nothing
         AddHandler Me._optionCheck3.CheckedChanged, AddressOf ToggleFirstFieldGroup
         AddHandler Me._optionCheck2.CheckedChanged, AddressOf ToggleSecondFieldGroup
         AddHandler Me._optionCheck1.CheckedChanged, AddressOf ToggleThirdFieldGroup
