@@ -15,11 +15,7 @@ Public Class PostingTests
                 Dim row As ListViewItem = main.GetResultList().Items.Add("报名")
                 row.SubItems.AddRange({"3", "", "写入中。。跳过", "x"})
                 main.GetType().GetMethod("SchedulePostArticle", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main, New Object() {Now.AddSeconds(1), CShort(row.Index)})
-                Dim deadline As Date = Now.AddSeconds(20)
-                Do While row.SubItems(3).Text <> "已完成" And Now < deadline
-                    Application.DoEvents()
-                    Thread.Sleep(50)
-                Loop
+                WaitFor(row, "已完成", 20)
                 Assert.Equal("已完成", row.SubItems(3).Text)
             End Using
             Dim page As String = Download(Board)
