@@ -191,16 +191,10 @@ Public Class getpcinfo
 #End Region
 #Region "AES加密解密"
     Private Function FixKey(ByVal key As String) As Byte()
-        Dim keyArray As [Char]() = key.ToCharArray()
-        ' An empty key gives an upper bound of -1, so the byte array is empty and the loop never
-        ' runs.
-        Dim iArrUB As Integer = keyArray.GetUpperBound(0)
-        Dim keyByteArray As Byte() = New Byte(iArrUB) {}
-        For intCount As Integer = 0 To iArrUB
-            ' Asc must give 0 to 255 for every character. A larger or negative code-page value
-            ' makes CByte throw OverflowException, which reaches the caller.
-            keyByteArray(intCount) = CByte(Asc(keyArray(intCount)))
-        Next
+        ' The key's bytes in the ANSI code page that Asc answers from: one byte for each
+        ' single-byte character, as before, and two for a double-byte one such as a CJK character.
+        ' An empty key gives an empty byte array.
+        Dim keyByteArray As Byte() = Encoding.GetEncoding(Globalization.CultureInfo.CurrentCulture.TextInfo.ANSICodePage).GetBytes(key)
         Dim sha512 As New SHA512Managed
         Dim sb As Byte() = sha512.ComputeHash(keyByteArray)
         ' 32 bytes gives a 256-bit Rijndael key. The 16-byte IV matches the default 128-bit block
@@ -212,12 +206,7 @@ Public Class getpcinfo
         Return fixkeyArray
     End Function
     Private Function FixIV(ByVal iv As String) As Byte()
-        Dim keyArray As [Char]() = iv.ToCharArray()
-        Dim iArrUB As Integer = keyArray.GetUpperBound(0)
-        Dim keyByteArray As Byte() = New Byte(iArrUB) {}
-        For intCount As Integer = 0 To iArrUB
-            keyByteArray(intCount) = CByte(Asc(keyArray(intCount)))
-        Next
+        Dim keyByteArray As Byte() = Encoding.GetEncoding(Globalization.CultureInfo.CurrentCulture.TextInfo.ANSICodePage).GetBytes(iv)
         Dim sha512 As New SHA512Managed
         Dim sb As Byte() = sha512.ComputeHash(keyByteArray)
         Dim fixIVArray As Byte() = New Byte(15) {}
@@ -271,6 +260,9 @@ Public Class getpcinfo
             csDecrypt.FlushFinalBlock()
             msDecrypt.Close()
             csDecrypt.Close()
+        Catch ex As CryptographicException
+            ' A wrong passphrase or damaged ciphertext reaches the caller, as bad Base64 does.
+            Throw
         Catch
         End Try
         Dim temp As String = Encoding.Unicode.GetString(byCode, 0, readCount)
@@ -281,7 +273,7 @@ Public Class getpcinfo
         DoStr = strCode
         Dim tomp As String = "+/"
         While find > 0
-            find = InStr(find, strCode, tomp)
+            find = InStr(find, DoStr, tomp)
             If find > 0 Then
                 DoStr = Left(DoStr, find - 1) & Right(DoStr, (Len(DoStr) - find))
             End If
@@ -342,7 +334,7 @@ Public Class getpcinfo
         str = rexconvert(str, " ?</?font(.\s*|\s+[^>]*)>", "")
         str = rexconvert(str, " ?</?div(.\s*|\s+[^>]*)>", "")
         str = rexconvert(str, " ?</?span(.\s*|\s+[^>]*)>", "")
-        str = rexconvert(str, "(d+)", "")
+        str = rexconvert(str, "(\d+)", "")
         str = rexconvert(str, "<[A-Za-z,s,""',:D?%-;=#./&+]+>", "")
         str = rexconvert(str, "<[/\w\s=""':+,.#%D?!;(){}@*$~`&-]+>", "")
         str = rexconvert(str, "<[/!]*?[^<>]*?>", "")
