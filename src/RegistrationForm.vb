@@ -207,19 +207,17 @@ Public Class RegistrationForm
                         Dim strsql As String
                         strsql = "select * from  userlist "
                         rs.Open(strsql, conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
-                        If Not rs.EOF And Not rs.BOF Then
-                            rs.AddNew()
-                            rs.Fields("username").Value = "n"
-                            rs.Fields("Password").Value = Trim(TextBox1.Text)
-                            rs.Fields("Passwordp").Value = Trim(TextBox2.Text)
-                            rs.Fields("LastLoginpw").Value = Trim(TextBox4.Text)
-                            rs.Fields("Qqnum").Value = Trim(TextBox5.Text)
-                            rs.Fields("Phonenum").Value = Trim(TextBox6.Text)
-                            rs.Fields("CmCode").Value = getpc.EnRijdeal(CpuID, "YOUR_KEY", "YOUR_IV")
-                            rs.Fields("diqu1").Value = 0
-                            rs.Fields("diqu2").Value = 0
-                            rs.Update()
-                        End If
+                        rs.AddNew()
+                        rs.Fields("username").Value = "n"
+                        rs.Fields("Password").Value = HashPassword(Trim(TextBox1.Text))
+                        rs.Fields("Passwordp").Value = HashPassword(Trim(TextBox2.Text))
+                        rs.Fields("LastLoginpw").Value = HashPassword(Trim(TextBox3.Text))
+                        rs.Fields("Qqnum").Value = Trim(TextBox4.Text)
+                        rs.Fields("Phonenum").Value = Trim(TextBox6.Text)
+                        rs.Fields("CmCode").Value = getpc.EnRijdeal(CpuID, "YOUR_KEY", "YOUR_IV")
+                        rs.Fields("diqu1").Value = 0
+                        rs.Fields("diqu2").Value = 0
+                        rs.Update()
                         rs.Close()
                         conn.Close()
                     End If
@@ -269,7 +267,7 @@ Public Class RegistrationForm
             objPage.Accept = "*/*"
             objPage.UserAgent = "Mozilla/4.0 (compatible; MSIE 7.0; Windows NT 5.1; .NET4.0C; .NET4.0E)"
             objPage.KeepAlive = True
-            objPage.ContentLength = postDataStr.Length
+            objPage.ContentLength = System.Text.Encoding.GetEncoding("gb2312").GetByteCount(postDataStr)
             Dim objRequestStream As Stream = objPage.GetRequestStream()
 
             Dim sw As StreamWriter = New StreamWriter(objRequestStream, System.Text.Encoding.GetEncoding("gb2312"))
@@ -319,6 +317,10 @@ Public Class RegistrationForm
             Exit Function
         End If
         lPos2 = InStr(lPos1 + Len(StartStr), TARGPRO, endStr)
+        If lPos2 = 0 Then
+            GetSubString = ""
+            Exit Function
+        End If
         Result = TARGPRO.Substring(lPos1 + Len(StartStr) - 1, lPos2 - (lPos1 + Len(StartStr)))
         GetSubString = Result
     End Function
@@ -576,6 +578,12 @@ Public Class RegistrationForm
             If InStr(Str, strs(i)) <> 0 Then Return True
         Next i
         Return False
+    End Function
+    Private Function HashPassword(ByVal password As String) As String
+        ' Salted PBKDF2, so no password is kept readable in the local database: salt and hash in
+        ' Base64, joined by ":".
+        Dim kdf As New System.Security.Cryptography.Rfc2898DeriveBytes(password, 16, 10000)
+        Return Convert.ToBase64String(kdf.Salt) & ":" & Convert.ToBase64String(kdf.GetBytes(32))
     End Function
     Private Function isRightEmailAccount(ByVal email As String) As Boolean
         If InStr(1, email, "@") > 1 Then

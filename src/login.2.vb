@@ -81,8 +81,9 @@ Partial Public Class login
             request.Accept = StringResources.StringTable.GetString(196556)
             request.UserAgent = StringResources.StringTable.GetString(196636)
             request.KeepAlive = True
-            ' ContentLength has to be set before GetRequestStream is called.
-            request.ContentLength = postDataStr.Length '定义请求长度
+            ' ContentLength has to be set before GetRequestStream is called: the count of bytes the
+            ' writer below writes in its encoding, not of characters.
+            request.ContentLength = Encoding.GetEncoding(StringResources.StringTable.GetString(196780)).GetByteCount(postDataStr) '定义请求长度
             Dim requestStream As Stream = request.GetRequestStream() '实例化流对象
             Dim writer As New StreamWriter(requestStream, Encoding.GetEncoding( _
             StringResources.StringTable.GetString(196780)))
@@ -168,7 +169,7 @@ Partial Public Class login
                                 End If
                             End If
                         ElseIf monthValue = 2 Then
-                            If dayValue = 29 Then
+                            If dayValue > Date.DaysInMonth(yearValue, 2) Then
                                 monthValue = monthValue + 1
                                 dayValue = 1
                             End If
@@ -214,12 +215,16 @@ Partial Public Class login
         Dim endPos As Integer = 1
 
         startPos = InStr(startPos, text, startMarker)
-        ' A missing start marker gives an empty string, which makes the callers' CShort throw.
+        ' A missing start or end marker gives an empty string, which makes the callers' CShort throw.
         If startPos = 0 Then
             ExtractBetween = ""
             Exit Function
         End If
         endPos = InStr(startPos + Len(startMarker), text, endMarker)
+        If endPos = 0 Then
+            ExtractBetween = ""
+            Exit Function
+        End If
         ' InStr is 1-based and Substring is 0-based, hence the -1. For "ab[12]cd" with markers "["
         ' and "]": startPos=3, endPos=6, Substring(3, 2) gives "12".
         found = text.Substring(startPos + Len(startMarker) - 1, endPos - (startPos + Len(startMarker)))

@@ -130,9 +130,11 @@ Public Class StartFlowTests
         NothingSent()
     End Sub
 
-    <Fact>
-    Public Sub SignInShowsTheRefusalAndNoMainWindow()
-        Using form = SignIn("alice", "secret", False)
+    <Theory>
+    <InlineData("alice")>
+    <InlineData("张三")>
+    Public Sub SignInShowsTheRefusalAndNoMainWindow(ByVal user As String)
+        Using form = SignIn(user, "secret", False)
             Assert.Contains("Refused", form._statusLabel.Text)
             Assert.True(form.Visible)
         End Using
