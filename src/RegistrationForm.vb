@@ -317,10 +317,6 @@ Public Class RegistrationForm
             Exit Function
         End If
         lPos2 = InStr(lPos1 + Len(StartStr), TARGPRO, endStr)
-        If lPos2 = 0 Then
-            GetSubString = ""
-            Exit Function
-        End If
         Result = TARGPRO.Substring(lPos1 + Len(StartStr) - 1, lPos2 - (lPos1 + Len(StartStr)))
         GetSubString = Result
     End Function

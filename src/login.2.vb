@@ -169,7 +169,7 @@ Partial Public Class login
                                 End If
                             End If
                         ElseIf monthValue = 2 Then
-                            If dayValue > Date.DaysInMonth(yearValue, 2) Then
+                            If dayValue = 29 Then
                                 monthValue = monthValue + 1
                                 dayValue = 1
                             End If
@@ -215,16 +215,12 @@ Partial Public Class login
         Dim endPos As Integer = 1
 
         startPos = InStr(startPos, text, startMarker)
-        ' A missing start or end marker gives an empty string, which makes the callers' CShort throw.
+        ' A missing start marker gives an empty string, which makes the callers' CShort throw.
         If startPos = 0 Then
             ExtractBetween = ""
             Exit Function
         End If
         endPos = InStr(startPos + Len(startMarker), text, endMarker)
-        If endPos = 0 Then
-            ExtractBetween = ""
-            Exit Function
-        End If
         ' InStr is 1-based and Substring is 0-based, hence the -1. For "ab[12]cd" with markers "["
         ' and "]": startPos=3, endPos=6, Substring(3, 2) gives "12".
         found = text.Substring(startPos + Len(startMarker) - 1, endPos - (startPos + Len(startMarker)))
