@@ -66,6 +66,7 @@ Partial Public Class Form1
                 CON.Close()
             End If
         Catch ex As Exception
+            GetRefreshTimer().Enabled = True
             ' State 1 is adStateOpen. The connection is closed first so the same object can reopen
             ' on the log database.
             If CON.State = 1 Then CON.Close()
