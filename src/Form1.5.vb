@@ -23,7 +23,7 @@ Partial Public Class Form1
             If GetResultList().SelectedItems.Count > 0 Then
                 Jobconn.Open("Provider=Microsoft.JET.OLEDB.4.0;Data Source=" & Application.StartupPath & "\Data08A01.mdb")
                 ' The refresh timer is off while the row and the database are being changed, and
-                ' is turned back on only after every branch finishes without an exception.
+                ' is turned back on after every branch, or by the error handler after an exception.
                 GetRefreshTimer().Enabled = False
                 If GetResultList().SelectedItems.Item(0).SubItems.Item(3).Text = "已停止" Then
                     GetResultList().SelectedItems.Item(0).SubItems.Item(3).Text = "正在执行"
@@ -47,7 +47,7 @@ Partial Public Class Form1
                         JobRec.Open(mysql, Jobconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                         Call SchedulePostArticle(Now, GetResultList().SelectedItems.Item(0).Index)
                         JobRec.Close()
-                    ElseIf GetResultList().SelectedItems.Item(0).SubItems.Item(0).Text = "游客顺序" Then
+                    ElseIf GetResultList().SelectedItems.Item(0).SubItems.Item(0).Text = "游客顺序查询" Then
                         mysql = "select * from 任务总 where 编号=" & CLng(GetResultList().SelectedItems.Item(0).SubItems.Item(4).Text) & ""
                         JobRec.Open(mysql, Jobconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                         JobRec.Close()
@@ -134,7 +134,7 @@ Partial Public Class Form1
                         JobRec.Close()
                         GetResultList().SelectedItems.Item(0).SubItems.Item(2).Text = "0"
                         GetResultList().SelectedItems.Item(0).SubItems.Item(3).Text = "未开始"
-                        GetResultList().SelectedItems.Item(0).SubItems.Item(5).Text = ""
+                        If GetResultList().SelectedItems.Item(0).SubItems.Count > 5 Then GetResultList().SelectedItems.Item(0).SubItems.Item(5).Text = ""
                     ElseIf GetResultList().SelectedItems.Item(0).SubItems.Item(0).Text = "网页关键词查询" Then
                         mysql = "select * from 任务总 where 编号=" & CLng(GetResultList().SelectedItems.Item(0).SubItems.Item(4).Text) & ""
                         JobRec.Open(mysql, Jobconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
@@ -153,7 +153,7 @@ Partial Public Class Form1
                         JobRec.Close()
                         GetResultList().SelectedItems.Item(0).SubItems.Item(2).Text = "0"
                         GetResultList().SelectedItems.Item(0).SubItems.Item(3).Text = "未开始"
-                        GetResultList().SelectedItems.Item(0).SubItems.Item(5).Text = ""
+                        If GetResultList().SelectedItems.Item(0).SubItems.Count > 5 Then GetResultList().SelectedItems.Item(0).SubItems.Item(5).Text = ""
                     ElseIf GetResultList().SelectedItems.Item(0).SubItems.Item(0).Text = "游客顺序查询" Then
                         mysql = "select * from 任务总 where 编号=" & CLng(GetResultList().SelectedItems.Item(0).SubItems.Item(4).Text) & ""
                         JobRec.Open(mysql, Jobconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
@@ -172,13 +172,14 @@ Partial Public Class Form1
                         JobRec.Close()
                         GetResultList().SelectedItems.Item(0).SubItems.Item(2).Text = "0"
                         GetResultList().SelectedItems.Item(0).SubItems.Item(3).Text = "未开始"
-                        GetResultList().SelectedItems.Item(0).SubItems.Item(5).Text = ""
+                        If GetResultList().SelectedItems.Item(0).SubItems.Count > 5 Then GetResultList().SelectedItems.Item(0).SubItems.Item(5).Text = ""
                     End If
                 End If
                 GetRefreshTimer().Enabled = True
                 Jobconn.Close()
             End If
         Catch ex As Exception
+            GetRefreshTimer().Enabled = True
             ' State 1 is adStateOpen. The same Connection object is reused for the error log, so
             ' an open job connection is closed first.
             If Jobconn.State = 1 Then
