@@ -282,6 +282,7 @@ Partial Public Class Form1
                                     Form2.GetCheckBoxOne.Checked = False
                                     Form2.UrlTextBox.Enabled = False
                                     Form2.PhoneTextBox.Enabled = False
+                                    Form2.ConfirmButton.Enabled = False
                                     Form2.UrlTextBox.Text = ""
                                     Form2.PhoneTextBox.Text = ""
                                     Form2.UrlTextBox.BackColor = Color.FromArgb(240, 240, 240)
