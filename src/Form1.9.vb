@@ -155,10 +155,10 @@ Partial Public Class Form1
                     End If
 
                     If TextBox8.Enabled = True Then
-                        Recordset5.Fields("预警库存").Value = Replace(TextBox8.Text, "", "0", 1, , CompareMethod.Binary)
+                        Recordset5.Fields("预警库存").Value = If(TextBox8.Text = "", "0", TextBox8.Text)
                     End If
                     If TextBox7.Enabled = True Then
-                        Recordset5.Fields("扩展属性1").Value = Replace(TextBox7.Text, "", "0", 1, , CompareMethod.Binary)
+                        Recordset5.Fields("扩展属性1").Value = If(TextBox7.Text = "", "0", TextBox7.Text)
                     End If
 
                     Recordset5.Fields("商品名称").Value = Recordset6.Fields("商品名称").Value
