@@ -18,6 +18,8 @@ Public Class Form1JobListTests
             Assert.Equal(Drawing.Color.FromArgb(240, 240, 240), f.TextBox10.BackColor)
             Assert.Equal("", Query("Data\Error.mdb", "select 错误描述 from ErrList"))
         End Using
+        ' Showing a row leaves its stored flag as it was.
+        Assert.Equal("True|False|", Query("Data\JiHuo.mdb", "select InUse from UserInfo"))
         ' Without the picture folder the load stops there and logs why.
         Directory.Delete(images)
         Using f As New Form1
@@ -25,6 +27,17 @@ Public Class Form1JobListTests
         End Using
         Directory.CreateDirectory(images)
         Assert.Equal("加载主程序|", Query("Data\Error.mdb", "select 来源 from ErrList"))
+        ' A database that fails to open still lets go of Wei.txt.
+        Dim jiHuo = Path.Combine(Application.StartupPath, "Data", "JiHuo.mdb")
+        File.Move(jiHuo, jiHuo & ".away")
+        Try
+            Using f As New Form1
+                f.Show()
+            End Using
+            File.Open(Path.Combine(Application.StartupPath, "Data", "Wei.txt"), FileMode.Open, FileAccess.ReadWrite, FileShare.None).Close()
+        Finally
+            File.Move(jiHuo & ".away", jiHuo)
+        End Try
     End Sub
 
     <Fact>
@@ -67,6 +80,7 @@ Public Class Form1JobListTests
         Query("雷当日志.mdb", "delete from 工单任务库")
         Query("雷当日志.mdb", "insert into 工单任务库 values ('2020-01-01 10:00:00'), ('2021-01-01 10:00:00')")
         Form1.Closejobitem = Nothing
+        Query("雷当记录.mdb", "delete from 异常记录")
         Using f As New Form1
             f.Show()
             Row(f, "x", "", "", "正在播放", "")
@@ -87,6 +101,17 @@ Public Class Form1JobListTests
             Next
             Assert.Equal(New Object() {n - 2, n - 3}, Form1.Closejobitem)
             Assert.Equal(n - 3, f.GetResultList().Items.Count)
+            ' A database error while deleting is logged, and the list keeps refreshing.
+            Query("雷当日志.mdb", "drop table 工单中间表")
+            Try
+                Row(f, "工单任务", "", "", "已完成", "2021-01-01 10:00:00").Selected = True
+                Dialogs.AnswerNext(DialogResult.OK)
+                f.Button5.PerformClick()
+            Finally
+                Query("雷当日志.mdb", "create table 工单中间表 (任务时间 DATETIME)")
+            End Try
+            Assert.Equal("刷卡平台错误|", Query("雷当记录.mdb", "select 类型 from 异常记录"))
+            Assert.True(f.GetRefreshTimer().Enabled)
         End Using
         Form1.Closejobitem = Nothing
     End Sub
@@ -148,6 +173,21 @@ Public Class Form1JobListTests
             Assert.Equal("未开始|0||", Query("Data08A01.mdb", "select 任务总投入状态 || '|' || 任务总已投数 || '|' || ifnull(任务总对象, '') from 任务总"))
             Assert.Equal("False|", Query("Data08A01.mdb", "select 是否投入 from txt词库"))
             Assert.Equal("文本关键词查询||0|未开始|1||", Texts(reset))
+            ' A row of five columns is reset too; a job gone from the database is logged. The list
+            ' keeps refreshing after both.
+            Query("Data.mdb", "delete from 错误日志")
+            Dim five = Row(f, "文本关键词查询", "", "5", "未开始", "1")
+            five.Selected = True
+            f.GetStartButton3().PerformClick()
+            Assert.Equal("文本关键词查询||0|未开始|1|", Texts(five))
+            Assert.Equal("", Query("Data.mdb", "select 错误原因 from 错误日志"))
+            Assert.True(f.GetRefreshTimer().Enabled)
+            Dim gone = Row(f, "文本关键词查询", "", "", "已完成", "9")
+            gone.Selected = True
+            Dialogs.AnswerNext(DialogResult.OK)
+            f.GetStartButton3().PerformClick()
+            Assert.Equal("537|", Query("Data.mdb", "select 错误代码 from 错误日志"))
+            Assert.True(f.GetRefreshTimer().Enabled)
         End Using
     End Sub
 

@@ -110,11 +110,13 @@ Public Class Form1SiteListTests
             Press(f.Button8)
             Assert.True(Shown("请添加商品条件！"))
             Boxes(f)(0).Checked = True
+            ' A warning-stock box left blank stores 0.
+            f.TextBox8.Enabled = True
             Press(f.Button8)
             Assert.True(Shown("新生成推广入库单！"))
             Dim receipt = CStr(New Date(2024, 5, 2, 10, 0, 0))
             Assert.Equal(1L, Db("推广列表.mdb", "select count(*) from 入库商品列表 where 序号 = '" & receipt & "' and 推广数量 = 1"))
-            Assert.Equal("4 鞋 A区", Db("推广列表.mdb", "select 库存商品编号 || ' ' || 商品名称 || ' ' || 仓库 from 入库商品明细 where 入库单号 = '" & receipt & "'"))
+            Assert.Equal("4 鞋 A区 0", Db("推广列表.mdb", "select 库存商品编号 || ' ' || 商品名称 || ' ' || 仓库 || ' ' || 预警库存 from 入库商品明细 where 入库单号 = '" & receipt & "'"))
             Assert.Equal(receipt, f.GetResultList.Items(f.GetResultList.Items.Count - 1).SubItems(4).Text)
         End Using
     End Sub
