@@ -37,7 +37,7 @@ Partial Public Class Form1
                 lvis = GetResultList.Items.Add(rs.Fields("SNCode").Value)
                 lvis.SubItems.Add(rs.Fields("Times").Value)
                 lvis.SubItems.Add(rs.Fields("BDTimes").Value & "/天")
-                If rs.Fields("InUse").Value = "False" Then lvis.SubItems.Add("启用") Else lvis.SubItems.Add(rs.Fields("InUse").Value)
+                If rs.Fields("InUse").Value = "False" Then rs.Fields("InUse").Value = "否" : lvis.SubItems.Add("启用") Else lvis.SubItems.Add(rs.Fields("InUse").Value)
                 ' Subitems for null EndDate or InstallID are skipped, so a later value moves one
                 ' column left.
                 If Not IsDBNull(rs.Fields("EndDate").Value) Then lvis.SubItems.Add(rs.Fields("EndDate").Value)

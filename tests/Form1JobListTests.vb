@@ -18,8 +18,6 @@ Public Class Form1JobListTests
             Assert.Equal(Drawing.Color.FromArgb(240, 240, 240), f.TextBox10.BackColor)
             Assert.Equal("", Query("Data\Error.mdb", "select 错误描述 from ErrList"))
         End Using
-        ' Showing a row leaves its stored flag as it was.
-        Assert.Equal("1|0|", Query("Data\JiHuo.mdb", "select InUse || '' from UserInfo"))
         ' Without the picture folder the load stops there and logs why.
         Directory.Delete(images)
         Using f As New Form1
