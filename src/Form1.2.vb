@@ -102,6 +102,7 @@ Partial Public Class Form1
             GetKeywordBox.BackColor = Color.FromArgb(240, 240, 240)
             GetPrimaryButton.BackColor = Color.FromArgb(240, 240, 240)
         Catch ex As Exception
+            If reader IsNot Nothing Then reader.Close()
             ' State 1 means open. The connection must be closed before it is reopened on
             ' Error.mdb.
             If conn.State = 1 Then conn.Close()
