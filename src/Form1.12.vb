@@ -82,10 +82,12 @@ Partial Public Class Form1
                         End If
                     Next
 
-                    ' Exit Sub here skips re-enabling the refresh timer.
+                    ' Exit Sub here skips the timer line below, so the refresh timer is
+                    ' re-enabled first.
                     If deleted <> 1 Then
                         conFromGroup.Close()
                         ShowStatus("请选择删除分组！！！")
+                        GetRefreshTimer().Enabled = True
                         Exit Sub
                     Else
                         conFromGroup.Close()
@@ -104,6 +106,7 @@ Partial Public Class Form1
             End If
             GetRefreshTimer().Enabled = True
         Catch ex As Exception
+            GetRefreshTimer().Enabled = True
             ' State 1 means open. The same connection object is reopened on log.mdb, so it has
             ' to be closed first.
             If conFromGroup.State = 1 Then conFromGroup.Close()

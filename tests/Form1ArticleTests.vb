@@ -77,12 +77,20 @@ Public Class Form1ArticleTests
             Dialogs.AnswerNext(DialogResult.OK)
             Press(f.Button11)
             Assert.Equal("请选择删除分组！！！", Status())
+            Assert.True(f.GetRefreshTimer().Enabled)
             f.F1CheckBox3(0).Checked = True
             Dialogs.AnswerNext(DialogResult.OK)
             Press(f.Button11)
             Assert.Equal("5", Col("user.mdb", "分组数据库", "分组名称"))
             Assert.Equal("", Col("分组数据.mdb1", "1", "贴吧"))
             Assert.False(f.F1CheckBox3(0).Checked)
+            Assert.True(f.GetRefreshTimer().Enabled)
+            ' A group whose data file is missing: the error is shown and the refresh goes on.
+            Fill("user.mdb", "分组数据库", "分组序号,分组名称,功效,分组编号得到g", {1, "1", "4", "7"})
+            f.F1CheckBox3(0).Checked = True
+            Dialogs.AnswerNext(DialogResult.OK)
+            Press(f.Button11)
+            Assert.StartsWith("删除勾选分组错误！", Status())
             Assert.True(f.GetRefreshTimer().Enabled)
         End Using
     End Sub
