@@ -458,16 +458,16 @@ Partial Public Class Form1
 
         Dim mymemo As String = ""
         ' Duplicate pass. Each row carrying this run's date string is checked against rows of the
-        ' same queue stored under a different string.
+        ' same queue stored before it (a lower ID), under this string or another.
         mytemp.Open("select * from 待转发任务表 where 发布日期 = '" & mylddateto & "'", mycnn, 3, 3, -1)
 
         While Not mytemp.EOF And Not mytemp.BOF
           ' Apostrophes in the queue name are doubled so the name stays inside the SQL literal.
-          myrs_.Open("select * from 待转发任务表 where 发布日期 <> '" & mylddateto & "' and 队列名称 ='" & Replace(mytemp.Fields("队列名称").Value & "", "'", "''") & "'", mycnn, 3, 3, -1)
+          myrs_.Open("select * from 待转发任务表 where ID < " & mytemp.Fields("ID").Value & " and 队列名称 ='" & Replace(mytemp.Fields("队列名称").Value & "", "'", "''") & "'", mycnn, 3, 3, -1)
           While Not myrs_.EOF And Not myrs_.BOF
-            ' Only the date part is compared. A row saved under another string for the same day,
-            ' for example with a different time, counts as already queued, and this run's row is
-            ' deleted by its ID.
+            ' Only the date part is compared. An earlier row for the same day, under the same
+            ' string or another (for example with a different time), counts as already queued,
+            ' and the later row is deleted by its ID.
             If FormatDateTime(mytemp.Fields("发布日期").Value, DateFormat.ShortDate) = FormatDateTime(myrs_.Fields("发布日期").Value, DateFormat.ShortDate) Then
               mymemo = mymemo & myrs_.Fields("队列名称").Value & "+"
               rs = "delete from 待转发任务表 where ID = " & mytemp.Fields("ID").Value

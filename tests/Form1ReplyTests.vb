@@ -136,6 +136,10 @@ Public Class Form1ReplyTests
             Press(f._forwardQueueButton)
             Assert.Equal("1|", Query("登陆跳转地址.mdb", "select count(*) from 待转发任务表"))
             Assert.Contains("队列A", Application.OpenForms.OfType(Of formstatus)().Last(Function(s) s.GetUrlTextBox().Visible).GetUrlTextBox().Text)
+            ' The first time again: its row is already queued, the new one taken off.
+            f.GetKeywordBox().Text = "10:00:00"
+            Press(f._forwardQueueButton)
+            Assert.Equal("1|", Query("登陆跳转地址.mdb", "select count(*) from 待转发任务表"))
             Assert.Equal("", Query("系统错误信息.mdb", "select 系统错误 from 系统错误信息"))
         End Using
     End Sub
