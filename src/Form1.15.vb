@@ -87,7 +87,7 @@ Partial Public Class Form1
                             j = j + 1
                         End If
                     Next
-                    For i_lv = 0 To UBound(tuiarr) - 1
+                    For i_lv = 0 To UBound(tuiarr)
                         If tuiarr(i_lv) = "" Then
                             ReDim Preserve tuiarr(i_lv - 1)
                             Exit For
@@ -114,7 +114,7 @@ Partial Public Class Form1
                                         ShowStatus(StringResources.StringTable.GetString(43344))
                                         Exit Sub
                                     Else
-                                        lvs = Int(UBound(tuiarr) * Rnd() + 1) - 1
+                                        lvs = Int((UBound(tuiarr) + 1) * Rnd() + 1) - 1
                                         oSection = StringResources.StringTable.GetString(43358) & CInt(tuiarr(lvs))
                                         vrdb.Open(oSection, acc, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
                                         If vrdb.EOF = False And vrdb.BOF = False Then
@@ -128,7 +128,7 @@ Partial Public Class Form1
                                         ShowStatus(StringResources.StringTable.GetString(43446))
                                         Exit Sub
                                     Else
-                                        lvs = Int(UBound(tuiarr) * Rnd() + 1) - 1
+                                        lvs = Int((UBound(tuiarr) + 1) * Rnd() + 1) - 1
                                         oSection = StringResources.StringTable.GetString(43460) & CInt(tuiarr(lvs))
                                         vrdb.Open(oSection, acc, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
                                         If vrdb.EOF = False And vrdb.BOF = False Then
@@ -229,7 +229,9 @@ RestartScan:
                                     j = ac2num
                                     Exit For
                                 End If
-                                If GetEnableCheckBox().CheckState = CheckState.Unchecked And ac2num = Me.F1CheckBox4.Count - 1 Then
+                                ' The scan starts over from the top only after a pass that began part-way
+                                ' down or took an entry, so a list with no match ends the scan.
+                                If GetEnableCheckBox().CheckState = CheckState.Unchecked And ac2num = Me.F1CheckBox4.Count - 1 And (biaoshi > 1 Or j > 0) Then
                                     ac2num = 0
                                     j = 0
                                     GoTo RestartScan
