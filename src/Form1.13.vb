@@ -25,7 +25,7 @@ Partial Public Class Form1
         Dim postItemwebIDRecordset As ADODB.Recordset
         Dim GetitemSQL As String
         Dim GetSiteidSQL As String
-        Dim secondsSinceCheck As Int16
+        Dim secondsSinceCheck As Long
         postItem = New ADODB.Connection
         postItemRecordset = New ADODB.Recordset
         postItemwebID = New ADODB.Connection
