@@ -31,8 +31,8 @@ Partial Public Class Form1
                 For yyy = 0 To F1CheckBox2.Count - 1
 
                     If DirectCast(F1CheckBox2.Item(yyy), CheckBox).CheckState = CheckState.Checked Then
-                        ' boolxx is set only when a ticked target has no stored row. Any
-                        ' ticked target after that stops the save with message A28.
+                        ' boolxx is set once a ticked target has been read, stored row or
+                        ' not. Any ticked target after that stops the save with message A28.
                         If boolxx = 0 Then
                             ' InStr positions are 1-based and Substring offsets are 0-based.
                             ' This mix decides where the key starts and ends, so changing
@@ -55,6 +55,7 @@ Partial Public Class Form1
                                 End If
                                 ' Keeps the index of the target checkbox so it can be disabled
                                 ' after a successful save.
+                                boolxx = 1
                                 delete = CStr(yyy)
                             Else
                                 boolxx = 1
