@@ -67,8 +67,8 @@ Partial Public Class Form1
             rs.Open(myTable, cncn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             rs.AddNew()
             rs.Fields("错误").Value = ex.Message
-            rs.Fields("时间").Value = "Form_load"
-            rs.Fields("值").Value = Now
+            rs.Fields("时间").Value = Now
+            rs.Fields("值").Value = "Form_load"
             rs.Update()
             rs.Close()
             cncn.Close()
