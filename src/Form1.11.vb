@@ -45,7 +45,8 @@ Partial Public Class Form1
             If Me.GetPriceLabel().Text = "添加" Then
 
                 sqlmanyuan_2003.Open("provider=microsoft.jet.oledb.4.0;data source=" & System.Windows.Forms.Application.StartupPath & "\7.mdb") '历史记录
-                c7sql = "select max(id) AS id from 1"
+                ' The newest task's row: none while table 1 is empty, which starts a new task.
+                c7sql = "select * from 1 where id = (select max(id) from 1)"
 
                 '增加一个工作组
                 sqlmanyuan_2003_rs.Open(c7sql, sqlmanyuan_2003, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic) '跟7.MDB连接上了
@@ -63,7 +64,7 @@ Partial Public Class Form1
                     mydjcx = Nothing
 
                     sqlmanyuan_2003_rs_1.Open("provider=microsoft.jet.oledb.4.0;data source=" & System.Windows.Forms.Application.StartupPath & "\历史任务" & sqlmanyuan_2003_rs.Fields("id").Value & ".mdb") '接下来操作历史任务XX.mdb
-                    clsql = "create table 任务 (ID Byte)"
+                    clsql = "create table 任务 (ID Byte, 发布任务ID Text(255), 作品ubb代码 Memo, 作品html代码 Memo)"
 
                     sqlmanyuan_2003_rs_1.Execute(clsql) '到这里已经建好表与结构了
 
@@ -129,7 +130,7 @@ Partial Public Class Form1
 
                     sqlmanyuan_2003_rs_3.Open("provider=microsoft.jet.oledb.4.0;data source=" & System.Windows.Forms.Application.StartupPath & "\7.mdb")
                     ' The article goes into the history database of the newest task, whose id
-                    ' comes from the max(id) query still open above.
+                    ' comes from the newest-task query still open above.
                     rwsql = "select * from 1"
                     sqlmanyuan_2003_rs_4.Open(rwsql, sqlmanyuan_2003_rs_3, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                     sqlmanyuan_2003_rs_4.AddNew()
@@ -173,7 +174,7 @@ Partial Public Class Form1
                     sqlmanyuan_2003_rs_3.Close()
                     Me.ShowStatus("添加完成！")
                 End If
-                ' The max(id) recordset is closed only here because both branches read its id.
+                ' The newest-task recordset is closed only here because both branches read its id.
                 sqlmanyuan_2003_rs.Close()
                 sqlmanyuan_2003.Close()
                 ' The label becomes 0, so a later save takes the edit branch unless ClearInputs
@@ -213,6 +214,10 @@ Partial Public Class Form1
                     ' is 1-based, so a text with no space gives Substring(0, -1), which throws.
                     CType(F1CheckBox3(CInt(Me.GetTimeLabel2().Text)), CheckBox).Text = CType(F1CheckBox3(CInt(Me.GetTimeLabel2().Text)), CheckBox).Text.Substring(0, InStr(CType(F1CheckBox3(CInt(Me.GetTimeLabel2().Text)), CheckBox).Text, " ") - 1) & " " & Me.GetUrlTextBox2().Text
                     Me.ShowStatus("添加完成！")
+                Else
+                    sqlmanyuan_2003_rs_4.Close()
+                    sqlmanyuan_2003_rs_3.Close()
+                    Me.ShowStatus("没有找到要修改的作品！")
                 End If
             End If
 
