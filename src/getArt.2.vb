@@ -80,9 +80,8 @@ Partial Public Class getArt
                             strtitle = RegexReplaceIgnoreCase(RegexReplaceIgnoreCase(RegexReplaceIgnoreCase(strtitle, "<font", ""), "color=", ""), ">", "")
                             strtitle = Replace(Replace(strtitle, titleadr.Substring(0, InStr(titleadr, "[aTitle]") - 1), ""), titleadr.Substring(InStr(titleadr, "[aTitle]") + 7, titleadr.Length - InStr(titleadr, "[aTitle]") - 7), "")
                         End If
-                        ' Reassigned on every page, so the saved content comes from the last page
-                        ' fetched.
-                        strContent = ExtractUniqueMatches(strHtml, Trim(Replace(nradr, "[Content]", nrzz)), gnrnum)
+                        ' Each page's posts are added, so the saved content holds every page fetched.
+                        strContent = strContent & ExtractUniqueMatches(strHtml, Trim(Replace(nradr, "[Content]", nrzz)), gnrnum)
                         strContent = Replace(Replace(strContent, nradr.Substring(0, InStr(nradr, "[Content]") - 1), ""), nradr.Substring(InStr(nradr, "[Content]") + 8, nradr.Length - InStr(nradr, "[Content]") - 8), "")
                         ' Stops paging this thread when page m+1's link is absent from the current
                         ' page.

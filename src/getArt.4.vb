@@ -302,9 +302,8 @@ sonhata:
             request.UserAgent = "Mozilla/4.0 (compatible; MSIE 6.0; Windows NT 5.1; .NET CLR 1.0.3705; .NET CLR 1.1.4322)"
             request.KeepAlive = True
 
-            ' Length counts characters, while the body is written as GB2312 bytes. The two match
-            ' only for ASCII, such as URL-encoded data.
-            request.ContentLength = postDataStr.Length
+            ' Length counts the GB2312 bytes the body is written as.
+            request.ContentLength = Encoding.GetEncoding("gb2312").GetByteCount(postDataStr)
 
             Dim requestStream As Stream = request.GetRequestStream()
             Dim postStreamWriter As New StreamWriter(requestStream, Encoding.GetEncoding("gb2312"))

@@ -33,12 +33,12 @@ Public Class CollectTests
             Assert.Equal("只W|", Query("原始库.mdb", "select 账号 from 文章库"))
             Assert.Equal("Alpha|Beta|Gamma|", Query("推文助手\文章标题库.mdb", "select trim(标题, char(13, 10)) from 已审文章库 where 账号 = '只W'"))
             Assert.Equal("Alpha|Beta|Gamma|", Query("文章库\只W.mdb", "select trim(标题, char(13, 10)) from 文章库"))
-            ' A thread's content is its last page's posts, with links made absolute.
-            Assert.Equal("<img src=""" & Site & "/pic/a.png"">third", Query("文章库\只W.mdb", "select trim(内容, char(13, 10)) from 文章库 where 标题 like 'Alpha%'").TrimEnd("|"c))
+            ' A thread's content is the posts of all its pages, with links made absolute.
+            Assert.Equal("first of news|Alpha" & vbCrLf & "second" & vbCrLf & "<img src=""" & Site & "/pic/a.png"">third", Query("文章库\只W.mdb", "select trim(内容, char(13, 10)) from 文章库 where 标题 like 'Alpha%'").TrimEnd("|"c))
             ' A title keyword that matches nothing stores nothing.
             Collect("Delta")
             Assert.Equal("3", Query("文章库\只W.mdb", "select count(*) from 文章库").TrimEnd("|"c))
-            ' No request failed, the login included.
+            ' No request failed, the login included: its form holds Chinese text, posted as GB2312.
             Assert.Equal("", Query("log.mdb", "select Note from daylog"))
         Finally
             forum.Kill()
@@ -77,7 +77,7 @@ Public Class CollectTests
 
     Private Function Collect(ByVal titlekey As String) As Single
         Return New getArt().CaiJiOne(Site, "2024-01-02", 0, "", "", "", "", "", "", "", "", "", "", titlekey, "", "news",
-            "collector", "secret", "", "", "", "", "", "name=""formhash"" value=""", """", "", "", "", "/login", "/login", "", "username=[user]&password=[pass]&formhash=[cx1]",
+            "collector", "secret", "", "", "", "", "", "name=""formhash"" value=""", """", "", "", "", "/login", "/login", "", "username=[user]&password=[pass]&formhash=[cx1]&submit=登录",
             Site & "/board/[fid]/[page]", Site & "/thread/[page]/[id]", "\d+", "<h1 id=""board"">", "<form", "", "",
             "id=""title""[aTitle]</h1", "<div class=""post"">[Content]</div>", ">[^<]+", "[\s\S]*?", "", "", "", "", "", "", 2, 10, 2, 10)
     End Function
