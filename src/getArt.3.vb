@@ -52,7 +52,7 @@ Partial Public Class getArt
                     Return 1
                 End If
             ElseIf titlekey <> "" Or contentkey <> "" Then
-                vv = Split(titlekey, "=")
+                vv = Split(titlekey, "|")
                 For i = 0 To UBound(vv)
                     If vv(i) <> "" Then
                         If InStr(title, vv(i)) Then
@@ -80,7 +80,7 @@ Partial Public Class getArt
                 ec = title & "|||||||||" & nr
                 ec = ExpandCodeTemplates(ec)
                 title = ec.Substring(0, InStr(ec, "|||||") - 1)
-                nr = ec.Substring(InStr(ec, "|||||") + 9, ec.Length - (InStr(ec, "|||||") + 9))
+                nr = ec.Substring(InStr(ec, "|||||") + 8, ec.Length - (InStr(ec, "|||||") + 8))
 
             End If
             ' Every occurrence is wrapped, not just the first. Each later replacement runs on text

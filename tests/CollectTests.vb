@@ -55,6 +55,17 @@ Public Class CollectTests
     End Sub
 
     <Fact>
+    Public Sub SaveoneMatchesTitleAndContentKeywordsAndKeepsTheWholeBodyThroughTheWordList()
+        ClearArticles()
+        Form1.WeiCodeArr = Split("微信@威信,", ",")
+        ' Title keywords are split at "|" also when content keywords are set; the word list's pass
+        ' keeps the body's first character.
+        Assert.Equal(1S, New getArt().Saveone("Alpha news", "buy 微信 now", Now, 1, "", "", "", "", "", "", "", "", "", "", "Beta|Alpha", "pears"))
+        Assert.Equal("Alpha news|", Query("文章库\只W.mdb", "select 标题 from 文章库"))
+        Assert.Equal("buy 威信 now|", Query("文章库\只W.mdb", "select 内容 from 文章库"))
+    End Sub
+
+    <Fact>
     Public Sub JobStartedFromForm1RunsOnItsThreadAndLogsItsStop()
         Dim jobtime As Date = #1/2/2024#
         ' The job's row is read by the code's own "ID=" & Jobtime, so its ID is written the same way.
