@@ -72,7 +72,7 @@ Partial Public Class getArt
                     iCounter = iOffset
                 ElseIf oMatch <> 0 And oMatchD = 0 Then
                     iCounter = oMatch
-                    iOffset = InStr(iCounter + 6, sorgu, "/" & ">", CompareMethod.Binary)
+                    iOffset = InStr(iCounter + 6, sorgu, ">", CompareMethod.Binary)
                     aKeyWord = sorgu.Substring(iCounter + 5, iOffset - iCounter - 5)
                     If InStr(aKeyWord, "/", CompareMethod.Binary) = 0 Then ' Not a input
                         sorgu = sorgu.Substring(0, iCounter + 5) & offSet & aKeyWord & sorgu.Substring(iOffset, sorgu.Length - iOffset)
@@ -81,22 +81,22 @@ Partial Public Class getArt
                 ElseIf oMatchD <> 0 And oMatchD < oMatch Then
                     iCounter = oMatchD
                     iOffset = InStr(iCounter + 5, sorgu, ">", CompareMethod.Binary)
-                    aKeyWord = sorgu.Substring(iCounter + 4, iOffset - iCounter - 4)
+                    aKeyWord = sorgu.Substring(iCounter + 6, iOffset - iCounter - 6)
                     If InStr(aKeyWord, "/", CompareMethod.Binary) = 0 Then ' Not a input
-                        sorgu = sorgu.Substring(0, iCounter + 4) & offSet & aKeyWord & sorgu.Substring(iOffset, sorgu.Length - iOffset)
+                        sorgu = sorgu.Substring(0, iCounter + 6) & offSet & aKeyWord & sorgu.Substring(iOffset, sorgu.Length - iOffset)
                     End If
                     iCounter = iOffset
                 ElseIf oMatchD <> 0 And oMatch = 0 Then
                     iCounter = oMatchD
-                    iOffset = InStr(iCounter + 5, sorgu, "/" & ">", CompareMethod.Binary)
-                    aKeyWord = sorgu.Substring(iCounter + 4, iOffset - iCounter - 4)
+                    iOffset = InStr(iCounter + 5, sorgu, ">", CompareMethod.Binary)
+                    aKeyWord = sorgu.Substring(iCounter + 6, iOffset - iCounter - 6)
                     If InStr(aKeyWord, "/", CompareMethod.Binary) = 0 Then ' Not a input
-                        sorgu = sorgu.Substring(0, iCounter + 4) & offSet & aKeyWord & sorgu.Substring(iOffset, sorgu.Length - iOffset)
+                        sorgu = sorgu.Substring(0, iCounter + 6) & offSet & aKeyWord & sorgu.Substring(iOffset, sorgu.Length - iOffset)
                     End If
                     iCounter = iOffset
                 ElseIf oMatch = 0 And oMatchD = 0 Then
-                    ' This is the only exit. A missing ">" or "/>" makes Substring throw, which
-                    ' ends in the Catch.
+                    ' This is the only exit. A missing ">" makes Substring throw, which ends in
+                    ' the Catch.
                     Exit Do
                 End If
                 Application.DoEvents()
