@@ -199,10 +199,9 @@ Partial Public Class getArt
                                 Somesql_31 = "select * from reurl Where reurl = '" & EncodeBase64(v_url) & "'"
                                 Myrecordset3.Open(Somesql_31, Myconn, 3, 3)
                                 If Not Myrecordset3.EOF And Not Myrecordset3.BOF Then
-                                    Myrecordset3.Fields("grillage").Value = Myrecordset3.Fields("grillage").Value + 1
                                     ' Success rate as a percentage of hits, taken after this
-                                    ' pass's increment. For example, spurious=3 and grillage=12
-                                    ' give 25.
+                                    ' pass's increment above. For example, spurious=3 and
+                                    ' grillage=12 give 25.
                                     Myrecordset3.Fields("jagged").Value = Myrecordset3.Fields("spurious").Value / Myrecordset3.Fields("grillage").Value * 100
                                     Myrecordset3.Update()
                                 End If
