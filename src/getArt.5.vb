@@ -75,15 +75,13 @@ Partial Public Class getArt
         Dim virtualrs As ADODB.Recordset
         Try
             Dim sdata As String
-            sdata = GetPageWithCookies("http://api.taobao.com/rest/?method=taobao.time.get&fields=unix", "", "utf-8", cc, "")
+            sdata = GetPageWithCookies("http://api.taobao.com/rest/?method=taobao.time.get&fields=unix", "", "http://api.taobao.com/rest/?method=taobao.time.get&fields=unix", cc, "")
             yy = SubstringBetween(sdata, "<unix>", "-")
             mm = SubstringBetween(sdata, "-", "-")
-            ' Day and hour are cut from the text after the month, the second from the text after the
-            ' minute.
-            dd = SubstringBetween(Mid(sdata, InStr(InStr(sdata, "-") + 1, sdata, "-")), "-", " ")
-            hh = SubstringBetween(Mid(sdata, InStr(InStr(sdata, "-") + 1, sdata, "-")), " ", ":")
+            dd = SubstringBetween(sdata, "-", "</unix>")
+            hh = SubstringBetween(sdata, "-", ":")
             nn = SubstringBetween(sdata, ":", ":")
-            ss = SubstringBetween(Mid(sdata, InStr(sdata, ":") + 1), ":", "<")
+            ss = SubstringBetween(sdata, ":", "<")
             ' Adds 17 seconds and carries into minutes, hours and days. For example, 23:59:50
             ' becomes 00:00:07 of the next day.
             ss = ss + 17
@@ -106,8 +104,8 @@ Partial Public Class getArt
                                 End If
                             End If
                         ElseIf mm = 2 Then
-                            ' February rolls over after day 28, or day 29 in a leap year.
-                            If dd = If(Date.IsLeapYear(yy), 30, 29) Then
+                            ' February always rolls over after day 28.
+                            If dd = 29 Then
                                 mm = mm + 1
                                 dd = 1
                             End If
