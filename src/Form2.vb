@@ -44,9 +44,9 @@ Partial Public Class Form2
                             strreturn = strreturn + "%20"
                         Else
                             If Asc(strget) = 13 Or Asc(strget) <= 10 Then
-                                strreturn = strreturn + "" + "%" + Hex$(Asc(strget))
+                                strreturn = strreturn + "%" + "0" + Hex$(Asc(strget))
                             Else
-                                strreturn = strreturn + "%" + Hex$(Asc(strget))
+                                strreturn = strreturn + "%" + Hex$(Asc(strget)).PadLeft(2, "0"c)
                             End If
                         End If
                     End If
@@ -106,10 +106,10 @@ Partial Public Class Form2
             End If
             For i = 1 To Len(s)
                 sr = Mid(s, i, 1)
-                num = Asc(sr)
+                num = AscW(sr)
                 If num < 0 Then
-                    ' This maps a negative Asc into the range 0 to 65535. For example, -20319
-                    ' becomes 45217.
+                    ' AscW gives the code point, 0 to 65535, so this never applies; it folds a
+                    ' negative code into that range (-20319 would become 45217).
                     num = num + &H10000
                 End If
                 If (num And &HFF80) = 0 Then
@@ -123,7 +123,7 @@ Partial Public Class Form2
                             r = r & ""
                         Else
                             If Asc(sr) = 13 Or Asc(sr) <= 10 Then
-                                r = r & "" & Hex(Asc(sr))
+                                r = r & "0" & Hex(Asc(sr))
                             Else
                                 r = r & "" & Hex(Asc(sr))
                             End If

@@ -30,7 +30,7 @@ Partial Public Class Form3
                 ElseIf Asc(TemS) = 32 Then         'Asc(TemS)=32 表示空格
                     EncodeUrlKeepingDots = EncodeUrlKeepingDots + "+"
                 ElseIf Asc(TemS) = 13 Or Asc(TemS) <= 10 Then
-                    EncodeUrlKeepingDots = EncodeUrlKeepingDots + "%" + "<br>" + Hex(Asc(TemS))
+                    EncodeUrlKeepingDots = EncodeUrlKeepingDots + "%" + "0" + Hex(Asc(TemS))
                 Else
                     EncodeUrlKeepingDots = EncodeUrlKeepingDots + "%" + Hex(Asc(TemS))
                 End If
@@ -82,7 +82,7 @@ Partial Public Class Form3
                 ElseIf Asc(TemS) = 32 Then         'Asc(TemS)=32 表示空格
                     EncodeUrlComponent = EncodeUrlComponent + "+"
                 ElseIf Asc(TemS) = 13 Or Asc(TemS) <= 10 Then
-                    EncodeUrlComponent = EncodeUrlComponent + "%" + "<br>" + Hex(Asc(TemS))
+                    EncodeUrlComponent = EncodeUrlComponent + "%" + "0" + Hex(Asc(TemS))
                 Else
                     EncodeUrlComponent = EncodeUrlComponent + "%" + Hex(Asc(TemS))
                 End If

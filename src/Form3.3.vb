@@ -17,9 +17,9 @@ Partial Public Class Form3
 
             For u = 1 To Len(e)
                 t = Mid(e, u, 1)
-                vs0000 = Asc(t)
-                ' Folds the negative results Asc can give for 16-bit values into 0..65535, so the
-                ' bit tests below see an unsigned code.
+                vs0000 = AscW(t)
+                ' AscW gives the code point, 0..65535; a negative code would be folded into that
+                ' range, so the bit tests below see an unsigned code.
                 If vs0000 < 0 Then vs0000 = vs0000 + 65536
                 ' True only for values below 128. These are encoded as one byte, and everything
                 ' else takes the multi-byte branches.
@@ -30,12 +30,12 @@ Partial Public Class Form3
                     ElseIf Asc(t) = &H20 Then
                         x = x & "+"
                     ElseIf Asc(t) = &HD Or Asc(t) <= &HA Then
-                        x = x & "%" & Hex(Asc(t))
+                        x = x & "%0" & Hex(Asc(t))
                     Else
-                        x = x & "%" & Hex(Asc(t))
+                        x = x & "%" & Hex(Asc(t)).PadLeft(2, "0"c)
                     End If
                 Else
-                    If (vs0000 And &HF000) = 0 Then
+                    If (vs0000 And &HF800) = 0 Then
                         ' Two-byte form. Example: 233 gives 233\64=3, Or &HC0 = C3, then 233 And
                         ' &H3F = &H29, Or &H80 = A9, so "%C3%A9".
                         vs0001 = "%" & Hex(vs0000 \ 64.0 Or &HC0) & "%" & Hex(vs0000 And &H3F Or &H80)
@@ -75,6 +75,8 @@ Partial Public Class Form3
     End Function
 
     Private Sub CopySelection(ByVal e As Object, ByVal o As System.EventArgs)
+        ' With nothing selected the clipboard keeps what it holds (SetText refuses "").
+        If GetLogTextBox().SelectionLength = 0 Then Exit Sub
         Clipboard.Clear()
         Clipboard.SetText(GetLogTextBox().SelectedText)
     End Sub
@@ -91,6 +93,7 @@ Partial Public Class Form3
     End Sub
 
     Private Sub CutSelection(ByVal e As Object, ByVal o As System.EventArgs)
+        If GetLogTextBox().SelectionLength = 0 Then Exit Sub
         Clipboard.Clear()
         Clipboard.SetText(GetLogTextBox().SelectedText)
         ' Copies before deleting, so the clipboard holds the cut text.

@@ -9,15 +9,15 @@ Partial Public Class Form4
         Dim encoded As Object = ""
         Try
             e = Replace(e, Chr(13), vbCrLf)
-            e = Replace(e, vbCrLf & vbCrLf, vbCrLf)
+            e = Replace(e, vbCrLf & vbLf, vbCrLf)
             ' Checked after the line-break rewrite, so empty input returns "" without entering
             ' the loop.
             If e = "" Then Return e
             For i As Object = 1 To Len(e)
                 Dim x As Object = Mid(e, i, 1)
-                Dim y As Object = Asc(x)
-                ' Asc can return a negative code for double-byte characters; adding 65536
-                ' folds it into 0..65535 so the masks below work.
+                Dim y As Object = AscW(x)
+                ' AscW gives the code point, 0..65535; a negative code would be folded into
+                ' that range by adding 65536, so the masks below work.
                 If y < 0 Then y += 65536
                 ' 65408 is &HFF80, so a zero result means y is below 128 and takes a single
                 ' byte.
@@ -33,11 +33,11 @@ Partial Public Class Form4
                     Else
                         encoded = encoded & "%" & Hex(Asc(x))
                     End If
-                ElseIf (y And 61440) = 0 Then
+                ElseIf (y And 63488) = 0 Then
                     Dim m As Object = "%" & Hex(((y \ 64) Or 192)) & "%" & Hex(((y And 63) Or 128))
                     encoded = encoded & m
                 Else
-                    ' Three-byte form for 4096 and above. For example, y = 20013 gives
+                    ' Three-byte form for 2048 and above. For example, y = 20013 gives
                     ' %E4%B8%AD.
                     Dim m As Object = "%" & Hex(((y \ 4096) Or 224)) & "%" & Hex((((y \ 64) And 63) Or 128)) & "%" & Hex(((y And 63) Or 128))
                     encoded = encoded & m
@@ -71,8 +71,9 @@ Partial Public Class Form4
     End Function
 
     Private Sub CopySelectedText(ByVal e As Object, ByVal o As System.EventArgs)
+        ' SetText rejects an empty string, so with nothing selected the clipboard is left as it is.
+        If ContentTextBox().SelectionLength = 0 Then Exit Sub
         Clipboard.Clear()
-        ' SetText rejects an empty string, so this needs a non-empty selection.
         Clipboard.SetText(ContentTextBox().SelectedText)
     End Sub
 
@@ -86,6 +87,7 @@ Partial Public Class Form4
     End Sub
 
     Private Sub CutSelectedText(ByVal e As Object, ByVal o As System.EventArgs)
+        If ContentTextBox().SelectionLength = 0 Then Exit Sub
         Clipboard.Clear()
         ' The text is removed only after SetText succeeds, so a failed copy leaves it in
         ' place.

@@ -26,9 +26,8 @@ Partial Public Class Form4
                 ElseIf (Asc(a) = 32) Then
                     RetStr = RetStr & ""
                 ElseIf (Asc(a) = 13 Or Asc(a) <= 10) Then
-                    ' Codes 0-10 and 13 emit "%0D%0A" followed by the unpadded hex code, so 9
-                    ' gives "%0D%0A9".
-                    RetStr = RetStr & "%0D%0A" & Hex(Asc(a))
+                    ' Codes 0-10 and 13 take a leading 0, so 10 gives "%0A" and 13 gives "%0D".
+                    RetStr = RetStr & "%0" & Hex(Asc(a))
                 Else
                     RetStr = RetStr & "%" & Hex(Asc(a))
                 End If
@@ -75,7 +74,7 @@ Partial Public Class Form4
                 ElseIf (Asc(a) = 32) Then
                     RetStr = RetStr & ""
                 ElseIf (Asc(a) = 13 Or Asc(a) <= 10) Then
-                    RetStr = RetStr & "%0D%0A" & Hex(Asc(a))
+                    RetStr = RetStr & "%0" & Hex(Asc(a))
                 Else
                     RetStr = RetStr & "%" & Hex(Asc(a))
                 End If

@@ -83,6 +83,45 @@ Public Class FormsJobTests
     End Sub
 
     <Fact>
+    Public Sub CopyAndCutWithNothingSelectedKeepTheClipboard()
+        Query("config\config.mdb", "delete from config")
+        Dim f3 As New Form3, f4 As New Form4
+        f3.Show()
+        f4.Show()
+        For Each box As TextBox In {f3.GetLogTextBox(), f4.ContentTextBox()}
+            box.Text = "abcdef"
+            box.Select(1, 2)
+            box.ContextMenuStrip.Items(0).PerformClick()
+            box.Select(6, 0)
+            box.ContextMenuStrip.Items(0).PerformClick()
+            box.ContextMenuStrip.Items(3).PerformClick()
+            box.ContextMenuStrip.Items(1).PerformClick()
+            Assert.Equal("abcdefbc", box.Text)
+        Next
+        f3.Close()
+        f4.Close()
+    End Sub
+
+    ' The forms' URL encoders: two-digit escapes for control characters, and UTF-8 taken from
+    ' the character's code point (the GBK encoders keep Asc's double-byte code).
+    <Fact>
+    Public Sub EncodersWriteTwoDigitEscapesAndUtf8FromTheCodePoint()
+        Dim encode = Function(f As Form, name As String, text As String) CStr(f.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, New Object() {text}))
+        Dim f2 As New Form2, f3 As New Form3, f4 As New Form4
+        Assert.Equal("a%09b%0A%0B%B0%A1", encode(f2, "UrlEncode2", "a" & vbTab & "b" & vbLf & Chr(11) & "啊"))
+        Assert.Equal("a09E4B8AD", encode(f2, "UrlEncodeUtf8", "a" & vbTab & "中"))
+        Assert.Equal("a%0Ab", encode(f3, "EncodeUrlKeepingDots", "a" & vbLf & "b"))
+        Assert.Equal("a%0Ab", encode(f3, "EncodeUrlComponent", "a" & vbLf & "b"))
+        Assert.Equal("%09%0B%E4%B8%AD%E0%A4%95", encode(f3, "UrlEncodeText", vbTab & Chr(11) & "中क"))
+        Assert.Equal("a%0D%0Ab", encode(f4, "EncodeUrlWithDot", "a" & vbCrLf & "b"))
+        Assert.Equal("a%0D%0Ab", encode(f4, "EncodeUrl", "a" & vbCrLf & "b"))
+        Assert.Equal("a%0D%0Ab%E4%B8%AD%E0%A4%95", encode(f4, "UrlEncodeUtf8", "a" & vbCrLf & "b中क"))
+        f2.Dispose()
+        f3.Dispose()
+        f4.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub Form4FieldGroupsFollowTheirCheckBoxes()
         Dim f As New Form4
         f.Show()
