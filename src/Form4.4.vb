@@ -47,8 +47,8 @@ Partial Public Class Form4
                                 End If
                             End If
                         ElseIf experiencemonth = 2 Then
-                            ' February rolls over when the day reaches 29, or 30 in a leap year.
-                            If experienceday = 29 And Not (experienceyear Mod 4 = 0 And experienceyear Mod 100 <> 0 Or experienceyear Mod 400 = 0) Or experienceday = 30 Then
+                            ' February rolls over as soon as the day reaches 29.
+                            If experienceday = 29 Then
                                 experiencemonth = experiencemonth + 1
                                 experienceday = 1
                             End If
