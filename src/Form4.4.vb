@@ -85,11 +85,10 @@ Partial Public Class Form4
 
     Private Sub ApplyFirstTemplate(ByVal sender As Object, ByVal e As System.EventArgs)
         If GetAmountBox.SelectionLength > 0 Then
-            ' Replaces the selection, or inserts at the caret when nothing is selected. CShort
-            ' throws OverflowException once a position passes 32767.
-            GetAmountBox.Text = GetAmountBox.Text.Substring(0, GetAmountBox.SelectionStart) & "[Img]此处输入图片地址[/Img]" & GetAmountBox.Text.Substring(CShort(GetAmountBox.SelectionStart) + CShort(GetAmountBox.SelectionLength), CShort(GetAmountBox.Text.Length) - (CShort(GetAmountBox.SelectionStart) + CShort(GetAmountBox.SelectionLength)))
+            ' Replaces the selection, or inserts at the caret when nothing is selected.
+            GetAmountBox.Text = GetAmountBox.Text.Substring(0, GetAmountBox.SelectionStart) & "[Img]此处输入图片地址[/Img]" & GetAmountBox.Text.Substring(CInt(GetAmountBox.SelectionStart) + CInt(GetAmountBox.SelectionLength), CInt(GetAmountBox.Text.Length) - (CInt(GetAmountBox.SelectionStart) + CInt(GetAmountBox.SelectionLength)))
 
-        Else : GetAmountBox.Text = GetAmountBox.Text.Substring(0, GetAmountBox.SelectionStart) & "[Img]此处输入图片地址[/Img]" & GetAmountBox.Text.Substring(GetAmountBox.SelectionStart, CShort(GetAmountBox.Text.Length) - CShort(GetAmountBox.SelectionStart))
+        Else : GetAmountBox.Text = GetAmountBox.Text.Substring(0, GetAmountBox.SelectionStart) & "[Img]此处输入图片地址[/Img]" & GetAmountBox.Text.Substring(GetAmountBox.SelectionStart, CInt(GetAmountBox.Text.Length) - CInt(GetAmountBox.SelectionStart))
         End If
     End Sub
 
@@ -97,9 +96,9 @@ Partial Public Class Form4
         If GetAmountBox.SelectionLength > 0 Then
             ' Only the opening Url tag is inserted, and selected text is replaced rather than
             ' wrapped.
-            GetAmountBox.Text = GetAmountBox.Text.Substring(0, GetAmountBox.SelectionStart) & "[Url=此处输入网址]" & GetAmountBox.Text.Substring(CShort(GetAmountBox.SelectionStart) + CShort(GetAmountBox.SelectionLength), CShort(GetAmountBox.Text.Length) - (CShort(GetAmountBox.SelectionStart) + CShort(GetAmountBox.SelectionLength)))
+            GetAmountBox.Text = GetAmountBox.Text.Substring(0, GetAmountBox.SelectionStart) & "[Url=此处输入网址]" & GetAmountBox.Text.Substring(CInt(GetAmountBox.SelectionStart) + CInt(GetAmountBox.SelectionLength), CInt(GetAmountBox.Text.Length) - (CInt(GetAmountBox.SelectionStart) + CInt(GetAmountBox.SelectionLength)))
 
-        Else : GetAmountBox.Text = GetAmountBox.Text.Substring(0, GetAmountBox.SelectionStart) & "[Url=此处输入网址]" & GetAmountBox.Text.Substring(GetAmountBox.SelectionStart, CShort(GetAmountBox.Text.Length) - CShort(GetAmountBox.SelectionStart))
+        Else : GetAmountBox.Text = GetAmountBox.Text.Substring(0, GetAmountBox.SelectionStart) & "[Url=此处输入网址]" & GetAmountBox.Text.Substring(GetAmountBox.SelectionStart, CInt(GetAmountBox.Text.Length) - CInt(GetAmountBox.SelectionStart))
         End If
     End Sub
 

@@ -162,6 +162,11 @@ Public Class FormsJobTests
         f.GetAmountBox().Select(1, 0)
         Press(Field(f, "_imageTemplateButton"))
         Assert.Equal("a[Img]此处输入图片地址[/Img]b", f.GetAmountBox().Text)
+        ' A box longer than 32767 characters takes a template too.
+        f.GetAmountBox().Text = New String("x"c, 40000)
+        f.GetAmountBox().Select(40000, 0)
+        Press(Field(f, "_imageTemplateButton"))
+        Assert.EndsWith("x[Img]此处输入图片地址[/Img]", f.GetAmountBox().Text)
         f.GetTextBox1().Text = "target"
         Press(Field(f, "_toTargetButton"))
         Assert.Equal("target", f.GetInputBox9().Text)
