@@ -125,7 +125,7 @@ Partial Public Class Form2
                             If Asc(sr) = 13 Or Asc(sr) <= 10 Then
                                 r = r & "0" & Hex(Asc(sr))
                             Else
-                                r = r & "" & Hex(Asc(sr))
+                                r = r & "" & Hex(Asc(sr)).PadLeft(2, "0"c)
                             End If
                         End If
                     End If

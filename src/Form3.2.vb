@@ -32,7 +32,7 @@ Partial Public Class Form3
                 ElseIf Asc(TemS) = 13 Or Asc(TemS) <= 10 Then
                     EncodeUrlKeepingDots = EncodeUrlKeepingDots + "%" + "0" + Hex(Asc(TemS))
                 Else
-                    EncodeUrlKeepingDots = EncodeUrlKeepingDots + "%" + Hex(Asc(TemS))
+                    EncodeUrlKeepingDots = EncodeUrlKeepingDots + "%" + Hex(Asc(TemS)).PadLeft(2, "0"c)
                 End If
                 ' Keeps the form responsive while long text is encoded.
                 Application.DoEvents()
@@ -84,7 +84,7 @@ Partial Public Class Form3
                 ElseIf Asc(TemS) = 13 Or Asc(TemS) <= 10 Then
                     EncodeUrlComponent = EncodeUrlComponent + "%" + "0" + Hex(Asc(TemS))
                 Else
-                    EncodeUrlComponent = EncodeUrlComponent + "%" + Hex(Asc(TemS))
+                    EncodeUrlComponent = EncodeUrlComponent + "%" + Hex(Asc(TemS)).PadLeft(2, "0"c)
                 End If
                 Application.DoEvents()
             Next I

@@ -31,7 +31,7 @@ Partial Public Class Form4
                         ' 13 gives %0D.
                         encoded = encoded & "%0" & Hex(Asc(x))
                     Else
-                        encoded = encoded & "%" & Hex(Asc(x))
+                        encoded = encoded & "%" & Hex(Asc(x)).PadLeft(2, "0"c)
                     End If
                 ElseIf (y And 63488) = 0 Then
                     Dim m As Object = "%" & Hex(((y \ 64) Or 192)) & "%" & Hex(((y And 63) Or 128))

@@ -29,7 +29,7 @@ Partial Public Class Form4
                     ' Codes 0-10 and 13 take a leading 0, so 10 gives "%0A" and 13 gives "%0D".
                     RetStr = RetStr & "%0" & Hex(Asc(a))
                 Else
-                    RetStr = RetStr & "%" & Hex(Asc(a))
+                    RetStr = RetStr & "%" & Hex(Asc(a)).PadLeft(2, "0"c)
                 End If
                 ' Keeps the form responsive on long input.
                 Application.DoEvents()
@@ -76,7 +76,7 @@ Partial Public Class Form4
                 ElseIf (Asc(a) = 13 Or Asc(a) <= 10) Then
                     RetStr = RetStr & "%0" & Hex(Asc(a))
                 Else
-                    RetStr = RetStr & "%" & Hex(Asc(a))
+                    RetStr = RetStr & "%" & Hex(Asc(a)).PadLeft(2, "0"c)
                 End If
                 Application.DoEvents()
             Next
