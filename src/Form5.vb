@@ -6,13 +6,13 @@ Partial Public Class Form5
         Me.Left = Screen.PrimaryScreen.Bounds.Width / 2 - Me.Width / 2
         Me.Top = Screen.PrimaryScreen.Bounds.Height / 2 - Me.Height / 2
     End Sub
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GetLoginButton.Click
+    Private Sub LoginButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GetLoginButton.Click
         ' Hide keeps this form alive so it can be shown again.
         Me.Hide()
         login.Show()
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GetRegisterButton.Click
+    Private Sub RegisterButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GetRegisterButton.Click
         Me.Hide()
         RegistrationForm.Show()
     End Sub
