@@ -67,7 +67,7 @@ Public Class getpcinfo
             Return "Unknow"
         End Try
     End Function
-    Public Function GetDiskModelAlternate() As String
+    Public Function GetDiskMediaType() As String
         Try
             Dim hardDisk As String = ""
             Dim disk As New ManagementClass("Win32_LogicalDisk")
@@ -90,13 +90,13 @@ Public Class getpcinfo
     Public Function GetmainboardID() As String
         Try
             Dim searcher As New ManagementObjectSearcher("SELECT * FROM Win32_BaseBoard")
-            Dim hardDisk As String = ""
+            Dim boardSerial As String = ""
             For Each mo As ManagementObject In searcher.Get()
-                hardDisk = mo.Properties("SerialNumber").Value.ToString()
-                hardDisk = hardDisk.Replace(".", "")
+                boardSerial = mo.Properties("SerialNumber").Value.ToString()
+                boardSerial = boardSerial.Replace(".", "")
                 Exit For
             Next
-            Return hardDisk
+            Return boardSerial
         Catch
             Return "unknow"
         End Try
@@ -294,7 +294,7 @@ Public Class getpcinfo
     End Function
 #End Region
 #Region "MD5加密"
-    Public Function ComputeMd5Hex(ByVal strSource As String, ByVal Code As Int16) As String
+    Public Function ComputeMd5Hex(ByVal strSource As String, ByVal hexLength As Int16) As String
         Dim bySource() As Byte
         Dim mySourceProvider As New System.Text.ASCIIEncoding()
         ' ASCII encoding turns each character outside ASCII into '?', so "é" and "ü" hash the
@@ -307,7 +307,7 @@ Public Class getpcinfo
         Dim strReturn As String = ""
         ' 16 takes bytes 4 to 11, the middle 8 bytes of the digest. Hex adds no leading zero, so a
         ' byte 0x0A adds only "a" and results can be shorter than 16 or 32 characters.
-        Select Case Code
+        Select Case hexLength
             Case 16
                 For i = 4 To 11
                     strReturn &= Hex(byReturnValue(i)).ToLower()
