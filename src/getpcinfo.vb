@@ -196,26 +196,26 @@ Public Class getpcinfo
         ' An empty key gives an empty byte array.
         Dim keyByteArray As Byte() = Encoding.GetEncoding(Globalization.CultureInfo.CurrentCulture.TextInfo.ANSICodePage).GetBytes(key)
         Dim sha512 As New SHA512Managed
-        Dim sb As Byte() = sha512.ComputeHash(keyByteArray)
+        Dim digest As Byte() = sha512.ComputeHash(keyByteArray)
         ' 32 bytes gives a 256-bit Rijndael key. The 16-byte IV matches the default 128-bit block
         ' size.
         Dim fixkeyArray As Byte() = New Byte(31) {}
         For i As Integer = 0 To 31
-            fixkeyArray(i) = sb(i)
+            fixkeyArray(i) = digest(i)
         Next
         Return fixkeyArray
     End Function
     Private Function FixIV(ByVal iv As String) As Byte()
         Dim keyByteArray As Byte() = Encoding.GetEncoding(Globalization.CultureInfo.CurrentCulture.TextInfo.ANSICodePage).GetBytes(iv)
         Dim sha512 As New SHA512Managed
-        Dim sb As Byte() = sha512.ComputeHash(keyByteArray)
+        Dim digest As Byte() = sha512.ComputeHash(keyByteArray)
         Dim fixIVArray As Byte() = New Byte(15) {}
 
         ' The key and the IV come from one SHA-512 digest of 64 bytes. The key uses bytes 0 to 31
         ' and the IV bytes 32 to 47, so the same passphrase for both still gives slices that do
         ' not overlap.
         For i As Integer = &H20 To &H2F
-            fixIVArray(i - &H20) = sb(i)
+            fixIVArray(i - &H20) = digest(i)
         Next
         Return fixIVArray
     End Function
@@ -224,7 +224,7 @@ Public Class getpcinfo
     Private Function MyEnRijdeal(ByVal code As String, ByVal key As Byte(), ByVal IV As Byte()) As String
         Dim returnValue As Byte()
         Dim msEncrypt As New MemoryStream
-        code = DoStr(code)
+        code = DropPlusBeforeSlash(code)
         ' The text is UTF-16, so each character is two bytes. Decryption reads it back with
         ' Encoding.Unicode as well.
         Dim byCode As Byte() = Encoding.Unicode.GetBytes(code)
@@ -266,18 +266,17 @@ Public Class getpcinfo
         Catch
         End Try
         Dim temp As String = Encoding.Unicode.GetString(byCode, 0, readCount)
-        Return DoStr(temp)
+        Return DropPlusBeforeSlash(temp)
     End Function
-    Private Function DoStr(ByVal strCode As String) As String
+    Private Function DropPlusBeforeSlash(ByVal strCode As String) As String
         Dim find As Integer = 1
-        DoStr = strCode
-        Dim tomp As String = "+/"
+        DropPlusBeforeSlash = strCode
         While find > 0
-            find = InStr(find, DoStr, tomp)
+            find = InStr(find, DropPlusBeforeSlash, "+/")
             If find > 0 Then
-                DoStr = Left(DoStr, find - 1) & Right(DoStr, (Len(DoStr) - find))
+                DropPlusBeforeSlash = Left(DropPlusBeforeSlash, find - 1) & Right(DropPlusBeforeSlash, (Len(DropPlusBeforeSlash) - find))
             End If
-            If find > DoStr.Length Then
+            If find > DropPlusBeforeSlash.Length Then
                 Exit While
             End If
         End While
