@@ -245,9 +245,7 @@ Public Class getpcinfo
         Return Convert.ToBase64String(returnValue)
     End Function
     Private Function MyDeRijdeal(ByVal code As String, ByVal key As Byte(), ByVal IV As Byte()) As String
-        Dim returnValue As Byte()
         Dim aesProvider As New RijndaelManaged
-        Dim sCode = String.Empty
         ' This is outside the Try, so input that is not Base64 throws FormatException to the
         ' caller.
         Dim byEncrypted As Byte() = Convert.FromBase64String(code)
@@ -265,8 +263,7 @@ Public Class getpcinfo
             Throw
         Catch
         End Try
-        Dim temp As String = Encoding.Unicode.GetString(byCode, 0, readCount)
-        Return DropPlusBeforeSlash(temp)
+        Return DropPlusBeforeSlash(Encoding.Unicode.GetString(byCode, 0, readCount))
     End Function
     Private Function DropPlusBeforeSlash(ByVal strCode As String) As String
         Dim find As Integer = 1
