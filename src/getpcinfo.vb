@@ -192,7 +192,7 @@ Public Class getpcinfo
 #Region "AES加密解密"
     Private Function FixKey(ByVal key As String) As Byte()
         ' The key's bytes in the ANSI code page that Asc answers from: one byte for each
-        ' single-byte character, as before, and two for a double-byte one such as a CJK character.
+        ' single-byte character and two for a double-byte one such as a CJK character.
         ' An empty key gives an empty byte array.
         Dim keyByteArray As Byte() = Encoding.GetEncoding(Globalization.CultureInfo.CurrentCulture.TextInfo.ANSICodePage).GetBytes(key)
         Dim sha512 As New SHA512Managed
