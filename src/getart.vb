@@ -48,26 +48,26 @@ Partial Public Class getArt
                     Dim v_succ As Single
                     Dim v_remark As String
                     Dim v_url As String
-                    Dim v_COLUMN_ID As Short
-                    Dim s_user As String
-                    Dim v_area_name As String
-                    Dim t_mm As String
-                    Dim v_add_user_des As String
-                    Dim web_type As String
-                    Dim v_add_time_des As String
-                    Dim v_group As String
-                    Dim v_source_name As String
-                    Dim v_auth_des As String
-                    Dim v_title_des As String
-                    Dim v_readfrom_des As String
-                    Dim v_keyword_des As String
-                    Dim v_ANNEX_FILE_URL As String
-                    Dim v_ANNEX_FILE_name As String
-                    Dim v_description_des As String
-                    Dim v_popularity_des As String
-                    Dim v_content_des As String
-                    Dim v_image_des As String
-                    Dim v_is_demo As String
+                    Dim v_synonym As Short
+                    Dim v_miao1 As String
+                    Dim v_link1 As String
+                    Dim v_miao2 As String
+                    Dim v_link2 As String
+                    Dim v_miao3 As String
+                    Dim v_link3 As String
+                    Dim v_miao4 As String
+                    Dim v_link4 As String
+                    Dim v_explain As String
+                    Dim v_piclink As String
+                    Dim v_titlekey As String
+                    Dim v_contentkey As String
+                    Dim v_getfid As String
+                    Dim v_loginname As String
+                    Dim v_password As String
+                    Dim v_yzmcheck As String
+                    Dim v_yzmsx As String
+                    Dim v_yzmsxll As String
+                    Dim v_yzmadr As String
                     Dim v_text1 As String
                     Dim v_text2 As String
                     Dim v_text3 As String
@@ -95,10 +95,10 @@ Partial Public Class getArt
                     Dim v_rule19 As String
                     Dim v_rule20 As String
                     Dim v_rule21 As String
-                    Dim v_INCLUDEurlgift As Short
-                    Dim v_EXCLUDEurlgift As Short
-                    Dim v_INCLUDETITLEgift As Short
-                    Dim v_EXCLUDETITLEgift As Short
+                    Dim v_gfidnum As Short
+                    Dim v_glinknum As Short
+                    Dim v_gtidnum As Short
+                    Dim v_gnrnum As Short
 
                     Myrecordset1.Open(Somesql, Myconn, 3, 3)
                     ' Visits every source row configured for this job.
@@ -107,27 +107,27 @@ Partial Public Class getArt
                         ' never raises a conversion error here.
                         If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_succ = CSng(Myrecordset1.Fields("").Value) Else v_succ = 0
                         If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_remark = CStr(Myrecordset1.Fields("").Value) Else v_remark = ""
-                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_COLUMN_ID = CShort(Myrecordset1.Fields("").Value) Else v_COLUMN_ID = 0
-                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then s_user = CStr(Myrecordset1.Fields("").Value) Else s_user = ""
-                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_area_name = CStr(Myrecordset1.Fields("").Value) Else v_area_name = ""
-                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then t_mm = CStr(Myrecordset1.Fields("").Value) Else t_mm = ""
-                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_add_user_des = CStr(Myrecordset1.Fields("").Value) Else v_add_user_des = ""
-                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then web_type = CStr(Myrecordset1.Fields("").Value) Else web_type = ""
-                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_add_time_des = CStr(Myrecordset1.Fields("").Value) Else v_add_time_des = ""
-                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_group = CStr(Myrecordset1.Fields("").Value) Else v_group = ""
-                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_source_name = CStr(Myrecordset1.Fields("").Value) Else v_source_name = ""
-                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_auth_des = CStr(Myrecordset1.Fields("").Value) Else v_auth_des = ""
-                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_title_des = CStr(Myrecordset1.Fields("").Value) Else v_title_des = ""
-                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_readfrom_des = CStr(Myrecordset1.Fields("").Value) Else v_readfrom_des = ""
-                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_keyword_des = CStr(Myrecordset1.Fields("").Value) Else v_keyword_des = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_synonym = CShort(Myrecordset1.Fields("").Value) Else v_synonym = 0
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_miao1 = CStr(Myrecordset1.Fields("").Value) Else v_miao1 = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_link1 = CStr(Myrecordset1.Fields("").Value) Else v_link1 = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_miao2 = CStr(Myrecordset1.Fields("").Value) Else v_miao2 = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_link2 = CStr(Myrecordset1.Fields("").Value) Else v_link2 = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_miao3 = CStr(Myrecordset1.Fields("").Value) Else v_miao3 = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_link3 = CStr(Myrecordset1.Fields("").Value) Else v_link3 = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_miao4 = CStr(Myrecordset1.Fields("").Value) Else v_miao4 = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_link4 = CStr(Myrecordset1.Fields("").Value) Else v_link4 = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_explain = CStr(Myrecordset1.Fields("").Value) Else v_explain = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_piclink = CStr(Myrecordset1.Fields("").Value) Else v_piclink = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_titlekey = CStr(Myrecordset1.Fields("").Value) Else v_titlekey = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_contentkey = CStr(Myrecordset1.Fields("").Value) Else v_contentkey = ""
                         If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_url = DecodeBase64(Myrecordset1.Fields("").Value) Else v_url = ""
-                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_ANNEX_FILE_URL = CStr(Myrecordset1.Fields("").Value) Else v_ANNEX_FILE_URL = ""
-                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_ANNEX_FILE_name = CStr(Myrecordset1.Fields("").Value) Else v_ANNEX_FILE_name = ""
-                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_description_des = CStr(Myrecordset1.Fields("").Value) Else v_description_des = ""
-                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_popularity_des = CStr(Myrecordset1.Fields("").Value) Else v_popularity_des = ""
-                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_content_des = CStr(Myrecordset1.Fields("").Value) Else v_content_des = ""
-                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_image_des = CStr(Myrecordset1.Fields("").Value) Else v_image_des = ""
-                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_is_demo = CStr(Myrecordset1.Fields("").Value) Else v_is_demo = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_getfid = CStr(Myrecordset1.Fields("").Value) Else v_getfid = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_loginname = CStr(Myrecordset1.Fields("").Value) Else v_loginname = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_password = CStr(Myrecordset1.Fields("").Value) Else v_password = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_yzmcheck = CStr(Myrecordset1.Fields("").Value) Else v_yzmcheck = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_yzmsx = CStr(Myrecordset1.Fields("").Value) Else v_yzmsx = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_yzmsxll = CStr(Myrecordset1.Fields("").Value) Else v_yzmsxll = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_yzmadr = CStr(Myrecordset1.Fields("").Value) Else v_yzmadr = ""
                         If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_text1 = CStr(Myrecordset1.Fields("").Value) Else v_text1 = ""
                         If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_text2 = CStr(Myrecordset1.Fields("").Value) Else v_text2 = ""
                         If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_text3 = CStr(Myrecordset1.Fields("").Value) Else v_text3 = ""
@@ -157,10 +157,10 @@ Partial Public Class getArt
                         If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_rule19 = CStr(_pcInfo.DERijdeal(CStr(Myrecordset1.Fields("").Value), _cpuId, "")) Else v_rule19 = ""
                         If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_rule20 = CStr(_pcInfo.DERijdeal(CStr(Myrecordset1.Fields("").Value), _cpuId, "")) Else v_rule20 = ""
                         If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_rule21 = CStr(_pcInfo.DERijdeal(CStr(Myrecordset1.Fields("").Value), _cpuId, "")) Else v_rule21 = ""
-                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_INCLUDEurlgift = CShort(Myrecordset1.Fields("").Value) Else v_INCLUDEurlgift = 0
-                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_EXCLUDEurlgift = CShort(Myrecordset1.Fields("").Value) Else v_EXCLUDEurlgift = 0
-                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_INCLUDETITLEgift = CShort(Myrecordset1.Fields("").Value) Else v_INCLUDETITLEgift = 0
-                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_EXCLUDETITLEgift = CShort(Myrecordset1.Fields("").Value) Else v_EXCLUDETITLEgift = 0
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_gfidnum = CShort(Myrecordset1.Fields("").Value) Else v_gfidnum = 0
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_glinknum = CShort(Myrecordset1.Fields("").Value) Else v_glinknum = 0
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_gtidnum = CShort(Myrecordset1.Fields("").Value) Else v_gtidnum = 0
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_gnrnum = CShort(Myrecordset1.Fields("").Value) Else v_gnrnum = 0
                         ' r is reset per source, so each progress update reflects only the current
                         ' source plus gress.
                         r = 0
@@ -186,10 +186,10 @@ Partial Public Class getArt
                                 End If
                                 Myrecordset3.Close()
                                 ' Collection runs only when the URL and the listed rules are
-                                ' non-empty and all four gift counts are positive. Otherwise
+                                ' non-empty and all four counts are positive. Otherwise
                                 ' v_succ stays 0 and 0 is written to farness.
-                                If v_url <> "" And v_rule5 <> "" And v_rule6 <> "" And v_rule8 <> "" And v_rule9 <> "" And v_rule10 <> "" And v_rule11 <> "" And v_rule12 <> "" And v_rule13 <> "" And v_rule14 <> "" And v_rule15 <> "" And v_INCLUDEurlgift > 0 And v_EXCLUDEurlgift > 0 And v_INCLUDETITLEgift > 0 And v_EXCLUDETITLEgift > 0 Then
-                                    v_succ = CaiJiOne(v_url, Jobtime, v_COLUMN_ID, s_user, v_area_name, t_mm, v_add_user_des, web_type, v_add_time_des, v_group, v_source_name, v_auth_des, v_title_des, v_readfrom_des, v_keyword_des, v_ANNEX_FILE_URL, v_ANNEX_FILE_name, v_description_des, v_popularity_des, v_content_des, v_image_des, v_is_demo, v_text1, v_text2, v_text3, v_text4, v_text5, v_text6, v_rule1, v_rule2, v_rule3, v_rule4, v_rule5, v_rule6, v_rule7, v_rule8, v_rule9, v_rule10, v_rule11, v_rule12, v_rule13, v_rule14, v_rule15, v_rule16, v_rule17, v_rule18, v_rule19, v_rule20, v_rule21, v_INCLUDEurlgift, v_EXCLUDEurlgift, v_INCLUDETITLEgift, v_EXCLUDETITLEgift)
+                                If v_url <> "" And v_rule5 <> "" And v_rule6 <> "" And v_rule8 <> "" And v_rule9 <> "" And v_rule10 <> "" And v_rule11 <> "" And v_rule12 <> "" And v_rule13 <> "" And v_rule14 <> "" And v_rule15 <> "" And v_gfidnum > 0 And v_glinknum > 0 And v_gtidnum > 0 And v_gnrnum > 0 Then
+                                    v_succ = CaiJiOne(v_url, Jobtime, v_synonym, v_miao1, v_link1, v_miao2, v_link2, v_miao3, v_link3, v_miao4, v_link4, v_explain, v_piclink, v_titlekey, v_contentkey, v_getfid, v_loginname, v_password, v_yzmcheck, v_yzmsx, v_yzmsxll, v_yzmadr, v_text1, v_text2, v_text3, v_text4, v_text5, v_text6, v_rule1, v_rule2, v_rule3, v_rule4, v_rule5, v_rule6, v_rule7, v_rule8, v_rule9, v_rule10, v_rule11, v_rule12, v_rule13, v_rule14, v_rule15, v_rule16, v_rule17, v_rule18, v_rule19, v_rule20, v_rule21, v_gfidnum, v_glinknum, v_gtidnum, v_gnrnum)
                                 End If
 
                                 Myrecordset1.Fields("farness").Value = v_succ
