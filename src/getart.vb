@@ -68,12 +68,12 @@ Partial Public Class getArt
                     Dim v_yzmsx As String
                     Dim v_yzmsxll As String
                     Dim v_yzmadr As String
-                    Dim v_text1 As String
-                    Dim v_text2 As String
-                    Dim v_text3 As String
-                    Dim v_text4 As String
-                    Dim v_text5 As String
-                    Dim v_text6 As String
+                    Dim v_yzmadrll As String
+                    Dim v_cx1beg As String
+                    Dim v_cx1end As String
+                    Dim v_cx2beg As String
+                    Dim v_cx2end As String
+                    Dim v_logincj As String
                     Dim v_rule1 As String
                     Dim v_rule2 As String
                     Dim v_rule3 As String
@@ -128,12 +128,12 @@ Partial Public Class getArt
                         If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_yzmsx = CStr(Myrecordset1.Fields("").Value) Else v_yzmsx = ""
                         If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_yzmsxll = CStr(Myrecordset1.Fields("").Value) Else v_yzmsxll = ""
                         If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_yzmadr = CStr(Myrecordset1.Fields("").Value) Else v_yzmadr = ""
-                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_text1 = CStr(Myrecordset1.Fields("").Value) Else v_text1 = ""
-                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_text2 = CStr(Myrecordset1.Fields("").Value) Else v_text2 = ""
-                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_text3 = CStr(Myrecordset1.Fields("").Value) Else v_text3 = ""
-                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_text4 = CStr(Myrecordset1.Fields("").Value) Else v_text4 = ""
-                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_text5 = CStr(Myrecordset1.Fields("").Value) Else v_text5 = ""
-                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_text6 = CStr(Myrecordset1.Fields("").Value) Else v_text6 = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_yzmadrll = CStr(Myrecordset1.Fields("").Value) Else v_yzmadrll = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_cx1beg = CStr(Myrecordset1.Fields("").Value) Else v_cx1beg = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_cx1end = CStr(Myrecordset1.Fields("").Value) Else v_cx1end = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_cx2beg = CStr(Myrecordset1.Fields("").Value) Else v_cx2beg = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_cx2end = CStr(Myrecordset1.Fields("").Value) Else v_cx2end = ""
+                        If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_logincj = CStr(Myrecordset1.Fields("").Value) Else v_logincj = ""
                         ' A null rule becomes an empty string without calling DERijdeal. An empty
                         ' rule among those tested below blocks collection for the source.
                         If Not IsDBNull(Myrecordset1.Fields("").Value) Then v_rule1 = CStr(_pcInfo.DERijdeal(CStr(Myrecordset1.Fields("").Value), _cpuId, "")) Else v_rule1 = ""
@@ -189,7 +189,7 @@ Partial Public Class getArt
                                 ' non-empty and all four counts are positive. Otherwise
                                 ' v_succ stays 0 and 0 is written to farness.
                                 If v_url <> "" And v_rule5 <> "" And v_rule6 <> "" And v_rule8 <> "" And v_rule9 <> "" And v_rule10 <> "" And v_rule11 <> "" And v_rule12 <> "" And v_rule13 <> "" And v_rule14 <> "" And v_rule15 <> "" And v_gfidnum > 0 And v_glinknum > 0 And v_gtidnum > 0 And v_gnrnum > 0 Then
-                                    v_succ = CaiJiOne(v_url, Jobtime, v_synonym, v_miao1, v_link1, v_miao2, v_link2, v_miao3, v_link3, v_miao4, v_link4, v_explain, v_piclink, v_titlekey, v_contentkey, v_getfid, v_loginname, v_password, v_yzmcheck, v_yzmsx, v_yzmsxll, v_yzmadr, v_text1, v_text2, v_text3, v_text4, v_text5, v_text6, v_rule1, v_rule2, v_rule3, v_rule4, v_rule5, v_rule6, v_rule7, v_rule8, v_rule9, v_rule10, v_rule11, v_rule12, v_rule13, v_rule14, v_rule15, v_rule16, v_rule17, v_rule18, v_rule19, v_rule20, v_rule21, v_gfidnum, v_glinknum, v_gtidnum, v_gnrnum)
+                                    v_succ = CaiJiOne(v_url, Jobtime, v_synonym, v_miao1, v_link1, v_miao2, v_link2, v_miao3, v_link3, v_miao4, v_link4, v_explain, v_piclink, v_titlekey, v_contentkey, v_getfid, v_loginname, v_password, v_yzmcheck, v_yzmsx, v_yzmsxll, v_yzmadr, v_yzmadrll, v_cx1beg, v_cx1end, v_cx2beg, v_cx2end, v_logincj, v_rule1, v_rule2, v_rule3, v_rule4, v_rule5, v_rule6, v_rule7, v_rule8, v_rule9, v_rule10, v_rule11, v_rule12, v_rule13, v_rule14, v_rule15, v_rule16, v_rule17, v_rule18, v_rule19, v_rule20, v_rule21, v_gfidnum, v_glinknum, v_gtidnum, v_gnrnum)
                                 End If
 
                                 Myrecordset1.Fields("farness").Value = v_succ
