@@ -21,7 +21,7 @@ Partial Public Class getArt
             ' The job item is marked -1 only when both queries and the close succeed.
             Form1.Closejobitem(idx) = -1
         Catch ex As Exception
-            If con.State = 1 Then
+            If con.State = ADODB.ObjectStateEnum.adStateOpen Then
                 con.Close()
             End If
             ' If log.mdb cannot be opened, this exception propagates to the caller.

@@ -183,7 +183,7 @@ Partial Public Class getArt
             Saveone = 0
             ' State 1 is adStateOpen. CN4 may still hold 原始库.mdb if the failure came after it was
             ' opened.
-            If CN4.State = 1 Then
+            If CN4.State = ADODB.ObjectStateEnum.adStateOpen Then
                 CN4.Close()
             End If
             ' A failure while writing this log row is not caught here and reaches the caller.

@@ -36,7 +36,7 @@ Partial Public Class getArt
                 Dim Somesql2 As String
                 Somesql2 = "select * from JOB_RW Where ID=" & Jobtime
 
-                Myrecordset2.Open(Somesql2, Myconn, 3, 3)
+                Myrecordset2.Open(Somesql2, Myconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
 
                 If Not Myrecordset2.BOF And Not Myrecordset2.EOF Then
                     ' This status is only written to the database by the Update calls further
@@ -100,7 +100,7 @@ Partial Public Class getArt
                     Dim v_gtidnum As Short
                     Dim v_gnrnum As Short
 
-                    Myrecordset1.Open(Somesql, Myconn, 3, 3)
+                    Myrecordset1.Open(Somesql, Myconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                     ' Visits every source row configured for this job.
                     Do While Not Myrecordset1.EOF And Not Myrecordset1.BOF
                         ' Null fields fall back to 0 or an empty string, so a missing setting
@@ -177,7 +177,7 @@ Partial Public Class getArt
                                 ' URLs are stored Base64-encoded, so the decoded URL is re-encoded
                                 ' to match the stored reurl key.
                                 Somesql_31 = "select * from reurl Where reurl = '" & EncodeBase64(v_url) & "'"
-                                Myrecordset3.Open(Somesql_31, Myconn, 3, 3)
+                                Myrecordset3.Open(Somesql_31, Myconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                                 If Not Myrecordset3.EOF And Not Myrecordset3.BOF Then
                                     ' The hit is counted and saved before collecting, so it stays
                                     ' recorded even if CaiJiOne throws.
@@ -197,7 +197,7 @@ Partial Public Class getArt
                                 ' The reurl row is read again because the first recordset was
                                 ' closed before collection.
                                 Somesql_31 = "select * from reurl Where reurl = '" & EncodeBase64(v_url) & "'"
-                                Myrecordset3.Open(Somesql_31, Myconn, 3, 3)
+                                Myrecordset3.Open(Somesql_31, Myconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                                 If Not Myrecordset3.EOF And Not Myrecordset3.BOF Then
                                     ' Success rate as a percentage of hits, taken after this
                                     ' pass's increment above. For example, spurious=3 and
@@ -299,7 +299,7 @@ lastok:
                 ' Errors are logged to a separate database from the job settings.
                 Myconn.Open("provider=microsoft.jet.oledb.4.0;data source=" & Application.StartupPath & "\logssss\errlogs.mdb")
                 Somesql = "select * from errlogssss"
-                Myrecordset1.Open(Somesql, Myconn, 3, 3)
+                Myrecordset1.Open(Somesql, Myconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                 Myrecordset1.AddNew()
                 Myrecordset1.Fields("errname").Value = ex.Message
                 ' The same fixed loginword text is written whatever step failed, so only errname
