@@ -170,8 +170,7 @@ Partial Public Class getArt
                 ' Example: for "a[x]b" with "[" and "]", oMatch=2 and oMatcho=4, which gives
                 ' Substring(2, 1) = "x". A missing end marker gives a negative length and falls to
                 ' sonhata.
-                Dim aKeyWord As String = sorgu.Substring(oMatch + myStartKeyWord.Length - 1, oMatcho - (oMatch + myStartKeyWord.Length))
-                SubstringBetween = aKeyWord
+                SubstringBetween = sorgu.Substring(oMatch + myStartKeyWord.Length - 1, oMatcho - (oMatch + myStartKeyWord.Length))
                 Exit Do
             End If
         Loop While 1 = 1

@@ -66,7 +66,6 @@ Partial Public Class postreply
     ''' </summary>
     Private Function ExtractBetween(ByVal 字符串文本 As String, ByVal 起始字符 As String, ByVal 结束字符 As String)
 101:    On Error Resume Next
-        Dim RV As String
         ' InStr positions are 1-based while Substring is 0-based, hence the -1. Example: text
         ' "a[xy]b" with "[" and "]" gives 起始位 2 and 结束位 5, so the call is Substring(2, 2), which
         ' is "xy".
@@ -80,10 +79,9 @@ Partial Public Class postreply
             Exit Function
         End If
 104:    结束位 = InStr(起始位 + Len(起始字符), 字符串文本, 结束字符)
-105:    RV = 字符串文本.Substring(起始位 + Len(起始字符) - 1, 结束位 - (起始位 + Len(起始字符)))
         ' When the end marker is not found, 结束位 is 0 and the Substring length is negative. On
         ' Error Resume Next then skips the assignment, so Nothing is returned rather than "".
-        ExtractBetween = RV
+105:    ExtractBetween = 字符串文本.Substring(起始位 + Len(起始字符) - 1, 结束位 - (起始位 + Len(起始字符)))
     End Function
 
 '=================================转UNICODE字符小写================
