@@ -39,7 +39,7 @@ Partial Public Class getArt
         End Try
 
     End Sub
-    Private Function GetContents(ByVal sorgu As String, ByVal offSet As String) As Object
+    Private Function GetContents(ByVal sorgu As String, ByVal insertText As String) As Object
         Try
 
             Dim oMatch As Integer
@@ -60,12 +60,12 @@ Partial Public Class getArt
                     iCounter = oMatch
                     iOffset = InStr(iCounter + 6, sorgu, ">", CompareMethod.Binary)
                     ' InStr is 1-based and Substring is 0-based. For "<input a>", oMatch=1 and
-                    ' iOffset=9, so aKeyWord = " a>", and offSet is inserted right after "<input".
+                    ' iOffset=9, so aKeyWord = " a>", and insertText is inserted right after "<input".
                     aKeyWord = sorgu.Substring(iCounter + 5, iOffset - iCounter - 5)
                     If InStr(aKeyWord, "/", CompareMethod.Binary) = 0 Then ' Not a input
                         ' The inserted text must not itself contain "<input", or a later pass
                         ' would find the same tag again.
-                        sorgu = sorgu.Substring(0, iCounter + 5) & offSet & aKeyWord & sorgu.Substring(iOffset, sorgu.Length - iOffset)
+                        sorgu = sorgu.Substring(0, iCounter + 5) & insertText & aKeyWord & sorgu.Substring(iOffset, sorgu.Length - iOffset)
                     End If
                     ' Resuming at the old ">" position still lands past the rewritten tag's "<",
                     ' so the loop moves forward on every pass.
@@ -75,7 +75,7 @@ Partial Public Class getArt
                     iOffset = InStr(iCounter + 6, sorgu, ">", CompareMethod.Binary)
                     aKeyWord = sorgu.Substring(iCounter + 5, iOffset - iCounter - 5)
                     If InStr(aKeyWord, "/", CompareMethod.Binary) = 0 Then ' Not a input
-                        sorgu = sorgu.Substring(0, iCounter + 5) & offSet & aKeyWord & sorgu.Substring(iOffset, sorgu.Length - iOffset)
+                        sorgu = sorgu.Substring(0, iCounter + 5) & insertText & aKeyWord & sorgu.Substring(iOffset, sorgu.Length - iOffset)
                     End If
                     iCounter = iOffset
                 ElseIf oMatchD <> 0 And oMatchD < oMatch Then
@@ -83,7 +83,7 @@ Partial Public Class getArt
                     iOffset = InStr(iCounter + 5, sorgu, ">", CompareMethod.Binary)
                     aKeyWord = sorgu.Substring(iCounter + 6, iOffset - iCounter - 6)
                     If InStr(aKeyWord, "/", CompareMethod.Binary) = 0 Then ' Not a input
-                        sorgu = sorgu.Substring(0, iCounter + 6) & offSet & aKeyWord & sorgu.Substring(iOffset, sorgu.Length - iOffset)
+                        sorgu = sorgu.Substring(0, iCounter + 6) & insertText & aKeyWord & sorgu.Substring(iOffset, sorgu.Length - iOffset)
                     End If
                     iCounter = iOffset
                 ElseIf oMatchD <> 0 And oMatch = 0 Then
@@ -91,7 +91,7 @@ Partial Public Class getArt
                     iOffset = InStr(iCounter + 5, sorgu, ">", CompareMethod.Binary)
                     aKeyWord = sorgu.Substring(iCounter + 6, iOffset - iCounter - 6)
                     If InStr(aKeyWord, "/", CompareMethod.Binary) = 0 Then ' Not a input
-                        sorgu = sorgu.Substring(0, iCounter + 6) & offSet & aKeyWord & sorgu.Substring(iOffset, sorgu.Length - iOffset)
+                        sorgu = sorgu.Substring(0, iCounter + 6) & insertText & aKeyWord & sorgu.Substring(iOffset, sorgu.Length - iOffset)
                     End If
                     iCounter = iOffset
                 ElseIf oMatch = 0 And oMatchD = 0 Then
