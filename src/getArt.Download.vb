@@ -25,10 +25,10 @@ Partial Public Class getArt
         Dim r As Net.HttpWebResponse
         Dim l As New List(Of Byte)
         Dim b As Integer
-        Dim rs As Object
+        Dim result As Object
         Dim virtualconn As ADODB.Connection
         Dim virtualrs As ADODB.Recordset
-        rs = ""
+        result = ""
         Try
             req.Method = "Get"
             req.Referer = referer
@@ -44,7 +44,7 @@ Partial Public Class getArt
                 l.Add(b)
             Loop
             s.Close()
-            rs = l
+            result = l
         Catch ex As Exception
             ' Each failure appends a row to virtualerror in data\globals.mdb. An error while
             ' logging is not caught here.
@@ -62,7 +62,7 @@ Partial Public Class getArt
             virtualrs.Close()
             virtualconn.Close()
         End Try
-        Return rs
+        Return result
     End Function
 
 #End Region
