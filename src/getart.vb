@@ -33,10 +33,10 @@ Partial Public Class getArt
             Try
                 Myconn.Open("provider=microsoft.jet.oledb.4.0;data source=" & Application.StartupPath & "\database\databa.mdb")
 
-                Dim Somesql2 As String
-                Somesql2 = "select * from JOB_RW Where ID=" & Jobtime
+                Dim jobSql As String
+                jobSql = "select * from JOB_RW Where ID=" & Jobtime
 
-                Myrecordset2.Open(Somesql2, Myconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+                Myrecordset2.Open(jobSql, Myconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
 
                 If Not Myrecordset2.BOF And Not Myrecordset2.EOF Then
                     ' This status is only written to the database by the Update calls further
@@ -173,11 +173,11 @@ Partial Public Class getArt
                                 If InStr(getpbweb, Replace(Replace(v_url, "http://", "", 1, -1, CompareMethod.Binary), "/", "", 1, -1, CompareMethod.Binary)) <> 0 Then UrlPath = "http://"
                             End If
                             If UrlPath <> "" Then
-                                Dim Somesql_31 As String
+                                Dim reurlSql As String
                                 ' URLs are stored Base64-encoded, so the decoded URL is re-encoded
                                 ' to match the stored reurl key.
-                                Somesql_31 = "select * from reurl Where reurl = '" & EncodeBase64(v_url) & "'"
-                                Myrecordset3.Open(Somesql_31, Myconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+                                reurlSql = "select * from reurl Where reurl = '" & EncodeBase64(v_url) & "'"
+                                Myrecordset3.Open(reurlSql, Myconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                                 If Not Myrecordset3.EOF And Not Myrecordset3.BOF Then
                                     ' The hit is counted and saved before collecting, so it stays
                                     ' recorded even if CaiJiOne throws.
@@ -196,8 +196,8 @@ Partial Public Class getArt
                                 r += v_succ
                                 ' The reurl row is read again because the first recordset was
                                 ' closed before collection.
-                                Somesql_31 = "select * from reurl Where reurl = '" & EncodeBase64(v_url) & "'"
-                                Myrecordset3.Open(Somesql_31, Myconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+                                reurlSql = "select * from reurl Where reurl = '" & EncodeBase64(v_url) & "'"
+                                Myrecordset3.Open(reurlSql, Myconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                                 If Not Myrecordset3.EOF And Not Myrecordset3.BOF Then
                                     ' Success rate as a percentage of hits, taken after this
                                     ' pass's increment above. For example, spurious=3 and
