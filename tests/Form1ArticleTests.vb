@@ -1,6 +1,7 @@
 Imports System.Reflection
 
-' The main window's jobs on articles, accounts, groups and sites (Form1.10 to Form1.13).
+' The main window's jobs on articles, accounts, groups and sites (Form1.AccountPick,
+' Form1.ArticleSave, Form1.Groups and Form1.ArticlePosting).
 Public Class Form1ArticleTests
     ' Empties table in the database file, then adds one row per array, its values in the order of cols.
     Private Shared Sub Fill(ByVal file As String, ByVal table As String, ByVal cols As String, ByVal ParamArray rows As Object()())

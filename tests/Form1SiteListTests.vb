@@ -1,6 +1,7 @@
 ''' <summary>
-''' The main window's product/site list (Form1.6–Form1.9): loading it, a site's rules in Form2,
-''' collecting on the ticked entries, the settings dialog, the promotion receipt, check all.
+''' The main window's product/site list (Form1.SiteListLoad, Form1.SiteRules, Form1.Collect and
+''' Form1.PromotionReceipt): loading it, a site's rules in Form2, collecting on the ticked entries,
+''' the settings dialog, the promotion receipt, check all.
 ''' </summary>
 Public Class Form1SiteListTests
     Private Shared Function Db(ByVal file As String, ByVal sql As String) As Object
