@@ -104,7 +104,7 @@ Partial Public Class Form1
         Return System.Text.RegularExpressions.Regex.Replace(html, "</?a\b[^>]*>", "", System.Text.RegularExpressions.RegexOptions.IgnoreCase)
     End Function
 
-    Private Sub RewriteFrameHtml(ByVal e As Object, ByVal o As System.EventArgs)
+    Private Sub RewriteFrameHtml(ByVal sender As Object, ByVal e As System.EventArgs)
 
         GetPreviewBrowser2().Document.Window.Frames("topwindow").Document.Body.InnerHtml = SanitizeLink(GetPreviewBrowser2().Document.Window.Frames("topwindow").Document.Body.InnerHtml)
 

@@ -228,10 +228,10 @@ Partial Public Class Form1
     End Sub
 
 
-    Private Sub SchedulePostArticle(ByVal e As DateTime, ByVal o As Int16)
+    Private Sub SchedulePostArticle(ByVal postTime As DateTime, ByVal itemId As Int16)
         Dim 在线发布文章 As New postArt
-        在线发布文章.postarttime = e
-        在线发布文章.postItemId = o
+        在线发布文章.postarttime = postTime
+        在线发布文章.postItemId = itemId
         在线发布文章.postpbweb = login.pbweb
         在线发布文章.postarticlestart()
     End Sub

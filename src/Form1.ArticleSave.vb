@@ -5,7 +5,7 @@ Imports System.IO
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Private Sub SaveCurrentPage(ByVal e As System.Object, ByVal o As System.EventArgs)
+    Private Sub SaveCurrentPage(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim sqlmanyuan_2003 As New ADODB.Connection
         Dim sqlmanyuan_2003_rs As New ADODB.Recordset
         Dim sqlmanyuan_2003_rs_1 As New ADODB.Connection
@@ -257,7 +257,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Putting "添加" back makes the next save create a new entry instead of editing the last id.
     ''' </summary>
-    Private Sub ClearInputs(ByVal e As System.Object, ByVal o As System.EventArgs)
+    Private Sub ClearInputs(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Me.GetPriceLabel().Text = "添加"
         Me.GetUrlTextBox2().Text = ""
         Me.GetPreviewBrowser2().Document.Window.Frames("0").Document.Body.InnerHtml = ""

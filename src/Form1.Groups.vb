@@ -21,7 +21,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub ExportCheckedItems(ByVal e As System.Object, ByVal o As System.EventArgs)
+    Private Sub ExportCheckedItems(ByVal sender As System.Object, ByVal e As System.EventArgs)
         '删除第二面板勾选分组  和 关联的分组
         Dim grid As Object
         Dim deleted As Short
@@ -125,7 +125,7 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub CheckAllBoxes(ByVal e As System.Object, ByVal o As System.EventArgs)
+    Private Sub CheckAllBoxes(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If F1CheckBox3.Count > 0 Then
             Dim i As Short
             For i = 0 To F1CheckBox3.Count - 1
@@ -134,7 +134,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub InvertSelection(ByVal e As System.Object, ByVal o As System.EventArgs)
+    Private Sub InvertSelection(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If F1CheckBox3.Count > 0 Then
             Dim i As Short
 

@@ -15,7 +15,7 @@ Partial Public Class Form1
     End Property
     Dim StoredText As String
 
-    Private Sub OnFormLoad(ByVal e As Object, ByVal o As System.EventArgs)
+    Private Sub OnFormLoad(ByVal sender As Object, ByVal e As System.EventArgs)
         ' The reader opens before the Try, so a missing Wei.txt throws out of this handler and is
         ' never written to the error database.
         Dim reader As New System.IO.StreamReader(Application.StartupPath & "/Data/Wei.txt", System.Text.Encoding.Default)

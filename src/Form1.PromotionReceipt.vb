@@ -273,7 +273,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Checks every box in F1CheckBox1 and never clears one.
     ''' </summary>
-    Private Sub CheckAll(ByVal e As System.Object, ByVal o As System.EventArgs)
+    Private Sub CheckAll(ByVal sender As System.Object, ByVal e As System.EventArgs)
         '入库单全选框的代码.
 
         If F1CheckBox1.Count > 0 Then

@@ -5,7 +5,7 @@ Partial Public Class Form1
     ''' Opens the reply editor with empty subject and body fields and the preset content, placed 600
     ''' px right of center. With a 1920 px screen and an 800 px form, Left = 960 - 400 + 600 = 1160.
     ''' </summary>
-    Private Sub ShowReplyWindow(ByVal e As System.Object, ByVal o As System.EventArgs)
+    Private Sub ShowReplyWindow(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If StringResources.StringTable.IsEnabled(212) Then Return
         reply.Show()
         reply.Left = Screen.PrimaryScreen.Bounds.Width / 2 - Me.Width / 2 + 600
@@ -18,7 +18,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Deletes the checked entries, renumbers the remaining rows and rebuilds the list.
     ''' </summary>
-    Private Sub ExportCheckedItems3(ByVal e As System.Object, ByVal o As System.EventArgs)
+    Private Sub ExportCheckedItems3(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim k As Short
         Dim i As Object
         If StringResources.StringTable.IsEnabled(216) Then Return
