@@ -137,7 +137,7 @@ Partial Public Class Form1
     End Sub
 
 
-    Private Sub ImportCheckedArticles(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub DeleteCheckedSites(ByVal sender As Object, ByVal e As EventArgs)
         Dim checkedInt As Int16
         Dim webID As ADODB.Connection
         Dim webIDrecordset As ADODB.Recordset
@@ -270,7 +270,7 @@ Partial Public Class Form1
         End If
 
     End Sub
-    Private Sub CheckAllArticleBoxes(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub CheckAllGroupBoxes(ByVal sender As Object, ByVal e As EventArgs)
         If F1CheckBox2.Count > 0 Then
 
             For i As Int16 = 0 To CInt(F1CheckBox2.Count - 1)
@@ -281,7 +281,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub InvertArticleBoxes(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub InvertGroupBoxes(ByVal sender As Object, ByVal e As EventArgs)
 
         If F1CheckBox2.Count > 0 Then
 

@@ -1,7 +1,7 @@
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Private Sub ExportCheckedItems2(sender As Object, e As EventArgs)
+    Private Sub CollectCheckedItems(sender As Object, e As EventArgs)
         Dim conn As New ADODB.Connection
         Dim rs As New ADODB.Recordset
         Dim ii As Int16 = 0

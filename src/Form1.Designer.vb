@@ -15,42 +15,42 @@ Partial Class Form1
         F1CheckBox5 = New ArrayList
         F1CheckBox6 = New ArrayList
         AddHandler Me.Load, AddressOf OnFormLoad
-        AddHandler ListView1.SelectedIndexChanged, AddressOf UpdateDetailText
+        AddHandler ListView1.SelectedIndexChanged, AddressOf UpdateStartButtonText
         AddHandler Timer_获取推广数据.Tick, AddressOf RefreshArticleStatus_Click
         AddHandler _clockTimer.Tick, AddressOf OnTimerTick
         AddHandler _startButton3.Click, AddressOf ProcessSelectedItem
         AddHandler Button5.Click, AddressOf DeleteSelectedRecord
         AddHandler Button_打开窗口3.Click, AddressOf OpenForm3Click
-        AddHandler Button2.Click, AddressOf ExportCheckedItems2
+        AddHandler Button2.Click, AddressOf CollectCheckedItems
         AddHandler Button6.Click, AddressOf OpenForm2Centered
         AddHandler Button7.Click, AddressOf CheckAll
         AddHandler Button8.Click, AddressOf SaveCheckedRecords
         AddHandler Button9.Click, AddressOf CheckAllBoxes
         AddHandler Button10.Click, AddressOf InvertSelection
-        AddHandler Button11.Click, AddressOf ExportCheckedItems
+        AddHandler Button11.Click, AddressOf DeleteCheckedGroups
         AddHandler Button14.Click, AddressOf SaveCurrentPage
         AddHandler Button15.Click, AddressOf ClearInputs
         AddHandler Button16.Click, AddressOf RewriteFrameHtml
         AddHandler Button17.Click, AddressOf CheckAllSecondaryBoxes
         AddHandler Button122.Click, AddressOf InvertSecondaryBoxes
-        AddHandler Button222.Click, AddressOf CheckAllArticleBoxes
-        AddHandler Button26.Click, AddressOf InvertArticleBoxes
-        AddHandler Button27.Click, AddressOf ImportCheckedArticles
+        AddHandler Button222.Click, AddressOf CheckAllGroupBoxes
+        AddHandler Button26.Click, AddressOf InvertGroupBoxes
+        AddHandler Button27.Click, AddressOf DeleteCheckedSites
         AddHandler _autoRunCheckBox.CheckedChanged, AddressOf ToggleControlsEnabled
         AddHandler _autoRunCheckBox.CheckedChanged, AddressOf SetDependentControlsEnabled
         AddHandler _firstRadio.CheckedChanged, AddressOf OnEnableRadioChecked
-        AddHandler _disableRadio.CheckedChanged, AddressOf OnFirstRadioChecked
+        AddHandler _disableRadio.CheckedChanged, AddressOf OnDisableRadioChecked
         AddHandler _secondRadio.CheckedChanged, AddressOf OnSecondRadioChecked
         AddHandler Button13.Click, AddressOf Button13_Click
         AddHandler _primaryButton.Click, AddressOf SaveSelectedPromotions
         AddHandler Button28.Click, AddressOf ResetCheckBoxes
-        AddHandler Button29.Click, AddressOf CheckAllTemplates
-        AddHandler Button30.Click, AddressOf InvertTemplateSelection
-        AddHandler Button31.Click, AddressOf SaveCheckedTemplates
+        AddHandler Button29.Click, AddressOf CheckAllPosts
+        AddHandler Button30.Click, AddressOf InvertPostSelection
+        AddHandler Button31.Click, AddressOf DeleteCheckedPosts
         AddHandler Button32.Click, AddressOf CheckAllReplies
         AddHandler Button33.Click, AddressOf InvertReplySelection
         AddHandler _newReplyButton.Click, AddressOf ShowReplyWindow
-        AddHandler _deleteRepliesButton.Click, AddressOf ExportCheckedItems3
+        AddHandler _deleteRepliesButton.Click, AddressOf DeleteCheckedReplies
         AddHandler _addFirstReplyButton.Click, AddressOf ShowForm4Centered
         AddHandler _autoReplyCheck.CheckedChanged, AddressOf OnCheckStateChanged
         AddHandler _forwardQueueButton.Click, AddressOf ExportCheckedRecords

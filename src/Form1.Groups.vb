@@ -21,7 +21,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub ExportCheckedItems(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub DeleteCheckedGroups(ByVal sender As System.Object, ByVal e As System.EventArgs)
         '删除第二面板勾选分组  和 关联的分组
         Dim grid As Object
         Dim deleted As Short

@@ -89,7 +89,7 @@ Partial Public Class Form1
     ''' Sets the button caption from the selected job's status. Other statuses keep the previous
     ''' caption.
     ''' </summary>
-    Private Sub UpdateDetailText(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub UpdateStartButtonText(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If GetResultList().SelectedItems.Count > 0 Then
             If GetResultList().SelectedItems(0).SubItems(3).Text = "技术播放" Then
                 GetStartButton3().Text = "暂停作业"

@@ -271,7 +271,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Greys the primary button with RGB 240,240,240 when GetDisableRadio is checked.
     ''' </summary>
-    Private Sub OnFirstRadioChecked(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnDisableRadioChecked(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If GetDisableRadio().Checked Then
             GetPrimaryButton().Enabled = False
             GetPrimaryButton().BackColor = Color.FromArgb(240, 240, 240)

@@ -144,7 +144,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub CheckAllTemplates(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub CheckAllPosts(ByVal sender As Object, ByVal e As EventArgs)
         If F1CheckBox5.Count > 0 Then
             For i As Short = 0 To F1CheckBox5.Count - 1
                 CType(F1CheckBox5(i), CheckBox).CheckState = CheckState.Checked
@@ -152,7 +152,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub InvertTemplateSelection(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub InvertPostSelection(ByVal sender As Object, ByVal e As EventArgs)
         If F1CheckBox5.Count > 0 Then
             For i As Short = 0 To F1CheckBox5.Count - 1
                 ' Indeterminate boxes match neither branch and keep their state.
@@ -193,7 +193,7 @@ Partial Public Class Form1
         Form4.GetModeBox().Text = "FirstReplycopy"
     End Sub
 
-    Private Sub SaveCheckedTemplates(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub DeleteCheckedPosts(ByVal sender As Object, ByVal e As EventArgs)
         Dim intsradio As Short
         Dim cn As New ADODB.Connection
         Dim rs As New ADODB.Recordset

@@ -18,7 +18,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Deletes the checked entries, renumbers the remaining rows and rebuilds the list.
     ''' </summary>
-    Private Sub ExportCheckedItems3(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub DeleteCheckedReplies(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim k As Short
         Dim i As Object
         If StringResources.StringTable.IsEnabled(216) Then Return
