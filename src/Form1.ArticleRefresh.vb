@@ -112,7 +112,7 @@ Partial Public Class Form1
 
                     ' The cutoff is joined from six labels as year-month-day hour:minute:second;
                     ' text that CDate cannot parse throws and is logged below.
-                    If CDate(Me.GetResultList().Items(m).SubItems(4).Text) < CDate(String.Format(Me.GetPriceLabel2().Text & "-" & Me.GetDateLabel2().Text & "-" & Me.GetVersionLabel().Text & " " & Me.GetNoteLabel().Text & ":" & Me.GetHintLabel().Text & ":" & Me.GetCountLabel().Text, "yyyy-MM-dd HH:mm:ss")) Then
+                    If CDate(Me.GetResultList().Items(m).SubItems(4).Text) < CDate(String.Format(Me.GetYearLabel().Text & "-" & Me.GetMonthLabel().Text & "-" & Me.GetDayLabel().Text & " " & Me.GetHourLabel().Text & ":" & Me.GetMinuteLabel().Text & ":" & Me.GetSecondLabel().Text, "yyyy-MM-dd HH:mm:ss")) Then
                         ' The new status is neither "生成成功" nor "写入中", so later passes skip this
                         ' row and never start its job twice.
                         Me.GetResultList().Items(m).SubItems(3).Text = "写入中。。跳过"

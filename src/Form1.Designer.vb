@@ -1401,27 +1401,27 @@ Partial Class Form1
         Return _startButton3
     End Function
 
-    Friend Function GetPriceLabel2() As System.Windows.Forms.Label
+    Friend Function GetYearLabel() As System.Windows.Forms.Label
         Return _yearLabel
     End Function
 
-    Friend Function GetDateLabel2() As System.Windows.Forms.Label
+    Friend Function GetMonthLabel() As System.Windows.Forms.Label
         Return _monthLabel
     End Function
 
-    Friend Function GetVersionLabel() As System.Windows.Forms.Label
+    Friend Function GetDayLabel() As System.Windows.Forms.Label
         Return _dayLabel
     End Function
 
-    Friend Function GetNoteLabel() As System.Windows.Forms.Label
+    Friend Function GetHourLabel() As System.Windows.Forms.Label
         Return _hourLabel
     End Function
 
-    Friend Function GetHintLabel() As System.Windows.Forms.Label
+    Friend Function GetMinuteLabel() As System.Windows.Forms.Label
         Return _minuteLabel
     End Function
 
-    Friend Function GetCountLabel() As System.Windows.Forms.Label
+    Friend Function GetSecondLabel() As System.Windows.Forms.Label
         Return _secondLabel
     End Function
 

@@ -133,46 +133,46 @@ Partial Public Class Form1
             Else
                 Counter6 = Counter6 + 1
             End If
-            GetPriceLabel2.Text = Counter1
+            GetYearLabel.Text = Counter1
             ' Month, day, hour, minute and second are padded to two digits, e.g. 7 becomes "07".
             If Counter2 < 10 Then
-                GetDateLabel2.Text = "0" & Counter2
+                GetMonthLabel.Text = "0" & Counter2
             Else
-                GetDateLabel2.Text = Counter2
+                GetMonthLabel.Text = Counter2
             End If
             If Counter3 < 10 Then
-                GetVersionLabel.Text = "0" & Counter3
+                GetDayLabel.Text = "0" & Counter3
             Else
-                GetVersionLabel.Text = Counter3
+                GetDayLabel.Text = Counter3
             End If
             If Counter4 < 10 Then
-                GetNoteLabel.Text = "0" & Counter4
+                GetHourLabel.Text = "0" & Counter4
             Else
-                GetNoteLabel.Text = Counter4
+                GetHourLabel.Text = Counter4
             End If
             If Counter5 < 10 Then
-                GetHintLabel.Text = "0" & Counter5
+                GetMinuteLabel.Text = "0" & Counter5
             Else
-                GetHintLabel.Text = Counter5
+                GetMinuteLabel.Text = Counter5
             End If
             If Counter6 < 10 Then
-                GetCountLabel.Text = "0" & Counter6
+                GetSecondLabel.Text = "0" & Counter6
             Else
-                GetCountLabel.Text = Counter6
+                GetSecondLabel.Text = Counter6
             End If
             ' Only disabled boxes follow the clock, so an enabled box keeps whatever the user
             ' typed.
             If TextBox10.Enabled = False Then
-                TextBox10.Text = GetPriceLabel2.Text + "-" + GetDateLabel2.Text + "-" + GetVersionLabel.Text
-                TextBox9.Text = GetNoteLabel.Text + ":" + GetHintLabel.Text + ":" + GetCountLabel.Text
+                TextBox10.Text = GetYearLabel.Text + "-" + GetMonthLabel.Text + "-" + GetDayLabel.Text
+                TextBox9.Text = GetHourLabel.Text + ":" + GetMinuteLabel.Text + ":" + GetSecondLabel.Text
             End If
             If GetContentTextBox.Enabled = False Then
-                GetContentTextBox.Text = GetPriceLabel2.Text + "-" + GetDateLabel2.Text + "-" + GetVersionLabel.Text
-                GetKeywordTextBox.Text = GetNoteLabel.Text + ":" + GetHintLabel.Text + ":" + GetCountLabel.Text
+                GetContentTextBox.Text = GetYearLabel.Text + "-" + GetMonthLabel.Text + "-" + GetDayLabel.Text
+                GetKeywordTextBox.Text = GetHourLabel.Text + ":" + GetMinuteLabel.Text + ":" + GetSecondLabel.Text
             End If
             If GetLinkBox.Enabled = False Then
-                GetLinkBox.Text = GetPriceLabel2.Text + "-" + GetDateLabel2.Text + "-" + GetVersionLabel.Text
-                GetKeywordBox.Text = GetNoteLabel.Text + ":" + GetHintLabel.Text + ":" + GetCountLabel.Text
+                GetLinkBox.Text = GetYearLabel.Text + "-" + GetMonthLabel.Text + "-" + GetDayLabel.Text
+                GetKeywordBox.Text = GetHourLabel.Text + ":" + GetMinuteLabel.Text + ":" + GetSecondLabel.Text
             End If
             Application.DoEvents()
         Catch ex As Exception

@@ -214,7 +214,7 @@ Public Class Form1JobListTests
     End Function
 
     Private Shared Function Clock(ByVal f As Form1) As Date
-        Return New Date(f.GetPriceLabel2().Text, f.GetDateLabel2().Text, f.GetVersionLabel().Text, f.GetNoteLabel().Text, f.GetHintLabel().Text, f.GetCountLabel().Text)
+        Return New Date(f.GetYearLabel().Text, f.GetMonthLabel().Text, f.GetDayLabel().Text, f.GetHourLabel().Text, f.GetMinuteLabel().Text, f.GetSecondLabel().Text)
     End Function
 
 End Class
