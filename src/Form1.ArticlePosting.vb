@@ -151,14 +151,14 @@ Partial Public Class Form1
 
             ' Holds the number of site boxes to scan. Zero skips everything. A non-numeric value
             ' throws and is logged.
-            If CShort(Me.ScanMaxCountTextBox.Text) <> 0 Then
+            If CShort(Me.GetGroupCountLabel().Text) <> 0 Then
                 checkedInt = MsgBox("是否删除选中的站点?", vbOKCancel)
                 If checkedInt = vbOK Then
                     '读取数据库
                     webID.Open("Provider=MSDASQL.1;Persist Security Info=False;Extended Properties=""Mode=ReadWrite|Share Deny None;DataSource=;Password=;Extended Properties=DRIVER=Microsoft Access Driver (*.mdb);UID=admin;UserCommitSync=Yes;FIL=MS Access;PageTimeout=5;MaxScanRows=8;MaxBufferSize=2048;Threads=3;SafeTransactions=0;DBQ=" & Application.StartupPath & "\web\Database\iweb.mdb;""", "", "", -1)
                     ' Scans the first N entries of F1CheckBox2. N must not exceed the list's
                     ' count, or the index throws into the Catch block.
-                    For ScanI = 0 To Int(Me.ScanMaxCountTextBox.Text) - 1  '循环删除控件
+                    For ScanI = 0 To Int(Me.GetGroupCountLabel().Text) - 1  '循环删除控件
                         If CType(F1CheckBox2(ScanI), CheckBox).CheckState = CheckState.Checked Then
                             checkedInt = InStr(1, CType(F1CheckBox2(ScanI), CheckBox).Text, "本组共有")
                             Getsite = CType(F1CheckBox2(ScanI), CheckBox).Text.Substring(0, checkedInt - 1)

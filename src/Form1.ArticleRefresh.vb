@@ -17,7 +17,7 @@ Partial Public Class Form1
             Me.F1CheckBox4.Clear()
             Me.GetSettingsPanel2().Controls.Clear()
             Me.GetContentPanel().Controls.Clear()
-            Me.GetDateLabel().Text = "0"
+            Me.GetArticleCountLabel().Text = "0"
             AppendArticleCheckBoxes(myconn, myrs)
         Catch f As Exception
             If myconn.State = ADODB.ObjectStateEnum.adStateOpen Then myconn.Close()
@@ -41,7 +41,7 @@ Partial Public Class Form1
     Private Sub AppendArticleCheckBoxes(ByVal myconn1 As ADODB.Connection, ByVal myrs1 As ADODB.Recordset)
         ' The label holds how many article checkboxes already exist; 0 loads every article,
         ' otherwise numbering continues after the existing boxes.
-        Dim g As Integer = Me.GetDateLabel().Text
+        Dim g As Integer = Me.GetArticleCountLabel().Text
         Dim sql_rs As String
         If g = 0 Then
             sql_rs = "SELECT *  FROM [lrtd_text]"
@@ -81,7 +81,7 @@ Partial Public Class Form1
             AddHandler aa.Click, AddressOf articlepostcheckBox_Click
             myrs1.MoveNext()
             ' Stored each row so the next refresh appends instead of rebuilding.
-            Me.GetDateLabel().Text = CStr(g)
+            Me.GetArticleCountLabel().Text = CStr(g)
             Me.GetSettingsPanel2().Refresh()
             Me.GetContentPanel().Refresh()
             Application.DoEvents()

@@ -1385,7 +1385,7 @@ Partial Class Form1
         Return Timer_获取推广数据
     End Function
 
-    Friend Function GetRefreshTimer2() As System.Windows.Forms.Timer
+    Friend Function GetClockTimer() As System.Windows.Forms.Timer
         Return _clockTimer
     End Function
 
@@ -1445,7 +1445,7 @@ Partial Class Form1
         Return _articlePanel
     End Function
 
-    Friend Function GetDateLabel() As System.Windows.Forms.Label
+    Friend Function GetArticleCountLabel() As System.Windows.Forms.Label
         Return _articleCountLabel
     End Function
 
@@ -1580,15 +1580,6 @@ Partial Class Form1
     Friend Function GetSourceCombo() As System.Windows.Forms.ComboBox
         Return _sourceCombo
     End Function
-
-    ''' <summary>
-    ''' The number of site entries to scan for deletion: the count that LoadCheckBoxes shows.
-    ''' </summary>
-    Friend ReadOnly Property ScanMaxCountTextBox As System.Windows.Forms.Label
-        Get
-            Return _groupCountLabel
-        End Get
-    End Property
 
     Friend WithEvents ColumnHeader5 As System.Windows.Forms.ColumnHeader
     Friend WithEvents ColumnHeader6 As System.Windows.Forms.ColumnHeader

@@ -34,14 +34,14 @@ Partial Public Class Form1
         Try
             GetRefreshTimer().Enabled = False
 
-            If CShort(GetDateLabel().Text) <> 0 Then
+            If CShort(GetArticleCountLabel().Text) <> 0 Then
                 ' MsgBox returns 1 for OK, so Cancel leaves everything untouched.
                 Dim a As Short = MsgBox("确定批量删除所勾选的分组吗？", MsgBoxStyle.OkCancel)
                 If a = 1 Then
                     conFromGroup.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Application.StartupPath & "\user.mdb", "", "", ADODB.ConnectOptionEnum.adConnectUnspecified)
                     ' The loop bound comes from the label text, not F1CheckBox3.Count, so it
                     ' assumes the two agree.
-                    For grid = 0 To Int(GetDateLabel().Text) - 1
+                    For grid = 0 To Int(GetArticleCountLabel().Text) - 1
                         If CType(F1CheckBox3(grid), CheckBox).CheckState = CheckState.Checked Then
                             ' InStr is 1-based and gives 0 when the marker is missing. So
                             ' Substring(0, j - 1) keeps the text before "|", for example

@@ -72,7 +72,7 @@ Partial Public Class Form1
             LoadCheckBoxesFromDatabase()
             LoadReplies()
             AdvanceClock()
-            GetRefreshTimer2.Enabled = True
+            GetClockTimer.Enabled = True
             GetRefreshTimer.Enabled = True
             formstatus.Close()
             ' Every file in Images is deleted at each start. A missing folder throws here, so the

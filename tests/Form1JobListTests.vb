@@ -42,7 +42,7 @@ Public Class Form1JobListTests
     Public Sub ClockAdvancesAndTheDisabledBoxesFollowIt()
         Using f As New Form1
             f.Show()
-            f.GetRefreshTimer2().Enabled = False
+            f.GetClockTimer().Enabled = False
             f.TextBox10.Enabled = False
             Dim shown = Clock(f)
             Assert.True(Math.Abs((shown - Now).TotalSeconds) < 3)
