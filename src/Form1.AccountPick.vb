@@ -4,7 +4,7 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
     Public articleCheckTime As DateTime
-    ' The account part of the entry picked last; the save mode in GetPriceLabel is another thing.
+    ' The account part of the entry picked last; the save mode in GetSaveModeLabel is another thing.
     Public articleCheckItem As String
 
     ''' <summary>

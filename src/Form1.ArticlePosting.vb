@@ -6,7 +6,7 @@ Partial Public Class Form1
     ''' against this time.
     ''' </summary>
     Public articlepostCheckTime As Date
-    ' The category picked last; the save mode in GetPriceLabel is another thing.
+    ' The category picked last; the save mode in GetSaveModeLabel is another thing.
     Public articlepostCheckItem As String
 
 

@@ -42,7 +42,7 @@ Partial Public Class Form1
 
             ' "添加" selects add mode. Any other text is taken as a row id in table 1 of 7.mdb, and
             ' CInt further down throws on non-numeric text, which lands in the Catch.
-            If Me.GetPriceLabel().Text = "添加" Then
+            If Me.GetSaveModeLabel().Text = "添加" Then
 
                 sqlmanyuan_2003.Open("provider=microsoft.jet.oledb.4.0;data source=" & System.Windows.Forms.Application.StartupPath & "\7.mdb") '历史记录
                 ' The newest task's row: none while table 1 is empty, which starts a new task.
@@ -91,7 +91,7 @@ Partial Public Class Form1
                     ' only what comes before the first space.
                     articleFirstcheckBox.Text = sqlmanyuan_2003_rs_4.Fields("作品题目").Value & " " & Me.GetUrlTextBox2().Text
 
-                    Me.GetPriceLabel().Text = sqlmanyuan_2003_rs_4.Fields("首发站点").Value
+                    Me.GetSaveModeLabel().Text = sqlmanyuan_2003_rs_4.Fields("首发站点").Value
 
                     If F1CheckBox3.Count = 0 Then
                         articleFirstcheckBox.Top = 5
@@ -144,7 +144,7 @@ Partial Public Class Form1
 
                     articleFirstcheckBox.Text = sqlmanyuan_2003_rs_4.Fields("作品题目").Value & " " & Me.GetUrlTextBox2().Text
 
-                    Me.GetPriceLabel().Text = sqlmanyuan_2003_rs_4.Fields("首发站点").Value
+                    Me.GetSaveModeLabel().Text = sqlmanyuan_2003_rs_4.Fields("首发站点").Value
 
                     If F1CheckBox3.Count = 0 Then
                         articleFirstcheckBox.Top = 5
@@ -179,11 +179,11 @@ Partial Public Class Form1
                 sqlmanyuan_2003.Close()
                 ' The label becomes 0, so a later save takes the edit branch unless ClearInputs
                 ' resets it first.
-                Me.GetPriceLabel().Text = 0
+                Me.GetSaveModeLabel().Text = 0
             Else
                 '修改修改原有的
                 sqlmanyuan_2003_rs_3.Open("provider=microsoft.jet.oledb.4.0;data source=" & System.Windows.Forms.Application.StartupPath & "\7.mdb")
-                rwsql = "select * from 1 where id=" & CInt(Me.GetPriceLabel().Text)
+                rwsql = "select * from 1 where id=" & CInt(Me.GetSaveModeLabel().Text)
                 sqlmanyuan_2003_rs_4.Open(rwsql, sqlmanyuan_2003_rs_3, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                 If Not sqlmanyuan_2003_rs_4.EOF And Not sqlmanyuan_2003_rs_4.BOF Then
                     sqlmanyuan_2003_rs_1.Open("provider=microsoft.jet.oledb.4.0;data source=" & System.Windows.Forms.Application.StartupPath & "\历史任务" & sqlmanyuan_2003_rs_4.Fields("首发站点").Value & ".mdb") '接下来操作历史任务XX.mdb
@@ -258,7 +258,7 @@ Partial Public Class Form1
     ''' Putting "添加" back makes the next save create a new entry instead of editing the last id.
     ''' </summary>
     Private Sub ClearInputs(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Me.GetPriceLabel().Text = "添加"
+        Me.GetSaveModeLabel().Text = "添加"
         Me.GetUrlTextBox2().Text = ""
         Me.GetPreviewBrowser2().Document.Window.Frames("0").Document.Body.InnerHtml = ""
     End Sub

@@ -141,7 +141,7 @@ Partial Class Form1
         Me.Button11 = New System.Windows.Forms.Button()
         Me.Label44 = New System.Windows.Forms.Label()
         Me._articleTitleBox = New System.Windows.Forms.TextBox()
-        Me._priceLabel = New System.Windows.Forms.Label()
+        Me._saveModeLabel = New System.Windows.Forms.Label()
         Me._timeLabel2 = New System.Windows.Forms.Label()
         Me.WebBrowser2 = New System.Windows.Forms.WebBrowser()
         Me.Button14 = New System.Windows.Forms.Button()
@@ -685,12 +685,12 @@ Partial Class Form1
         Me._articleTitleBox.Name = "_articleTitleBox"
         Me._articleTitleBox.Size = New System.Drawing.Size(400, 21)
         '
-        '_priceLabel
+        '_saveModeLabel
         '
-        Me._priceLabel.Location = New System.Drawing.Point(730, 10)
-        Me._priceLabel.Name = "_priceLabel"
-        Me._priceLabel.Size = New System.Drawing.Size(80, 14)
-        Me._priceLabel.Text = "添加"
+        Me._saveModeLabel.Location = New System.Drawing.Point(730, 10)
+        Me._saveModeLabel.Name = "_saveModeLabel"
+        Me._saveModeLabel.Size = New System.Drawing.Size(80, 14)
+        Me._saveModeLabel.Text = "添加"
         '
         '_timeLabel2
         '
@@ -1178,7 +1178,7 @@ Partial Class Form1
         Me.TabPage3.Controls.Add(Me.Button11)
         Me.TabPage3.Controls.Add(Me.Label44)
         Me.TabPage3.Controls.Add(Me._articleTitleBox)
-        Me.TabPage3.Controls.Add(Me._priceLabel)
+        Me.TabPage3.Controls.Add(Me._saveModeLabel)
         Me.TabPage3.Controls.Add(Me._timeLabel2)
         Me.TabPage3.Controls.Add(Me.WebBrowser2)
         Me.TabPage3.Controls.Add(Me.Button14)
@@ -1338,7 +1338,7 @@ Partial Class Form1
     Friend WithEvents _articlePanel As System.Windows.Forms.Panel
     Friend WithEvents _articleCountLabel As System.Windows.Forms.Label
     Friend WithEvents _articleTitleBox As System.Windows.Forms.TextBox
-    Friend WithEvents _priceLabel As System.Windows.Forms.Label
+    Friend WithEvents _saveModeLabel As System.Windows.Forms.Label
     Friend WithEvents _timeLabel2 As System.Windows.Forms.Label
     Friend WithEvents _contentPanel As System.Windows.Forms.Panel
     Friend WithEvents _resultPanel As System.Windows.Forms.Panel
@@ -1453,8 +1453,8 @@ Partial Class Form1
         Return _articleTitleBox
     End Function
 
-    Friend Function GetPriceLabel() As System.Windows.Forms.Label
-        Return _priceLabel
+    Friend Function GetSaveModeLabel() As System.Windows.Forms.Label
+        Return _saveModeLabel
     End Function
 
     Friend Function GetTimeLabel2() As System.Windows.Forms.Label

@@ -100,7 +100,7 @@ Partial Public Class Form1
                         GetContentPanel().Refresh()
 
                         LoadArticleCheckBoxes()
-                        GetPriceLabel().Text = 0
+                        GetSaveModeLabel().Text = 0
                     End If
                 End If
             End If

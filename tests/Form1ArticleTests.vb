@@ -127,9 +127,9 @@ Public Class Form1ArticleTests
         Fill("7.mdb", "1", "id")
         Using f = Open()
             f.GetUrlTextBox2().Text = "x"
-            f.GetPriceLabel().Text = "5"
+            f.GetSaveModeLabel().Text = "5"
             Assert.Throws(Of NullReferenceException)(Sub() Press(f.Button15))
-            Assert.Equal("添加", f.GetPriceLabel().Text)
+            Assert.Equal("添加", f.GetSaveModeLabel().Text)
             Assert.Equal("", f.GetUrlTextBox2().Text)
             Assert.Throws(Of NullReferenceException)(Sub() Press(f.Button14))
             Assert.Equal("", Col("7.mdb", "1", "id"))
