@@ -177,7 +177,7 @@ Partial Class Form1
         Me.Button29 = New System.Windows.Forms.Button()
         Me.Button30 = New System.Windows.Forms.Button()
         Me.Button31 = New System.Windows.Forms.Button()
-        Me._timeLabel = New System.Windows.Forms.Label()
+        Me._lastPostIdLabel = New System.Windows.Forms.Label()
         Me._settingsPanel = New System.Windows.Forms.Panel()
         Me._footerLabel = New System.Windows.Forms.Label()
         Me.Button32 = New System.Windows.Forms.Button()
@@ -957,12 +957,12 @@ Partial Class Form1
         Me.Button31.Text = "删除勾选"
         Me.Button31.UseVisualStyleBackColor = True
         '
-        '_timeLabel
+        '_lastPostIdLabel
         '
-        Me._timeLabel.Location = New System.Drawing.Point(280, 124)
-        Me._timeLabel.Name = "_timeLabel"
-        Me._timeLabel.Size = New System.Drawing.Size(40, 14)
-        Me._timeLabel.Visible = False
+        Me._lastPostIdLabel.Location = New System.Drawing.Point(280, 124)
+        Me._lastPostIdLabel.Name = "_lastPostIdLabel"
+        Me._lastPostIdLabel.Size = New System.Drawing.Size(40, 14)
+        Me._lastPostIdLabel.Visible = False
         '
         '_settingsPanel
         '
@@ -1232,7 +1232,7 @@ Partial Class Form1
         Me.TabPage5.Controls.Add(Me.Button29)
         Me.TabPage5.Controls.Add(Me.Button30)
         Me.TabPage5.Controls.Add(Me.Button31)
-        Me.TabPage5.Controls.Add(Me._timeLabel)
+        Me.TabPage5.Controls.Add(Me._lastPostIdLabel)
         Me.TabPage5.Controls.Add(Me._settingsPanel)
         Me.TabPage5.Controls.Add(Me._footerLabel)
         Me.TabPage5.Controls.Add(Me.Button32)
@@ -1357,7 +1357,7 @@ Partial Class Form1
     Friend WithEvents _primaryButton As System.Windows.Forms.Button
     Friend WithEvents _accountPanel As System.Windows.Forms.Panel
     Friend WithEvents _sendCountLabel As System.Windows.Forms.Label
-    Friend WithEvents _timeLabel As System.Windows.Forms.Label
+    Friend WithEvents _lastPostIdLabel As System.Windows.Forms.Label
     Friend WithEvents _settingsPanel As System.Windows.Forms.Panel
     Friend WithEvents _footerLabel As System.Windows.Forms.Label
     Friend WithEvents _newReplyButton As System.Windows.Forms.Button
@@ -1529,8 +1529,8 @@ Partial Class Form1
         Return _sendCountLabel
     End Function
 
-    Friend Function GetTimeLabel() As System.Windows.Forms.Label
-        Return _timeLabel
+    Friend Function GetLastPostIdLabel() As System.Windows.Forms.Label
+        Return _lastPostIdLabel
     End Function
 
     Friend Function GetSettingsPanel() As System.Windows.Forms.Panel

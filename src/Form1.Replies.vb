@@ -253,7 +253,7 @@ Partial Public Class Form1
                     GetAccountPanel().Controls.Clear()
                     GetAccountPanel().Refresh()
                     LoadCheckBoxesFromDatabase()
-                    GetTimeLabel().Text = 0
+                    GetLastPostIdLabel().Text = 0
                 End If
             End If
         Catch ex As Exception

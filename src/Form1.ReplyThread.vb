@@ -32,9 +32,9 @@ Partial Public Class Form1
             postsecondRtepeatPos = InStr(postRawText, ") 已完成发帖")
 
             If postsecondRtepeatPos > 0 Then
-                ' The ID is compared with the one remembered from the previous click. GetTimeLabel
+                ' The ID is compared with the one remembered from the previous click. GetLastPostIdLabel
                 ' acts as the store for that pending ID.
-                If postRawText.Substring(0, postsecondRtepeatPos - 1) = GetTimeLabel.Text Then
+                If postRawText.Substring(0, postsecondRtepeatPos - 1) = GetLastPostIdLabel.Text Then
                     ' DateDiff with "d" counts midnights crossed, not elapsed 24-hour spans. A
                     ' first click at 23:59 and a second at 00:01 give 1 and still open the task. A
                     ' second click two calendar days later gives 2 and only restarts the wait.
@@ -546,13 +546,13 @@ Partial Public Class Form1
                     Else
                         ' The ID matches but the day window has run out. The same entry is
                         ' remembered again with a fresh time, so the next click opens it.
-                        GetTimeLabel.Text = postRawText.Substring(0, postsecondRtepeatPos - 1)
+                        GetLastPostIdLabel.Text = postRawText.Substring(0, postsecondRtepeatPos - 1)
                         postreCheckTime = Now
                     End If
                 Else
                     ' A different entry was clicked, so it replaces the remembered ID and time. A
                     ' later click on this same entry completes the two-click open.
-                    GetTimeLabel.Text = postRawText.Substring(0, postsecondRtepeatPos - 1)
+                    GetLastPostIdLabel.Text = postRawText.Substring(0, postsecondRtepeatPos - 1)
                     postreCheckTime = Now
                 End If
             End If

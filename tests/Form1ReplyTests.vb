@@ -87,7 +87,7 @@ Public Class Form1ReplyTests
             Press(f.Button31)
             Assert.Equal("1甲|2丙|", Query("pellaren.mdb", "select ID || Title from FirstReply order by ID"))
             Assert.Equal(1, f.F1CheckBox5.Count)
-            Assert.Equal("0", f.GetTimeLabel().Text)
+            Assert.Equal("0", f.GetLastPostIdLabel().Text)
         End Using
     End Sub
 
