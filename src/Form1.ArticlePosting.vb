@@ -238,20 +238,20 @@ Partial Public Class Form1
 
 
     Private Sub ToggleControlsEnabled(ByVal sender As Object, ByVal e As EventArgs)
-        ' Unchecked disables the content and keyword boxes and greys them to RGB 240. Checked
+        ' Unchecked disables the run date and time boxes and greys them to RGB 240. Checked
         ' re-enables them in white, and the button caption changes with the state.
         If Me.GetAutoRunCheckBox.CheckState = CheckState.Unchecked Then
-            Me.GetContentTextBox.Enabled = False
-            Me.GetKeywordTextBox.Enabled = False
+            Me.GetRunDateBox.Enabled = False
+            Me.GetRunTimeBox.Enabled = False
             Me.GetStopButton.Text = "广告号"
-            Me.GetContentTextBox.BackColor = System.Drawing.Color.FromArgb(CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer))
-            Me.GetKeywordTextBox.BackColor = System.Drawing.Color.FromArgb(CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer))
+            Me.GetRunDateBox.BackColor = System.Drawing.Color.FromArgb(CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer))
+            Me.GetRunTimeBox.BackColor = System.Drawing.Color.FromArgb(CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer))
         Else
-            Me.GetContentTextBox.Enabled = True
-            Me.GetKeywordTextBox.Enabled = True
+            Me.GetRunDateBox.Enabled = True
+            Me.GetRunTimeBox.Enabled = True
             Me.GetStopButton.Text = "回应类型"
-            Me.GetContentTextBox.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
-            Me.GetKeywordTextBox.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+            Me.GetRunDateBox.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+            Me.GetRunTimeBox.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         End If
 
 

@@ -159,8 +159,8 @@ Partial Class Form1
         Me._userLabel = New System.Windows.Forms.Label()
         Me._autoRunCheckBox = New System.Windows.Forms.CheckBox()
         Me.Label52 = New System.Windows.Forms.Label()
-        Me._contentTextBox = New System.Windows.Forms.TextBox()
-        Me._keywordTextBox = New System.Windows.Forms.TextBox()
+        Me._runDateBox = New System.Windows.Forms.TextBox()
+        Me._runTimeBox = New System.Windows.Forms.TextBox()
         Me._stopButton = New System.Windows.Forms.Button()
         Me.Label45 = New System.Windows.Forms.Label()
         Me._categoryCombo = New System.Windows.Forms.ComboBox()
@@ -820,19 +820,19 @@ Partial Class Form1
         Me.Label52.Name = "Label52"
         Me.Label52.Text = "推广时间"
         '
-        '_contentTextBox
+        '_runDateBox
         '
-        Me._contentTextBox.Location = New System.Drawing.Point(696, 28)
-        Me._contentTextBox.Name = "_contentTextBox"
-        Me._contentTextBox.Size = New System.Drawing.Size(100, 21)
-        Me._contentTextBox.Enabled = False
+        Me._runDateBox.Location = New System.Drawing.Point(696, 28)
+        Me._runDateBox.Name = "_runDateBox"
+        Me._runDateBox.Size = New System.Drawing.Size(100, 21)
+        Me._runDateBox.Enabled = False
         '
-        '_keywordTextBox
+        '_runTimeBox
         '
-        Me._keywordTextBox.Location = New System.Drawing.Point(802, 28)
-        Me._keywordTextBox.Name = "_keywordTextBox"
-        Me._keywordTextBox.Size = New System.Drawing.Size(80, 21)
-        Me._keywordTextBox.Enabled = False
+        Me._runTimeBox.Location = New System.Drawing.Point(802, 28)
+        Me._runTimeBox.Name = "_runTimeBox"
+        Me._runTimeBox.Size = New System.Drawing.Size(80, 21)
+        Me._runTimeBox.Enabled = False
         '
         '_stopButton
         '
@@ -1205,8 +1205,8 @@ Partial Class Form1
         Me.TabPage4.Controls.Add(Me._userLabel)
         Me.TabPage4.Controls.Add(Me._autoRunCheckBox)
         Me.TabPage4.Controls.Add(Me.Label52)
-        Me.TabPage4.Controls.Add(Me._contentTextBox)
-        Me.TabPage4.Controls.Add(Me._keywordTextBox)
+        Me.TabPage4.Controls.Add(Me._runDateBox)
+        Me.TabPage4.Controls.Add(Me._runTimeBox)
         Me.TabPage4.Controls.Add(Me._stopButton)
         Me.TabPage4.Controls.Add(Me.Label45)
         Me.TabPage4.Controls.Add(Me._categoryCombo)
@@ -1345,8 +1345,8 @@ Partial Class Form1
     Friend WithEvents _groupCountLabel As System.Windows.Forms.Label
     Friend WithEvents _userLabel As System.Windows.Forms.Label
     Friend WithEvents _autoRunCheckBox As System.Windows.Forms.CheckBox
-    Friend WithEvents _contentTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents _keywordTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents _runDateBox As System.Windows.Forms.TextBox
+    Friend WithEvents _runTimeBox As System.Windows.Forms.TextBox
     Friend WithEvents _stopButton As System.Windows.Forms.Button
     Friend WithEvents _categoryCombo As System.Windows.Forms.ComboBox
     Friend WithEvents _agreeCheckBox As System.Windows.Forms.CheckBox
@@ -1481,12 +1481,12 @@ Partial Class Form1
         Return _autoRunCheckBox
     End Function
 
-    Friend Function GetContentTextBox() As System.Windows.Forms.TextBox
-        Return _contentTextBox
+    Friend Function GetRunDateBox() As System.Windows.Forms.TextBox
+        Return _runDateBox
     End Function
 
-    Friend Function GetKeywordTextBox() As System.Windows.Forms.TextBox
-        Return _keywordTextBox
+    Friend Function GetRunTimeBox() As System.Windows.Forms.TextBox
+        Return _runTimeBox
     End Function
 
     Friend Function GetStopButton() As System.Windows.Forms.Button

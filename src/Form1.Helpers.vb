@@ -166,9 +166,9 @@ Partial Public Class Form1
                 TextBox10.Text = GetYearLabel.Text + "-" + GetMonthLabel.Text + "-" + GetDayLabel.Text
                 TextBox9.Text = GetHourLabel.Text + ":" + GetMinuteLabel.Text + ":" + GetSecondLabel.Text
             End If
-            If GetContentTextBox.Enabled = False Then
-                GetContentTextBox.Text = GetYearLabel.Text + "-" + GetMonthLabel.Text + "-" + GetDayLabel.Text
-                GetKeywordTextBox.Text = GetHourLabel.Text + ":" + GetMinuteLabel.Text + ":" + GetSecondLabel.Text
+            If GetRunDateBox.Enabled = False Then
+                GetRunDateBox.Text = GetYearLabel.Text + "-" + GetMonthLabel.Text + "-" + GetDayLabel.Text
+                GetRunTimeBox.Text = GetHourLabel.Text + ":" + GetMinuteLabel.Text + ":" + GetSecondLabel.Text
             End If
             If GetLinkBox.Enabled = False Then
                 GetLinkBox.Text = GetYearLabel.Text + "-" + GetMonthLabel.Text + "-" + GetDayLabel.Text

@@ -18,7 +18,7 @@ Partial Public Class Form1
         Dim con As New ADODB.Connection
         Dim rs, rs1 As New ADODB.Recordset
         Dim oSection As String, sm1, sm2 As String, zdy As Integer
-        strTime = FormatDateTime(Trim(GetContentTextBox().Text) & StringResources.StringTable.GetString(41264) & Trim(GetKeywordTextBox().Text), DateFormat.GeneralDate)
+        strTime = FormatDateTime(Trim(GetRunDateBox().Text) & StringResources.StringTable.GetString(41264) & Trim(GetRunTimeBox().Text), DateFormat.GeneralDate)
         araStr = ""
         Try
             If F1CheckBox2.Count > 0 And F1CheckBox4.Count > 0 Then

@@ -244,15 +244,15 @@ Partial Public Class Form1
 
 
     ''' <summary>
-    ''' The keyword and content boxes are editable only while the auto-run box is ticked.
+    ''' The run date and time boxes are editable only while the auto-run box is ticked.
     ''' </summary>
     Private Sub SetDependentControlsEnabled(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If GetAutoRunCheckBox().CheckState = CheckState.Checked Then
-            GetKeywordTextBox().Enabled = True
-            GetContentTextBox().Enabled = True
+            GetRunTimeBox().Enabled = True
+            GetRunDateBox().Enabled = True
         Else
-            GetKeywordTextBox().Enabled = False
-            GetContentTextBox().Enabled = False
+            GetRunTimeBox().Enabled = False
+            GetRunDateBox().Enabled = False
         End If
     End Sub
 

@@ -174,17 +174,17 @@ Public Class Form1ArticleTests
     Public Sub AutoRunTimeIsEditableOnlyWhenTicked()
         Using f = Open()
             f.GetAutoRunCheckBox().Checked = True
-            Assert.True(f.GetContentTextBox().Enabled And f.GetKeywordTextBox().Enabled)
+            Assert.True(f.GetRunDateBox().Enabled And f.GetRunTimeBox().Enabled)
             Assert.Equal("回应类型", f.GetStopButton().Text)
-            f.GetContentTextBox().Text = "x"
+            f.GetRunDateBox().Text = "x"
             f.GetAutoRunCheckBox().Checked = False
-            Assert.False(f.GetContentTextBox().Enabled Or f.GetKeywordTextBox().Enabled)
+            Assert.False(f.GetRunDateBox().Enabled Or f.GetRunTimeBox().Enabled)
             Assert.Equal("广告号", f.GetStopButton().Text)
             Dim deadline As Date = Now.AddSeconds(1.5)
             While Now < deadline
                 Application.DoEvents()
             End While
-            Assert.Equal(Now.ToString("yyyy-MM-dd"), f.GetContentTextBox().Text)
+            Assert.Equal(Now.ToString("yyyy-MM-dd"), f.GetRunDateBox().Text)
         End Using
     End Sub
 
