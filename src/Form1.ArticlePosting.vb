@@ -199,7 +199,7 @@ Partial Public Class Form1
                     GetResultPanel.Controls.Clear()
                     GetResultPanel.Refresh()
                     LoadCheckBoxes()
-                    GetUserLabel.Text = CInt(0)
+                    GetUserLabel.Text = 0
 
 
                 End If
@@ -244,14 +244,14 @@ Partial Public Class Form1
             Me.GetRunDateBox.Enabled = False
             Me.GetRunTimeBox.Enabled = False
             Me.GetStopButton.Text = "广告号"
-            Me.GetRunDateBox.BackColor = System.Drawing.Color.FromArgb(CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer))
-            Me.GetRunTimeBox.BackColor = System.Drawing.Color.FromArgb(CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer))
+            Me.GetRunDateBox.BackColor = Color.FromArgb(240, 240, 240)
+            Me.GetRunTimeBox.BackColor = Color.FromArgb(240, 240, 240)
         Else
             Me.GetRunDateBox.Enabled = True
             Me.GetRunTimeBox.Enabled = True
             Me.GetStopButton.Text = "回应类型"
-            Me.GetRunDateBox.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
-            Me.GetRunTimeBox.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+            Me.GetRunDateBox.BackColor = Color.FromArgb(255, 255, 255)
+            Me.GetRunTimeBox.BackColor = Color.FromArgb(255, 255, 255)
         End If
 
 
@@ -262,7 +262,7 @@ Partial Public Class Form1
 
         If F1CheckBox4.Count > 0 Then
 
-            For i As Int16 = 0 To CInt(F1CheckBox4.Count - 1)
+            For i As Int16 = 0 To F1CheckBox4.Count - 1
                 CType(F1CheckBox4(i), CheckBox).CheckState = CheckState.Checked
 
             Next
@@ -273,7 +273,7 @@ Partial Public Class Form1
     Private Sub CheckAllGroupBoxes(ByVal sender As Object, ByVal e As EventArgs)
         If F1CheckBox2.Count > 0 Then
 
-            For i As Int16 = 0 To CInt(F1CheckBox2.Count - 1)
+            For i As Int16 = 0 To F1CheckBox2.Count - 1
                 CType(F1CheckBox2(i), CheckBox).CheckState = CheckState.Checked
 
             Next
@@ -285,7 +285,7 @@ Partial Public Class Form1
 
         If F1CheckBox2.Count > 0 Then
 
-            For i As Int16 = 0 To CInt(F1CheckBox2.Count - 1)
+            For i As Int16 = 0 To F1CheckBox2.Count - 1
                 ' Only Checked and Unchecked are swapped. An Indeterminate box keeps its state.
                 If CType(F1CheckBox2(i), CheckBox).CheckState = CheckState.Checked Then
                     CType(F1CheckBox2(i), CheckBox).CheckState = CheckState.Unchecked
@@ -304,7 +304,7 @@ Partial Public Class Form1
         Dim i As Int16
 
         ' With an empty list the range is 0 To -1, so the loop body never runs.
-        For i = 0 To CInt(F1CheckBox4.Count - 1)
+        For i = 0 To F1CheckBox4.Count - 1
             If CType(F1CheckBox4(i), CheckBox).CheckState = CheckState.Checked Then
                 CType(F1CheckBox4(i), CheckBox).CheckState = CheckState.Unchecked
             ElseIf CType(F1CheckBox4(i), CheckBox).CheckState = CheckState.Unchecked Then

@@ -180,7 +180,7 @@ Partial Public Class Form1
                 F1CheckBox2(grid).Visible = True
                 grid = grid + 1
 
-                AddHandler box2.Click, New EventHandler(AddressOf postFirstcheckBox_Click)
+                AddHandler box2.Click, AddressOf postFirstcheckBox_Click
                 rs2.MoveNext()
                 ' DoEvents lets other UI events run between rows while boxes are added.
                 Application.DoEvents()
