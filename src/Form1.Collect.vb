@@ -10,9 +10,9 @@ Partial Public Class Form1
             If CShort(Label4.Text) = 0 Then
                 Exit Sub
             Else
-                Dim obb As Int16 = MsgBox("确定要开始采集吗?", (MsgBoxStyle.OkCancel), Nothing)
+                Dim answer As Int16 = MsgBox("确定要开始采集吗?", (MsgBoxStyle.OkCancel), Nothing)
                 ' MsgBox returns 1 when OK is pressed.
-                If obb = 1 Then
+                If answer = 1 Then
                     conn.Open("Provider=MSDASQL;DSN=dianyeji;uid=dianyeji;pwd=YOUR_PASSWORD;Database=" & Application.StartupPath & "\dianyeji.mdb", "", "")
                     Dim I As Object
                     For I = 0 To Int(Label4.Text) - 1

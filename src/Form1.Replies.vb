@@ -211,13 +211,13 @@ Partial Public Class Form1
                     ' both must agree or indexing fails.
                     For i As Object = 0 To Int(GetSendCountLabel().Text) - 1
                         If CType(F1CheckBox5(i), CheckBox).CheckState = CheckState.Checked Then
-                            Dim detele As Short
+                            Dim markerPos As Short
                             Dim tmpstr As String
                             Dim execstr As String
                             ' Each entry begins with its numeric ID followed by ") 已完成发帖".
                             ' That prefix is what CInt turns into the row to delete.
-                            detele = InStr(1, CType(F1CheckBox5(i), CheckBox).Text, ") 已完成发帖")
-                            tmpstr = CType(F1CheckBox5(i), CheckBox).Text.Substring(0, detele - 1)
+                            markerPos = InStr(1, CType(F1CheckBox5(i), CheckBox).Text, ") 已完成发帖")
+                            tmpstr = CType(F1CheckBox5(i), CheckBox).Text.Substring(0, markerPos - 1)
                             execstr = "delete from firstreply where id=" & CInt(tmpstr)
                             ' Opening the recordset with a DELETE statement runs it without
                             ' returning rows.

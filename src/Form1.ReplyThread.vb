@@ -22,7 +22,7 @@ Partial Public Class Form1
         Dim postsecondRtepeatCon As New ADODB.Connection
         Dim checkpostsecondrtepeatrecord As New ADODB.Recordset
         Dim postsecondsql As String
-        Dim tdda As Short
+        Dim daysSince As Short
 
         Try
 
@@ -38,8 +38,8 @@ Partial Public Class Form1
                     ' DateDiff with "d" counts midnights crossed, not elapsed 24-hour spans. A
                     ' first click at 23:59 and a second at 00:01 give 1 and still open the task. A
                     ' second click two calendar days later gives 2 and only restarts the wait.
-                    tdda = DateDiff("d", postreCheckTime, Now)
-                    If tdda <= 1 Then
+                    daysSince = DateDiff("d", postreCheckTime, Now)
+                    If daysSince <= 1 Then
                         ' The task data lives in 网站数据.mdb beside the executable. The path follows
                         ' Application.StartupPath, not the current directory.
                         postsecondRtepeatCon.Open("provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Application.StartupPath & "\网站数据.mdb")
