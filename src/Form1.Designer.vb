@@ -15,42 +15,42 @@ Partial Class Form1
         F1CheckBox5 = New ArrayList
         F1CheckBox6 = New ArrayList
         AddHandler Me.Load, AddressOf OnFormLoad
-        AddHandler ListView1.SelectedIndexChanged, AddressOf UpdateDetailText
+        AddHandler ListView1.SelectedIndexChanged, AddressOf UpdateStartButtonText
         AddHandler Timer_获取推广数据.Tick, AddressOf RefreshArticleStatus_Click
         AddHandler _clockTimer.Tick, AddressOf OnTimerTick
         AddHandler _startButton3.Click, AddressOf ProcessSelectedItem
         AddHandler Button5.Click, AddressOf DeleteSelectedRecord
         AddHandler Button_打开窗口3.Click, AddressOf OpenForm3Click
-        AddHandler Button2.Click, AddressOf ExportCheckedItems2
+        AddHandler Button2.Click, AddressOf CollectCheckedItems
         AddHandler Button6.Click, AddressOf OpenForm2Centered
         AddHandler Button7.Click, AddressOf CheckAll
         AddHandler Button8.Click, AddressOf SaveCheckedRecords
         AddHandler Button9.Click, AddressOf CheckAllBoxes
         AddHandler Button10.Click, AddressOf InvertSelection
-        AddHandler Button11.Click, AddressOf ExportCheckedItems
+        AddHandler Button11.Click, AddressOf DeleteCheckedGroups
         AddHandler Button14.Click, AddressOf SaveCurrentPage
         AddHandler Button15.Click, AddressOf ClearInputs
         AddHandler Button16.Click, AddressOf RewriteFrameHtml
         AddHandler Button17.Click, AddressOf CheckAllSecondaryBoxes
         AddHandler Button122.Click, AddressOf InvertSecondaryBoxes
-        AddHandler Button222.Click, AddressOf CheckAllArticleBoxes
-        AddHandler Button26.Click, AddressOf InvertArticleBoxes
-        AddHandler Button27.Click, AddressOf ImportCheckedArticles
+        AddHandler Button222.Click, AddressOf CheckAllGroupBoxes
+        AddHandler Button26.Click, AddressOf InvertGroupBoxes
+        AddHandler Button27.Click, AddressOf DeleteCheckedSites
         AddHandler _autoRunCheckBox.CheckedChanged, AddressOf ToggleControlsEnabled
         AddHandler _autoRunCheckBox.CheckedChanged, AddressOf SetDependentControlsEnabled
         AddHandler _firstRadio.CheckedChanged, AddressOf OnEnableRadioChecked
-        AddHandler _disableRadio.CheckedChanged, AddressOf OnFirstRadioChecked
+        AddHandler _disableRadio.CheckedChanged, AddressOf OnDisableRadioChecked
         AddHandler _secondRadio.CheckedChanged, AddressOf OnSecondRadioChecked
         AddHandler Button13.Click, AddressOf Button13_Click
         AddHandler _primaryButton.Click, AddressOf SaveSelectedPromotions
         AddHandler Button28.Click, AddressOf ResetCheckBoxes
-        AddHandler Button29.Click, AddressOf CheckAllTemplates
-        AddHandler Button30.Click, AddressOf InvertTemplateSelection
-        AddHandler Button31.Click, AddressOf SaveCheckedTemplates
+        AddHandler Button29.Click, AddressOf CheckAllPosts
+        AddHandler Button30.Click, AddressOf InvertPostSelection
+        AddHandler Button31.Click, AddressOf DeleteCheckedPosts
         AddHandler Button32.Click, AddressOf CheckAllReplies
         AddHandler Button33.Click, AddressOf InvertReplySelection
         AddHandler _newReplyButton.Click, AddressOf ShowReplyWindow
-        AddHandler _deleteRepliesButton.Click, AddressOf ExportCheckedItems3
+        AddHandler _deleteRepliesButton.Click, AddressOf DeleteCheckedReplies
         AddHandler _addFirstReplyButton.Click, AddressOf ShowForm4Centered
         AddHandler _autoReplyCheck.CheckedChanged, AddressOf OnCheckStateChanged
         AddHandler _forwardQueueButton.Click, AddressOf ExportCheckedRecords
@@ -141,7 +141,7 @@ Partial Class Form1
         Me.Button11 = New System.Windows.Forms.Button()
         Me.Label44 = New System.Windows.Forms.Label()
         Me._articleTitleBox = New System.Windows.Forms.TextBox()
-        Me._priceLabel = New System.Windows.Forms.Label()
+        Me._saveModeLabel = New System.Windows.Forms.Label()
         Me._timeLabel2 = New System.Windows.Forms.Label()
         Me.WebBrowser2 = New System.Windows.Forms.WebBrowser()
         Me.Button14 = New System.Windows.Forms.Button()
@@ -159,8 +159,8 @@ Partial Class Form1
         Me._userLabel = New System.Windows.Forms.Label()
         Me._autoRunCheckBox = New System.Windows.Forms.CheckBox()
         Me.Label52 = New System.Windows.Forms.Label()
-        Me._contentTextBox = New System.Windows.Forms.TextBox()
-        Me._keywordTextBox = New System.Windows.Forms.TextBox()
+        Me._runDateBox = New System.Windows.Forms.TextBox()
+        Me._runTimeBox = New System.Windows.Forms.TextBox()
         Me._stopButton = New System.Windows.Forms.Button()
         Me.Label45 = New System.Windows.Forms.Label()
         Me._categoryCombo = New System.Windows.Forms.ComboBox()
@@ -177,7 +177,7 @@ Partial Class Form1
         Me.Button29 = New System.Windows.Forms.Button()
         Me.Button30 = New System.Windows.Forms.Button()
         Me.Button31 = New System.Windows.Forms.Button()
-        Me._timeLabel = New System.Windows.Forms.Label()
+        Me._lastPostIdLabel = New System.Windows.Forms.Label()
         Me._settingsPanel = New System.Windows.Forms.Panel()
         Me._footerLabel = New System.Windows.Forms.Label()
         Me.Button32 = New System.Windows.Forms.Button()
@@ -685,12 +685,12 @@ Partial Class Form1
         Me._articleTitleBox.Name = "_articleTitleBox"
         Me._articleTitleBox.Size = New System.Drawing.Size(400, 21)
         '
-        '_priceLabel
+        '_saveModeLabel
         '
-        Me._priceLabel.Location = New System.Drawing.Point(730, 10)
-        Me._priceLabel.Name = "_priceLabel"
-        Me._priceLabel.Size = New System.Drawing.Size(80, 14)
-        Me._priceLabel.Text = "添加"
+        Me._saveModeLabel.Location = New System.Drawing.Point(730, 10)
+        Me._saveModeLabel.Name = "_saveModeLabel"
+        Me._saveModeLabel.Size = New System.Drawing.Size(80, 14)
+        Me._saveModeLabel.Text = "添加"
         '
         '_timeLabel2
         '
@@ -820,19 +820,19 @@ Partial Class Form1
         Me.Label52.Name = "Label52"
         Me.Label52.Text = "推广时间"
         '
-        '_contentTextBox
+        '_runDateBox
         '
-        Me._contentTextBox.Location = New System.Drawing.Point(696, 28)
-        Me._contentTextBox.Name = "_contentTextBox"
-        Me._contentTextBox.Size = New System.Drawing.Size(100, 21)
-        Me._contentTextBox.Enabled = False
+        Me._runDateBox.Location = New System.Drawing.Point(696, 28)
+        Me._runDateBox.Name = "_runDateBox"
+        Me._runDateBox.Size = New System.Drawing.Size(100, 21)
+        Me._runDateBox.Enabled = False
         '
-        '_keywordTextBox
+        '_runTimeBox
         '
-        Me._keywordTextBox.Location = New System.Drawing.Point(802, 28)
-        Me._keywordTextBox.Name = "_keywordTextBox"
-        Me._keywordTextBox.Size = New System.Drawing.Size(80, 21)
-        Me._keywordTextBox.Enabled = False
+        Me._runTimeBox.Location = New System.Drawing.Point(802, 28)
+        Me._runTimeBox.Name = "_runTimeBox"
+        Me._runTimeBox.Size = New System.Drawing.Size(80, 21)
+        Me._runTimeBox.Enabled = False
         '
         '_stopButton
         '
@@ -957,12 +957,12 @@ Partial Class Form1
         Me.Button31.Text = "删除勾选"
         Me.Button31.UseVisualStyleBackColor = True
         '
-        '_timeLabel
+        '_lastPostIdLabel
         '
-        Me._timeLabel.Location = New System.Drawing.Point(280, 124)
-        Me._timeLabel.Name = "_timeLabel"
-        Me._timeLabel.Size = New System.Drawing.Size(40, 14)
-        Me._timeLabel.Visible = False
+        Me._lastPostIdLabel.Location = New System.Drawing.Point(280, 124)
+        Me._lastPostIdLabel.Name = "_lastPostIdLabel"
+        Me._lastPostIdLabel.Size = New System.Drawing.Size(40, 14)
+        Me._lastPostIdLabel.Visible = False
         '
         '_settingsPanel
         '
@@ -1178,7 +1178,7 @@ Partial Class Form1
         Me.TabPage3.Controls.Add(Me.Button11)
         Me.TabPage3.Controls.Add(Me.Label44)
         Me.TabPage3.Controls.Add(Me._articleTitleBox)
-        Me.TabPage3.Controls.Add(Me._priceLabel)
+        Me.TabPage3.Controls.Add(Me._saveModeLabel)
         Me.TabPage3.Controls.Add(Me._timeLabel2)
         Me.TabPage3.Controls.Add(Me.WebBrowser2)
         Me.TabPage3.Controls.Add(Me.Button14)
@@ -1205,8 +1205,8 @@ Partial Class Form1
         Me.TabPage4.Controls.Add(Me._userLabel)
         Me.TabPage4.Controls.Add(Me._autoRunCheckBox)
         Me.TabPage4.Controls.Add(Me.Label52)
-        Me.TabPage4.Controls.Add(Me._contentTextBox)
-        Me.TabPage4.Controls.Add(Me._keywordTextBox)
+        Me.TabPage4.Controls.Add(Me._runDateBox)
+        Me.TabPage4.Controls.Add(Me._runTimeBox)
         Me.TabPage4.Controls.Add(Me._stopButton)
         Me.TabPage4.Controls.Add(Me.Label45)
         Me.TabPage4.Controls.Add(Me._categoryCombo)
@@ -1232,7 +1232,7 @@ Partial Class Form1
         Me.TabPage5.Controls.Add(Me.Button29)
         Me.TabPage5.Controls.Add(Me.Button30)
         Me.TabPage5.Controls.Add(Me.Button31)
-        Me.TabPage5.Controls.Add(Me._timeLabel)
+        Me.TabPage5.Controls.Add(Me._lastPostIdLabel)
         Me.TabPage5.Controls.Add(Me._settingsPanel)
         Me.TabPage5.Controls.Add(Me._footerLabel)
         Me.TabPage5.Controls.Add(Me.Button32)
@@ -1338,15 +1338,15 @@ Partial Class Form1
     Friend WithEvents _articlePanel As System.Windows.Forms.Panel
     Friend WithEvents _articleCountLabel As System.Windows.Forms.Label
     Friend WithEvents _articleTitleBox As System.Windows.Forms.TextBox
-    Friend WithEvents _priceLabel As System.Windows.Forms.Label
+    Friend WithEvents _saveModeLabel As System.Windows.Forms.Label
     Friend WithEvents _timeLabel2 As System.Windows.Forms.Label
     Friend WithEvents _contentPanel As System.Windows.Forms.Panel
     Friend WithEvents _resultPanel As System.Windows.Forms.Panel
     Friend WithEvents _groupCountLabel As System.Windows.Forms.Label
     Friend WithEvents _userLabel As System.Windows.Forms.Label
     Friend WithEvents _autoRunCheckBox As System.Windows.Forms.CheckBox
-    Friend WithEvents _contentTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents _keywordTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents _runDateBox As System.Windows.Forms.TextBox
+    Friend WithEvents _runTimeBox As System.Windows.Forms.TextBox
     Friend WithEvents _stopButton As System.Windows.Forms.Button
     Friend WithEvents _categoryCombo As System.Windows.Forms.ComboBox
     Friend WithEvents _agreeCheckBox As System.Windows.Forms.CheckBox
@@ -1357,7 +1357,7 @@ Partial Class Form1
     Friend WithEvents _primaryButton As System.Windows.Forms.Button
     Friend WithEvents _accountPanel As System.Windows.Forms.Panel
     Friend WithEvents _sendCountLabel As System.Windows.Forms.Label
-    Friend WithEvents _timeLabel As System.Windows.Forms.Label
+    Friend WithEvents _lastPostIdLabel As System.Windows.Forms.Label
     Friend WithEvents _settingsPanel As System.Windows.Forms.Panel
     Friend WithEvents _footerLabel As System.Windows.Forms.Label
     Friend WithEvents _newReplyButton As System.Windows.Forms.Button
@@ -1385,7 +1385,7 @@ Partial Class Form1
         Return Timer_获取推广数据
     End Function
 
-    Friend Function GetRefreshTimer2() As System.Windows.Forms.Timer
+    Friend Function GetClockTimer() As System.Windows.Forms.Timer
         Return _clockTimer
     End Function
 
@@ -1401,27 +1401,27 @@ Partial Class Form1
         Return _startButton3
     End Function
 
-    Friend Function GetPriceLabel2() As System.Windows.Forms.Label
+    Friend Function GetYearLabel() As System.Windows.Forms.Label
         Return _yearLabel
     End Function
 
-    Friend Function GetDateLabel2() As System.Windows.Forms.Label
+    Friend Function GetMonthLabel() As System.Windows.Forms.Label
         Return _monthLabel
     End Function
 
-    Friend Function GetVersionLabel() As System.Windows.Forms.Label
+    Friend Function GetDayLabel() As System.Windows.Forms.Label
         Return _dayLabel
     End Function
 
-    Friend Function GetNoteLabel() As System.Windows.Forms.Label
+    Friend Function GetHourLabel() As System.Windows.Forms.Label
         Return _hourLabel
     End Function
 
-    Friend Function GetHintLabel() As System.Windows.Forms.Label
+    Friend Function GetMinuteLabel() As System.Windows.Forms.Label
         Return _minuteLabel
     End Function
 
-    Friend Function GetCountLabel() As System.Windows.Forms.Label
+    Friend Function GetSecondLabel() As System.Windows.Forms.Label
         Return _secondLabel
     End Function
 
@@ -1445,7 +1445,7 @@ Partial Class Form1
         Return _articlePanel
     End Function
 
-    Friend Function GetDateLabel() As System.Windows.Forms.Label
+    Friend Function GetArticleCountLabel() As System.Windows.Forms.Label
         Return _articleCountLabel
     End Function
 
@@ -1453,8 +1453,8 @@ Partial Class Form1
         Return _articleTitleBox
     End Function
 
-    Friend Function GetPriceLabel() As System.Windows.Forms.Label
-        Return _priceLabel
+    Friend Function GetSaveModeLabel() As System.Windows.Forms.Label
+        Return _saveModeLabel
     End Function
 
     Friend Function GetTimeLabel2() As System.Windows.Forms.Label
@@ -1481,12 +1481,12 @@ Partial Class Form1
         Return _autoRunCheckBox
     End Function
 
-    Friend Function GetContentTextBox() As System.Windows.Forms.TextBox
-        Return _contentTextBox
+    Friend Function GetRunDateBox() As System.Windows.Forms.TextBox
+        Return _runDateBox
     End Function
 
-    Friend Function GetKeywordTextBox() As System.Windows.Forms.TextBox
-        Return _keywordTextBox
+    Friend Function GetRunTimeBox() As System.Windows.Forms.TextBox
+        Return _runTimeBox
     End Function
 
     Friend Function GetStopButton() As System.Windows.Forms.Button
@@ -1529,8 +1529,8 @@ Partial Class Form1
         Return _sendCountLabel
     End Function
 
-    Friend Function GetTimeLabel() As System.Windows.Forms.Label
-        Return _timeLabel
+    Friend Function GetLastPostIdLabel() As System.Windows.Forms.Label
+        Return _lastPostIdLabel
     End Function
 
     Friend Function GetSettingsPanel() As System.Windows.Forms.Panel
@@ -1580,15 +1580,6 @@ Partial Class Form1
     Friend Function GetSourceCombo() As System.Windows.Forms.ComboBox
         Return _sourceCombo
     End Function
-
-    ''' <summary>
-    ''' The number of site entries to scan for deletion: the count that LoadCheckBoxes shows.
-    ''' </summary>
-    Friend ReadOnly Property ScanMaxCountTextBox As System.Windows.Forms.Label
-        Get
-            Return _groupCountLabel
-        End Get
-    End Property
 
     Friend WithEvents ColumnHeader5 As System.Windows.Forms.ColumnHeader
     Friend WithEvents ColumnHeader6 As System.Windows.Forms.ColumnHeader

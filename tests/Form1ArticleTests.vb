@@ -1,6 +1,7 @@
 Imports System.Reflection
 
-' The main window's jobs on articles, accounts, groups and sites (Form1.10 to Form1.13).
+' The main window's jobs on articles, accounts, groups and sites (Form1.AccountPick,
+' Form1.ArticleSave, Form1.Groups and Form1.ArticlePosting).
 Public Class Form1ArticleTests
     ' Empties table in the database file, then adds one row per array, its values in the order of cols.
     Private Shared Sub Fill(ByVal file As String, ByVal table As String, ByVal cols As String, ByVal ParamArray rows As Object()())
@@ -126,9 +127,9 @@ Public Class Form1ArticleTests
         Fill("7.mdb", "1", "id")
         Using f = Open()
             f.GetUrlTextBox2().Text = "x"
-            f.GetPriceLabel().Text = "5"
+            f.GetSaveModeLabel().Text = "5"
             Assert.Throws(Of NullReferenceException)(Sub() Press(f.Button15))
-            Assert.Equal("添加", f.GetPriceLabel().Text)
+            Assert.Equal("添加", f.GetSaveModeLabel().Text)
             Assert.Equal("", f.GetUrlTextBox2().Text)
             Assert.Throws(Of NullReferenceException)(Sub() Press(f.Button14))
             Assert.Equal("", Col("7.mdb", "1", "id"))
@@ -173,17 +174,17 @@ Public Class Form1ArticleTests
     Public Sub AutoRunTimeIsEditableOnlyWhenTicked()
         Using f = Open()
             f.GetAutoRunCheckBox().Checked = True
-            Assert.True(f.GetContentTextBox().Enabled And f.GetKeywordTextBox().Enabled)
+            Assert.True(f.GetRunDateBox().Enabled And f.GetRunTimeBox().Enabled)
             Assert.Equal("回应类型", f.GetStopButton().Text)
-            f.GetContentTextBox().Text = "x"
+            f.GetRunDateBox().Text = "x"
             f.GetAutoRunCheckBox().Checked = False
-            Assert.False(f.GetContentTextBox().Enabled Or f.GetKeywordTextBox().Enabled)
+            Assert.False(f.GetRunDateBox().Enabled Or f.GetRunTimeBox().Enabled)
             Assert.Equal("广告号", f.GetStopButton().Text)
             Dim deadline As Date = Now.AddSeconds(1.5)
             While Now < deadline
                 Application.DoEvents()
             End While
-            Assert.Equal(Now.ToString("yyyy-MM-dd"), f.GetContentTextBox().Text)
+            Assert.Equal(Now.ToString("yyyy-MM-dd"), f.GetRunDateBox().Text)
         End Using
     End Sub
 

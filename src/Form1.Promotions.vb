@@ -244,15 +244,15 @@ Partial Public Class Form1
 
 
     ''' <summary>
-    ''' The keyword and content boxes are editable only while the auto-run box is ticked.
+    ''' The run date and time boxes are editable only while the auto-run box is ticked.
     ''' </summary>
     Private Sub SetDependentControlsEnabled(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If GetAutoRunCheckBox().CheckState = CheckState.Checked Then
-            GetKeywordTextBox().Enabled = True
-            GetContentTextBox().Enabled = True
+            GetRunTimeBox().Enabled = True
+            GetRunDateBox().Enabled = True
         Else
-            GetKeywordTextBox().Enabled = False
-            GetContentTextBox().Enabled = False
+            GetRunTimeBox().Enabled = False
+            GetRunDateBox().Enabled = False
         End If
     End Sub
 
@@ -271,7 +271,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Greys the primary button with RGB 240,240,240 when GetDisableRadio is checked.
     ''' </summary>
-    Private Sub OnFirstRadioChecked(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnDisableRadioChecked(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If GetDisableRadio().Checked Then
             GetPrimaryButton().Enabled = False
             GetPrimaryButton().BackColor = Color.FromArgb(240, 240, 240)

@@ -144,7 +144,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub CheckAllTemplates(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub CheckAllPosts(ByVal sender As Object, ByVal e As EventArgs)
         If F1CheckBox5.Count > 0 Then
             For i As Short = 0 To F1CheckBox5.Count - 1
                 CType(F1CheckBox5(i), CheckBox).CheckState = CheckState.Checked
@@ -152,7 +152,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub InvertTemplateSelection(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub InvertPostSelection(ByVal sender As Object, ByVal e As EventArgs)
         If F1CheckBox5.Count > 0 Then
             For i As Short = 0 To F1CheckBox5.Count - 1
                 ' Indeterminate boxes match neither branch and keep their state.
@@ -193,7 +193,7 @@ Partial Public Class Form1
         Form4.GetModeBox().Text = "FirstReplycopy"
     End Sub
 
-    Private Sub SaveCheckedTemplates(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub DeleteCheckedPosts(ByVal sender As Object, ByVal e As EventArgs)
         Dim intsradio As Short
         Dim cn As New ADODB.Connection
         Dim rs As New ADODB.Recordset
@@ -211,13 +211,13 @@ Partial Public Class Form1
                     ' both must agree or indexing fails.
                     For i As Object = 0 To Int(GetSendCountLabel().Text) - 1
                         If CType(F1CheckBox5(i), CheckBox).CheckState = CheckState.Checked Then
-                            Dim detele As Short
+                            Dim markerPos As Short
                             Dim tmpstr As String
                             Dim execstr As String
                             ' Each entry begins with its numeric ID followed by ") 已完成发帖".
                             ' That prefix is what CInt turns into the row to delete.
-                            detele = InStr(1, CType(F1CheckBox5(i), CheckBox).Text, ") 已完成发帖")
-                            tmpstr = CType(F1CheckBox5(i), CheckBox).Text.Substring(0, detele - 1)
+                            markerPos = InStr(1, CType(F1CheckBox5(i), CheckBox).Text, ") 已完成发帖")
+                            tmpstr = CType(F1CheckBox5(i), CheckBox).Text.Substring(0, markerPos - 1)
                             execstr = "delete from firstreply where id=" & CInt(tmpstr)
                             ' Opening the recordset with a DELETE statement runs it without
                             ' returning rows.
@@ -253,7 +253,7 @@ Partial Public Class Form1
                     GetAccountPanel().Controls.Clear()
                     GetAccountPanel().Refresh()
                     LoadCheckBoxesFromDatabase()
-                    GetTimeLabel().Text = 0
+                    GetLastPostIdLabel().Text = 0
                 End If
             End If
         Catch ex As Exception

@@ -4,7 +4,7 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
     Public articleCheckTime As DateTime
-    ' The account part of the entry picked last; the save mode in GetPriceLabel is another thing.
+    ' The account part of the entry picked last; the save mode in GetSaveModeLabel is another thing.
     Public articleCheckItem As String
 
     ''' <summary>
@@ -104,7 +104,7 @@ Partial Public Class Form1
         Return System.Text.RegularExpressions.Regex.Replace(html, "</?a\b[^>]*>", "", System.Text.RegularExpressions.RegexOptions.IgnoreCase)
     End Function
 
-    Private Sub RewriteFrameHtml(ByVal e As Object, ByVal o As System.EventArgs)
+    Private Sub RewriteFrameHtml(ByVal sender As Object, ByVal e As System.EventArgs)
 
         GetPreviewBrowser2().Document.Window.Frames("topwindow").Document.Body.InnerHtml = SanitizeLink(GetPreviewBrowser2().Document.Window.Frames("topwindow").Document.Body.InnerHtml)
 

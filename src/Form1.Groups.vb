@@ -21,7 +21,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub ExportCheckedItems(ByVal e As System.Object, ByVal o As System.EventArgs)
+    Private Sub DeleteCheckedGroups(ByVal sender As System.Object, ByVal e As System.EventArgs)
         '删除第二面板勾选分组  和 关联的分组
         Dim grid As Object
         Dim deleted As Short
@@ -34,14 +34,14 @@ Partial Public Class Form1
         Try
             GetRefreshTimer().Enabled = False
 
-            If CShort(GetDateLabel().Text) <> 0 Then
+            If CShort(GetArticleCountLabel().Text) <> 0 Then
                 ' MsgBox returns 1 for OK, so Cancel leaves everything untouched.
                 Dim a As Short = MsgBox("确定批量删除所勾选的分组吗？", MsgBoxStyle.OkCancel)
                 If a = 1 Then
                     conFromGroup.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Application.StartupPath & "\user.mdb", "", "", ADODB.ConnectOptionEnum.adConnectUnspecified)
                     ' The loop bound comes from the label text, not F1CheckBox3.Count, so it
                     ' assumes the two agree.
-                    For grid = 0 To Int(GetDateLabel().Text) - 1
+                    For grid = 0 To Int(GetArticleCountLabel().Text) - 1
                         If CType(F1CheckBox3(grid), CheckBox).CheckState = CheckState.Checked Then
                             ' InStr is 1-based and gives 0 when the marker is missing. So
                             ' Substring(0, j - 1) keeps the text before "|", for example
@@ -100,7 +100,7 @@ Partial Public Class Form1
                         GetContentPanel().Refresh()
 
                         LoadArticleCheckBoxes()
-                        GetPriceLabel().Text = 0
+                        GetSaveModeLabel().Text = 0
                     End If
                 End If
             End If
@@ -125,7 +125,7 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub CheckAllBoxes(ByVal e As System.Object, ByVal o As System.EventArgs)
+    Private Sub CheckAllBoxes(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If F1CheckBox3.Count > 0 Then
             Dim i As Short
             For i = 0 To F1CheckBox3.Count - 1
@@ -134,7 +134,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub InvertSelection(ByVal e As System.Object, ByVal o As System.EventArgs)
+    Private Sub InvertSelection(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If F1CheckBox3.Count > 0 Then
             Dim i As Short
 
@@ -180,7 +180,7 @@ Partial Public Class Form1
                 F1CheckBox2(grid).Visible = True
                 grid = grid + 1
 
-                AddHandler box2.Click, New EventHandler(AddressOf postFirstcheckBox_Click)
+                AddHandler box2.Click, AddressOf postFirstcheckBox_Click
                 rs2.MoveNext()
                 ' DoEvents lets other UI events run between rows while boxes are added.
                 Application.DoEvents()

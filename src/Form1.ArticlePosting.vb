@@ -6,7 +6,7 @@ Partial Public Class Form1
     ''' against this time.
     ''' </summary>
     Public articlepostCheckTime As Date
-    ' The category picked last; the save mode in GetPriceLabel is another thing.
+    ' The category picked last; the save mode in GetSaveModeLabel is another thing.
     Public articlepostCheckItem As String
 
 
@@ -137,7 +137,7 @@ Partial Public Class Form1
     End Sub
 
 
-    Private Sub ImportCheckedArticles(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub DeleteCheckedSites(ByVal sender As Object, ByVal e As EventArgs)
         Dim checkedInt As Int16
         Dim webID As ADODB.Connection
         Dim webIDrecordset As ADODB.Recordset
@@ -151,14 +151,14 @@ Partial Public Class Form1
 
             ' Holds the number of site boxes to scan. Zero skips everything. A non-numeric value
             ' throws and is logged.
-            If CShort(Me.ScanMaxCountTextBox.Text) <> 0 Then
+            If CShort(Me.GetGroupCountLabel().Text) <> 0 Then
                 checkedInt = MsgBox("是否删除选中的站点?", vbOKCancel)
                 If checkedInt = vbOK Then
                     '读取数据库
                     webID.Open("Provider=MSDASQL.1;Persist Security Info=False;Extended Properties=""Mode=ReadWrite|Share Deny None;DataSource=;Password=;Extended Properties=DRIVER=Microsoft Access Driver (*.mdb);UID=admin;UserCommitSync=Yes;FIL=MS Access;PageTimeout=5;MaxScanRows=8;MaxBufferSize=2048;Threads=3;SafeTransactions=0;DBQ=" & Application.StartupPath & "\web\Database\iweb.mdb;""", "", "", -1)
                     ' Scans the first N entries of F1CheckBox2. N must not exceed the list's
                     ' count, or the index throws into the Catch block.
-                    For ScanI = 0 To Int(Me.ScanMaxCountTextBox.Text) - 1  '循环删除控件
+                    For ScanI = 0 To Int(Me.GetGroupCountLabel().Text) - 1  '循环删除控件
                         If CType(F1CheckBox2(ScanI), CheckBox).CheckState = CheckState.Checked Then
                             checkedInt = InStr(1, CType(F1CheckBox2(ScanI), CheckBox).Text, "本组共有")
                             Getsite = CType(F1CheckBox2(ScanI), CheckBox).Text.Substring(0, checkedInt - 1)
@@ -199,7 +199,7 @@ Partial Public Class Form1
                     GetResultPanel.Controls.Clear()
                     GetResultPanel.Refresh()
                     LoadCheckBoxes()
-                    GetUserLabel.Text = CInt(0)
+                    GetUserLabel.Text = 0
 
 
                 End If
@@ -228,30 +228,30 @@ Partial Public Class Form1
     End Sub
 
 
-    Private Sub SchedulePostArticle(ByVal e As DateTime, ByVal o As Int16)
+    Private Sub SchedulePostArticle(ByVal postTime As DateTime, ByVal itemId As Int16)
         Dim 在线发布文章 As New postArt
-        在线发布文章.postarttime = e
-        在线发布文章.postItemId = o
+        在线发布文章.postarttime = postTime
+        在线发布文章.postItemId = itemId
         在线发布文章.postpbweb = login.pbweb
         在线发布文章.postarticlestart()
     End Sub
 
 
     Private Sub ToggleControlsEnabled(ByVal sender As Object, ByVal e As EventArgs)
-        ' Unchecked disables the content and keyword boxes and greys them to RGB 240. Checked
+        ' Unchecked disables the run date and time boxes and greys them to RGB 240. Checked
         ' re-enables them in white, and the button caption changes with the state.
         If Me.GetAutoRunCheckBox.CheckState = CheckState.Unchecked Then
-            Me.GetContentTextBox.Enabled = False
-            Me.GetKeywordTextBox.Enabled = False
+            Me.GetRunDateBox.Enabled = False
+            Me.GetRunTimeBox.Enabled = False
             Me.GetStopButton.Text = "广告号"
-            Me.GetContentTextBox.BackColor = System.Drawing.Color.FromArgb(CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer))
-            Me.GetKeywordTextBox.BackColor = System.Drawing.Color.FromArgb(CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer))
+            Me.GetRunDateBox.BackColor = Color.FromArgb(240, 240, 240)
+            Me.GetRunTimeBox.BackColor = Color.FromArgb(240, 240, 240)
         Else
-            Me.GetContentTextBox.Enabled = True
-            Me.GetKeywordTextBox.Enabled = True
+            Me.GetRunDateBox.Enabled = True
+            Me.GetRunTimeBox.Enabled = True
             Me.GetStopButton.Text = "回应类型"
-            Me.GetContentTextBox.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
-            Me.GetKeywordTextBox.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+            Me.GetRunDateBox.BackColor = Color.FromArgb(255, 255, 255)
+            Me.GetRunTimeBox.BackColor = Color.FromArgb(255, 255, 255)
         End If
 
 
@@ -262,7 +262,7 @@ Partial Public Class Form1
 
         If F1CheckBox4.Count > 0 Then
 
-            For i As Int16 = 0 To CInt(F1CheckBox4.Count - 1)
+            For i As Int16 = 0 To F1CheckBox4.Count - 1
                 CType(F1CheckBox4(i), CheckBox).CheckState = CheckState.Checked
 
             Next
@@ -270,10 +270,10 @@ Partial Public Class Form1
         End If
 
     End Sub
-    Private Sub CheckAllArticleBoxes(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub CheckAllGroupBoxes(ByVal sender As Object, ByVal e As EventArgs)
         If F1CheckBox2.Count > 0 Then
 
-            For i As Int16 = 0 To CInt(F1CheckBox2.Count - 1)
+            For i As Int16 = 0 To F1CheckBox2.Count - 1
                 CType(F1CheckBox2(i), CheckBox).CheckState = CheckState.Checked
 
             Next
@@ -281,11 +281,11 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub InvertArticleBoxes(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub InvertGroupBoxes(ByVal sender As Object, ByVal e As EventArgs)
 
         If F1CheckBox2.Count > 0 Then
 
-            For i As Int16 = 0 To CInt(F1CheckBox2.Count - 1)
+            For i As Int16 = 0 To F1CheckBox2.Count - 1
                 ' Only Checked and Unchecked are swapped. An Indeterminate box keeps its state.
                 If CType(F1CheckBox2(i), CheckBox).CheckState = CheckState.Checked Then
                     CType(F1CheckBox2(i), CheckBox).CheckState = CheckState.Unchecked
@@ -304,7 +304,7 @@ Partial Public Class Form1
         Dim i As Int16
 
         ' With an empty list the range is 0 To -1, so the loop body never runs.
-        For i = 0 To CInt(F1CheckBox4.Count - 1)
+        For i = 0 To F1CheckBox4.Count - 1
             If CType(F1CheckBox4(i), CheckBox).CheckState = CheckState.Checked Then
                 CType(F1CheckBox4(i), CheckBox).CheckState = CheckState.Unchecked
             ElseIf CType(F1CheckBox4(i), CheckBox).CheckState = CheckState.Unchecked Then

@@ -15,7 +15,7 @@ Partial Public Class Form1
     End Property
     Dim StoredText As String
 
-    Private Sub OnFormLoad(ByVal e As Object, ByVal o As System.EventArgs)
+    Private Sub OnFormLoad(ByVal sender As Object, ByVal e As System.EventArgs)
         ' The reader opens before the Try, so a missing Wei.txt throws out of this handler and is
         ' never written to the error database.
         Dim reader As New System.IO.StreamReader(Application.StartupPath & "/Data/Wei.txt", System.Text.Encoding.Default)
@@ -72,7 +72,7 @@ Partial Public Class Form1
             LoadCheckBoxesFromDatabase()
             LoadReplies()
             AdvanceClock()
-            GetRefreshTimer2.Enabled = True
+            GetClockTimer.Enabled = True
             GetRefreshTimer.Enabled = True
             formstatus.Close()
             ' Every file in Images is deleted at each start. A missing folder throws here, so the
@@ -96,8 +96,8 @@ Partial Public Class Form1
             GetContentTextBox2.BackColor = Color.FromArgb(240, 240, 240)
             TextBox10.BackColor = Color.FromArgb(240, 240, 240)
             TextBox9.BackColor = Color.FromArgb(240, 240, 240)
-            GetContentTextBox.BackColor = Color.FromArgb(240, 240, 240)
-            GetKeywordTextBox.BackColor = Color.FromArgb(240, 240, 240)
+            GetRunDateBox.BackColor = Color.FromArgb(240, 240, 240)
+            GetRunTimeBox.BackColor = Color.FromArgb(240, 240, 240)
             GetLinkBox.BackColor = Color.FromArgb(240, 240, 240)
             GetKeywordBox.BackColor = Color.FromArgb(240, 240, 240)
             GetPrimaryButton.BackColor = Color.FromArgb(240, 240, 240)
