@@ -24,38 +24,38 @@ Partial Public Class Form3
         ' sense and edit only when their flag is set.
         If StringResources.StringTable.IsEnabled(704) Then Exit Sub
         If GetEditorTextBox().SelectionLength > 0 Then
-            GetEditorTextBox.Text = GetEditorTextBox.Text.Substring(0, GetEditorTextBox.SelectionStart) + StringResources.StringTable.GetString(125122) + GetEditorTextBox.Text.Substring(CInt(GetEditorTextBox.SelectionStart) + CInt(GetEditorTextBox.SelectionLength), CInt(GetEditorTextBox.Text.Length) - (CInt(GetEditorTextBox.SelectionStart) + CInt(GetEditorTextBox.SelectionLength)))
+            GetEditorTextBox.Text = GetEditorTextBox.Text.Substring(0, GetEditorTextBox.SelectionStart) + StringResources.StringTable.GetString(125122) + GetEditorTextBox.Text.Substring(GetEditorTextBox.SelectionStart + GetEditorTextBox.SelectionLength, GetEditorTextBox.Text.Length - (GetEditorTextBox.SelectionStart + GetEditorTextBox.SelectionLength))
         Else
             ' Everything from the caret to the end is kept, so the length passed is the text
             ' length minus the caret position.
-            GetEditorTextBox.Text = GetEditorTextBox.Text.Substring(0, GetEditorTextBox.SelectionStart) + StringResources.StringTable.GetString(125136) + GetEditorTextBox.Text.Substring(GetEditorTextBox.SelectionStart, CInt(GetEditorTextBox.Text.Length) - CInt(GetEditorTextBox.SelectionStart))
+            GetEditorTextBox.Text = GetEditorTextBox.Text.Substring(0, GetEditorTextBox.SelectionStart) + StringResources.StringTable.GetString(125136) + GetEditorTextBox.Text.Substring(GetEditorTextBox.SelectionStart, GetEditorTextBox.Text.Length - GetEditorTextBox.SelectionStart)
         End If
     End Sub
     Private Sub InsertCenterTagClick(sender As Object, e As EventArgs)
         ' Edits only when flag 708 is set.
         If StringResources.StringTable.IsEnabled(708) Then
             If GetEditorTextBox().SelectionLength > 0 Then
-                GetEditorTextBox.Text = GetEditorTextBox.Text.Substring(0, GetEditorTextBox.SelectionStart) + StringResources.StringTable.GetString(125150) + GetEditorTextBox.Text.Substring(CInt(GetEditorTextBox.SelectionStart) + CInt(GetEditorTextBox.SelectionLength), CInt(GetEditorTextBox.Text.Length) - (CInt(GetEditorTextBox.SelectionStart) + CInt(GetEditorTextBox.SelectionLength)))
+                GetEditorTextBox.Text = GetEditorTextBox.Text.Substring(0, GetEditorTextBox.SelectionStart) + StringResources.StringTable.GetString(125150) + GetEditorTextBox.Text.Substring(GetEditorTextBox.SelectionStart + GetEditorTextBox.SelectionLength, GetEditorTextBox.Text.Length - (GetEditorTextBox.SelectionStart + GetEditorTextBox.SelectionLength))
             Else
-                GetEditorTextBox.Text = GetEditorTextBox.Text.Substring(0, GetEditorTextBox.SelectionStart) + StringResources.StringTable.GetString(125164) + GetEditorTextBox.Text.Substring(GetEditorTextBox.SelectionStart, CInt(GetEditorTextBox.Text.Length) - CInt(GetEditorTextBox.SelectionStart))
+                GetEditorTextBox.Text = GetEditorTextBox.Text.Substring(0, GetEditorTextBox.SelectionStart) + StringResources.StringTable.GetString(125164) + GetEditorTextBox.Text.Substring(GetEditorTextBox.SelectionStart, GetEditorTextBox.Text.Length - GetEditorTextBox.SelectionStart)
             End If
         End If
     End Sub
     Private Sub InsertRightTagClick(sender As Object, e As EventArgs)
         If StringResources.StringTable.IsEnabled(712) Then Exit Sub
         If GetEditorTextBox().SelectionLength > 0 Then
-            GetEditorTextBox.Text = GetEditorTextBox.Text.Substring(0, GetEditorTextBox.SelectionStart) + StringResources.StringTable.GetString(125178) + GetEditorTextBox.Text.Substring(CInt(GetEditorTextBox.SelectionStart) + CInt(GetEditorTextBox.SelectionLength), CInt(GetEditorTextBox.Text.Length) - (CInt(GetEditorTextBox.SelectionStart) + CInt(GetEditorTextBox.SelectionLength)))
+            GetEditorTextBox.Text = GetEditorTextBox.Text.Substring(0, GetEditorTextBox.SelectionStart) + StringResources.StringTable.GetString(125178) + GetEditorTextBox.Text.Substring(GetEditorTextBox.SelectionStart + GetEditorTextBox.SelectionLength, GetEditorTextBox.Text.Length - (GetEditorTextBox.SelectionStart + GetEditorTextBox.SelectionLength))
         Else
-            GetEditorTextBox.Text = GetEditorTextBox.Text.Substring(0, GetEditorTextBox.SelectionStart) + StringResources.StringTable.GetString(125192) + GetEditorTextBox.Text.Substring(GetEditorTextBox.SelectionStart, CInt(GetEditorTextBox.Text.Length) - CInt(GetEditorTextBox.SelectionStart))
+            GetEditorTextBox.Text = GetEditorTextBox.Text.Substring(0, GetEditorTextBox.SelectionStart) + StringResources.StringTable.GetString(125192) + GetEditorTextBox.Text.Substring(GetEditorTextBox.SelectionStart, GetEditorTextBox.Text.Length - GetEditorTextBox.SelectionStart)
         End If
     End Sub
     Private Sub InsertBoldTagClick(sender As Object, e As EventArgs)
         If StringResources.StringTable.IsEnabled(716) Then
             ' This handler edits the first input box, not the editor box used above.
             If GetInputTextBox01().SelectionLength > 0 Then
-                GetInputTextBox01.Text = GetInputTextBox01.Text.Substring(0, GetInputTextBox01.SelectionStart) + StringResources.StringTable.GetString(125206) + GetInputTextBox01.Text.Substring(CInt(GetInputTextBox01.SelectionStart) + CInt(GetInputTextBox01.SelectionLength), CInt(GetInputTextBox01.Text.Length) - (CInt(GetInputTextBox01.SelectionStart) + CInt(GetInputTextBox01.SelectionLength)))
+                GetInputTextBox01.Text = GetInputTextBox01.Text.Substring(0, GetInputTextBox01.SelectionStart) + StringResources.StringTable.GetString(125206) + GetInputTextBox01.Text.Substring(GetInputTextBox01.SelectionStart + GetInputTextBox01.SelectionLength, GetInputTextBox01.Text.Length - (GetInputTextBox01.SelectionStart + GetInputTextBox01.SelectionLength))
             Else
-                GetInputTextBox01.Text = GetInputTextBox01.Text.Substring(0, GetInputTextBox01.SelectionStart) + StringResources.StringTable.GetString(125220) + GetInputTextBox01.Text.Substring(GetInputTextBox01.SelectionStart, CInt(GetInputTextBox01.Text.Length) - CInt(GetInputTextBox01.SelectionStart))
+                GetInputTextBox01.Text = GetInputTextBox01.Text.Substring(0, GetInputTextBox01.SelectionStart) + StringResources.StringTable.GetString(125220) + GetInputTextBox01.Text.Substring(GetInputTextBox01.SelectionStart, GetInputTextBox01.Text.Length - GetInputTextBox01.SelectionStart)
             End If
         End If
     End Sub
@@ -78,52 +78,52 @@ Partial Public Class Form3
     Private Sub InsertItalicTagClick(sender As Object, e As EventArgs)
         If StringResources.StringTable.IsEnabled(724) Then Exit Sub
         If GetInputBox03().SelectionLength > 0 Then
-            GetInputBox03.Text = GetInputBox03.Text.Substring(0, GetInputBox03.SelectionStart) + StringResources.StringTable.GetString(125282) + GetInputBox03.Text.Substring(CInt(GetInputBox03.SelectionStart) + CInt(GetInputBox03.SelectionLength), CInt(GetInputBox03.Text.Length) - (CInt(GetInputBox03.SelectionStart) + CInt(GetInputBox03.SelectionLength)))
+            GetInputBox03.Text = GetInputBox03.Text.Substring(0, GetInputBox03.SelectionStart) + StringResources.StringTable.GetString(125282) + GetInputBox03.Text.Substring(GetInputBox03.SelectionStart + GetInputBox03.SelectionLength, GetInputBox03.Text.Length - (GetInputBox03.SelectionStart + GetInputBox03.SelectionLength))
         Else
-            GetInputBox03.Text = GetInputBox03.Text.Substring(0, GetInputBox03.SelectionStart) + StringResources.StringTable.GetString(125296) + GetInputBox03.Text.Substring(GetInputBox03.SelectionStart, CInt(GetInputBox03.Text.Length) - CInt(GetInputBox03.SelectionStart))
+            GetInputBox03.Text = GetInputBox03.Text.Substring(0, GetInputBox03.SelectionStart) + StringResources.StringTable.GetString(125296) + GetInputBox03.Text.Substring(GetInputBox03.SelectionStart, GetInputBox03.Text.Length - GetInputBox03.SelectionStart)
         End If
     End Sub
     Private Sub InsertUnderlineTagClick(sender As Object, e As EventArgs)
         If StringResources.StringTable.IsEnabled(728) Then
             If GetInputBox05().SelectionLength > 0 Then
-                GetInputBox05.Text = GetInputBox05.Text.Substring(0, GetInputBox05.SelectionStart) + StringResources.StringTable.GetString(125310) + GetInputBox05.Text.Substring(CInt(GetInputBox05.SelectionStart) + CInt(GetInputBox05.SelectionLength), CInt(GetInputBox05.Text.Length) - (CInt(GetInputBox05.SelectionStart) + CInt(GetInputBox05.SelectionLength)))
+                GetInputBox05.Text = GetInputBox05.Text.Substring(0, GetInputBox05.SelectionStart) + StringResources.StringTable.GetString(125310) + GetInputBox05.Text.Substring(GetInputBox05.SelectionStart + GetInputBox05.SelectionLength, GetInputBox05.Text.Length - (GetInputBox05.SelectionStart + GetInputBox05.SelectionLength))
             Else
-                GetInputBox05.Text = GetInputBox05.Text.Substring(0, GetInputBox05.SelectionStart) + StringResources.StringTable.GetString(125322) + GetInputBox05.Text.Substring(GetInputBox05.SelectionStart, CInt(GetInputBox05.Text.Length) - CInt(GetInputBox05.SelectionStart))
+                GetInputBox05.Text = GetInputBox05.Text.Substring(0, GetInputBox05.SelectionStart) + StringResources.StringTable.GetString(125322) + GetInputBox05.Text.Substring(GetInputBox05.SelectionStart, GetInputBox05.Text.Length - GetInputBox05.SelectionStart)
             End If
         End If
     End Sub
     Private Sub InsertStrikeTagClick(sender As Object, e As EventArgs)
         If StringResources.StringTable.IsEnabled(732) Then
             If GetInputBox05().SelectionLength > 0 Then
-                GetInputBox05.Text = GetInputBox05.Text.Substring(0, GetInputBox05.SelectionStart) + StringResources.StringTable.GetString(125334) + GetInputBox05.Text.Substring(CInt(GetInputBox05.SelectionStart) + CInt(GetInputBox05.SelectionLength), CInt(GetInputBox05.Text.Length) - (CInt(GetInputBox05.SelectionStart) + CInt(GetInputBox05.SelectionLength)))
+                GetInputBox05.Text = GetInputBox05.Text.Substring(0, GetInputBox05.SelectionStart) + StringResources.StringTable.GetString(125334) + GetInputBox05.Text.Substring(GetInputBox05.SelectionStart + GetInputBox05.SelectionLength, GetInputBox05.Text.Length - (GetInputBox05.SelectionStart + GetInputBox05.SelectionLength))
             Else
-                GetInputBox05.Text = GetInputBox05.Text.Substring(0, GetInputBox05.SelectionStart) + StringResources.StringTable.GetString(125350) + GetInputBox05.Text.Substring(GetInputBox05.SelectionStart, CInt(GetInputBox05.Text.Length) - CInt(GetInputBox05.SelectionStart))
+                GetInputBox05.Text = GetInputBox05.Text.Substring(0, GetInputBox05.SelectionStart) + StringResources.StringTable.GetString(125350) + GetInputBox05.Text.Substring(GetInputBox05.SelectionStart, GetInputBox05.Text.Length - GetInputBox05.SelectionStart)
             End If
         End If
     End Sub
     Private Sub InsertQuoteTagClick(sender As Object, e As EventArgs)
         If StringResources.StringTable.IsEnabled(736) Then Exit Sub
         If GetInputBox05().SelectionLength > 0 Then
-            GetInputBox05.Text = GetInputBox05.Text.Substring(0, GetInputBox05.SelectionStart) + StringResources.StringTable.GetString(125366) + GetInputBox05.Text.Substring(CInt(GetInputBox05.SelectionStart) + CInt(GetInputBox05.SelectionLength), CInt(GetInputBox05.Text.Length) - (CInt(GetInputBox05.SelectionStart) + CInt(GetInputBox05.SelectionLength)))
+            GetInputBox05.Text = GetInputBox05.Text.Substring(0, GetInputBox05.SelectionStart) + StringResources.StringTable.GetString(125366) + GetInputBox05.Text.Substring(GetInputBox05.SelectionStart + GetInputBox05.SelectionLength, GetInputBox05.Text.Length - (GetInputBox05.SelectionStart + GetInputBox05.SelectionLength))
         Else
-            GetInputBox05.Text = GetInputBox05.Text.Substring(0, GetInputBox05.SelectionStart) + StringResources.StringTable.GetString(125380) + GetInputBox05.Text.Substring(GetInputBox05.SelectionStart, CInt(GetInputBox05.Text.Length) - CInt(GetInputBox05.SelectionStart))
+            GetInputBox05.Text = GetInputBox05.Text.Substring(0, GetInputBox05.SelectionStart) + StringResources.StringTable.GetString(125380) + GetInputBox05.Text.Substring(GetInputBox05.SelectionStart, GetInputBox05.Text.Length - GetInputBox05.SelectionStart)
         End If
     End Sub
     Private Sub InsertCodeTagClick(sender As Object, e As EventArgs)
         If StringResources.StringTable.IsEnabled(740) Then
             If GetInputBox05().SelectionLength > 0 Then
-                GetInputBox05.Text = GetInputBox05.Text.Substring(0, GetInputBox05.SelectionStart) + StringResources.StringTable.GetString(125394) + GetInputBox05.Text.Substring(CInt(GetInputBox05.SelectionStart) + CInt(GetInputBox05.SelectionLength), CInt(GetInputBox05.Text.Length) - (CInt(GetInputBox05.SelectionStart) + CInt(GetInputBox05.SelectionLength)))
+                GetInputBox05.Text = GetInputBox05.Text.Substring(0, GetInputBox05.SelectionStart) + StringResources.StringTable.GetString(125394) + GetInputBox05.Text.Substring(GetInputBox05.SelectionStart + GetInputBox05.SelectionLength, GetInputBox05.Text.Length - (GetInputBox05.SelectionStart + GetInputBox05.SelectionLength))
             Else
-                GetInputBox05.Text = GetInputBox05.Text.Substring(0, GetInputBox05.SelectionStart) + StringResources.StringTable.GetString(125408) + GetInputBox05.Text.Substring(GetInputBox05.SelectionStart, CInt(GetInputBox05.Text.Length) - CInt(GetInputBox05.SelectionStart))
+                GetInputBox05.Text = GetInputBox05.Text.Substring(0, GetInputBox05.SelectionStart) + StringResources.StringTable.GetString(125408) + GetInputBox05.Text.Substring(GetInputBox05.SelectionStart, GetInputBox05.Text.Length - GetInputBox05.SelectionStart)
             End If
         End If
     End Sub
     Private Sub InsertLinkTagClick(sender As Object, e As EventArgs)
         If StringResources.StringTable.IsEnabled(744) Then Exit Sub
         If GetInputBox05().SelectionLength > 0 Then
-            GetInputBox05.Text = GetInputBox05.Text.Substring(0, GetInputBox05.SelectionStart) + StringResources.StringTable.GetString(125422) + GetInputBox05.Text.Substring(CInt(GetInputBox05.SelectionStart) + CInt(GetInputBox05.SelectionLength), CInt(GetInputBox05.Text.Length) - (CInt(GetInputBox05.SelectionStart) + CInt(GetInputBox05.SelectionLength)))
+            GetInputBox05.Text = GetInputBox05.Text.Substring(0, GetInputBox05.SelectionStart) + StringResources.StringTable.GetString(125422) + GetInputBox05.Text.Substring(GetInputBox05.SelectionStart + GetInputBox05.SelectionLength, GetInputBox05.Text.Length - (GetInputBox05.SelectionStart + GetInputBox05.SelectionLength))
         Else
-            GetInputBox05.Text = GetInputBox05.Text.Substring(0, GetInputBox05.SelectionStart) + StringResources.StringTable.GetString(125436) + GetInputBox05.Text.Substring(GetInputBox05.SelectionStart, CInt(GetInputBox05.Text.Length) - CInt(GetInputBox05.SelectionStart))
+            GetInputBox05.Text = GetInputBox05.Text.Substring(0, GetInputBox05.SelectionStart) + StringResources.StringTable.GetString(125436) + GetInputBox05.Text.Substring(GetInputBox05.SelectionStart, GetInputBox05.Text.Length - GetInputBox05.SelectionStart)
         End If
     End Sub
 #End Region

@@ -11,12 +11,12 @@ Partial Public Class Form4
             ' With a selection, the selected text is replaced by the string and is not kept. For
             ' example, with "abcdef", SelectionStart 2 and SelectionLength 3, the result is "ab" +
             ' string + "f", and the tail length is 6 - (2 + 3) = 1.
-            GetTextBox5().Text = GetTextBox5().Text.Substring(0, GetTextBox5().SelectionStart) & StringResources.StringTable.GetString(160410) & GetTextBox5().Text.Substring(CInt(GetTextBox5().SelectionStart) + CInt(GetTextBox5().SelectionLength), CInt(GetTextBox5().Text.Length) - (CInt(GetTextBox5().SelectionStart) + CInt(GetTextBox5().SelectionLength)))
+            GetTextBox5().Text = GetTextBox5().Text.Substring(0, GetTextBox5().SelectionStart) & StringResources.StringTable.GetString(160410) & GetTextBox5().Text.Substring(GetTextBox5().SelectionStart + GetTextBox5().SelectionLength, GetTextBox5().Text.Length - (GetTextBox5().SelectionStart + GetTextBox5().SelectionLength))
         Else
             ' With no selection, the string goes in at the caret. The tail runs from
             ' SelectionStart to the end, so its length is Text.Length - SelectionStart, and
             ' nothing is removed.
-            GetTextBox5().Text = GetTextBox5().Text.Substring(0, GetTextBox5().SelectionStart) & StringResources.StringTable.GetString(160424) & GetTextBox5().Text.Substring(GetTextBox5().SelectionStart, CInt(GetTextBox5().Text.Length) - CInt(GetTextBox5().SelectionStart))
+            GetTextBox5().Text = GetTextBox5().Text.Substring(0, GetTextBox5().SelectionStart) & StringResources.StringTable.GetString(160424) & GetTextBox5().Text.Substring(GetTextBox5().SelectionStart, GetTextBox5().Text.Length - GetTextBox5().SelectionStart)
         End If
     End Sub
     ''' <summary>
@@ -25,16 +25,16 @@ Partial Public Class Form4
     ''' </summary>
     Private Sub WrapContentBoxSelectionOne(ByVal e As System.Object, ByVal o As System.EventArgs)
         If GetTextBox32().SelectionLength > 0 Then
-            GetTextBox32().Text = GetTextBox32().Text.Substring(0, GetTextBox32().SelectionStart) & StringResources.StringTable.GetString(160438) & GetTextBox32().Text.Substring(CInt(GetTextBox32().SelectionStart) + CInt(GetTextBox32().SelectionLength), CInt(GetTextBox32().Text.Length) - (CInt(GetTextBox32().SelectionStart) + CInt(GetTextBox32().SelectionLength)))
+            GetTextBox32().Text = GetTextBox32().Text.Substring(0, GetTextBox32().SelectionStart) & StringResources.StringTable.GetString(160438) & GetTextBox32().Text.Substring(GetTextBox32().SelectionStart + GetTextBox32().SelectionLength, GetTextBox32().Text.Length - (GetTextBox32().SelectionStart + GetTextBox32().SelectionLength))
         Else
-            GetTextBox32().Text = GetTextBox32().Text.Substring(0, GetTextBox32().SelectionStart) & StringResources.StringTable.GetString(160450) & GetTextBox32().Text.Substring(GetTextBox32().SelectionStart, CInt(GetTextBox32().Text.Length) - CInt(GetTextBox32().SelectionStart))
+            GetTextBox32().Text = GetTextBox32().Text.Substring(0, GetTextBox32().SelectionStart) & StringResources.StringTable.GetString(160450) & GetTextBox32().Text.Substring(GetTextBox32().SelectionStart, GetTextBox32().Text.Length - GetTextBox32().SelectionStart)
         End If
     End Sub
     Private Sub WrapContentBoxSelectionTwo(ByVal e As System.Object, ByVal o As System.EventArgs)
         If GetTextBox32().SelectionLength > 0 Then
-            GetTextBox32().Text = GetTextBox32().Text.Substring(0, GetTextBox32().SelectionStart) & StringResources.StringTable.GetString(160462) & GetTextBox32().Text.Substring(CInt(GetTextBox32().SelectionStart) + CInt(GetTextBox32().SelectionLength), CInt(GetTextBox32().Text.Length) - (CInt(GetTextBox32().SelectionStart) + CInt(GetTextBox32().SelectionLength)))
+            GetTextBox32().Text = GetTextBox32().Text.Substring(0, GetTextBox32().SelectionStart) & StringResources.StringTable.GetString(160462) & GetTextBox32().Text.Substring(GetTextBox32().SelectionStart + GetTextBox32().SelectionLength, GetTextBox32().Text.Length - (GetTextBox32().SelectionStart + GetTextBox32().SelectionLength))
         Else
-            GetTextBox32().Text = GetTextBox32().Text.Substring(0, GetTextBox32().SelectionStart) & StringResources.StringTable.GetString(160478) & GetTextBox32().Text.Substring(GetTextBox32().SelectionStart, CInt(GetTextBox32().Text.Length) - CInt(GetTextBox32().SelectionStart))
+            GetTextBox32().Text = GetTextBox32().Text.Substring(0, GetTextBox32().SelectionStart) & StringResources.StringTable.GetString(160478) & GetTextBox32().Text.Substring(GetTextBox32().SelectionStart, GetTextBox32().Text.Length - GetTextBox32().SelectionStart)
         End If
     End Sub
     ''' <summary>
@@ -43,44 +43,44 @@ Partial Public Class Form4
     ''' </summary>
     Private Sub InsertIntoContentBoxOne(ByVal e As System.Object, ByVal o As System.EventArgs)
         If GetTextBox32().SelectionLength > 0 Then
-            GetTextBox32().Text = GetTextBox32().Text.Substring(0, GetTextBox32().SelectionStart) & StringResources.StringTable.GetString(160494) & GetTextBox32().Text.Substring(CInt(GetTextBox32().SelectionStart) + CInt(GetTextBox32().SelectionLength), CInt(GetTextBox32().Text.Length) - (CInt(GetTextBox32().SelectionStart) + CInt(GetTextBox32().SelectionLength)))
+            GetTextBox32().Text = GetTextBox32().Text.Substring(0, GetTextBox32().SelectionStart) & StringResources.StringTable.GetString(160494) & GetTextBox32().Text.Substring(GetTextBox32().SelectionStart + GetTextBox32().SelectionLength, GetTextBox32().Text.Length - (GetTextBox32().SelectionStart + GetTextBox32().SelectionLength))
         Else
-            GetTextBox32().Text = GetTextBox32().Text.Substring(0, GetTextBox32().SelectionStart) & StringResources.StringTable.GetString(160510) & GetTextBox32().Text.Substring(GetTextBox32().SelectionStart, CInt(GetTextBox32().Text.Length) - CInt(GetTextBox32().SelectionStart))
+            GetTextBox32().Text = GetTextBox32().Text.Substring(0, GetTextBox32().SelectionStart) & StringResources.StringTable.GetString(160510) & GetTextBox32().Text.Substring(GetTextBox32().SelectionStart, GetTextBox32().Text.Length - GetTextBox32().SelectionStart)
         End If
     End Sub
     Private Sub WrapContentBoxSelectionThree(ByVal e As System.Object, ByVal o As System.EventArgs)
         If GetTextBox32().SelectionLength > 0 Then
-            GetTextBox32().Text = GetTextBox32().Text.Substring(0, GetTextBox32().SelectionStart) & StringResources.StringTable.GetString(160526) & GetTextBox32().Text.Substring(CInt(GetTextBox32().SelectionStart) + CInt(GetTextBox32().SelectionLength), CInt(GetTextBox32().Text.Length) - (CInt(GetTextBox32().SelectionStart) + CInt(GetTextBox32().SelectionLength)))
+            GetTextBox32().Text = GetTextBox32().Text.Substring(0, GetTextBox32().SelectionStart) & StringResources.StringTable.GetString(160526) & GetTextBox32().Text.Substring(GetTextBox32().SelectionStart + GetTextBox32().SelectionLength, GetTextBox32().Text.Length - (GetTextBox32().SelectionStart + GetTextBox32().SelectionLength))
         Else
-            GetTextBox32().Text = GetTextBox32().Text.Substring(0, GetTextBox32().SelectionStart) & StringResources.StringTable.GetString(160540) & GetTextBox32().Text.Substring(GetTextBox32().SelectionStart, CInt(GetTextBox32().Text.Length) - CInt(GetTextBox32().SelectionStart))
+            GetTextBox32().Text = GetTextBox32().Text.Substring(0, GetTextBox32().SelectionStart) & StringResources.StringTable.GetString(160540) & GetTextBox32().Text.Substring(GetTextBox32().SelectionStart, GetTextBox32().Text.Length - GetTextBox32().SelectionStart)
         End If
     End Sub
     Private Sub InsertIntoContentBoxTwo(ByVal e As System.Object, ByVal o As System.EventArgs)
         If GetTextBox32().SelectionLength > 0 Then
-            GetTextBox32().Text = GetTextBox32().Text.Substring(0, GetTextBox32().SelectionStart) & StringResources.StringTable.GetString(160554) & GetTextBox32().Text.Substring(CInt(GetTextBox32().SelectionStart) + CInt(GetTextBox32().SelectionLength), CInt(GetTextBox32().Text.Length) - (CInt(GetTextBox32().SelectionStart) + CInt(GetTextBox32().SelectionLength)))
+            GetTextBox32().Text = GetTextBox32().Text.Substring(0, GetTextBox32().SelectionStart) & StringResources.StringTable.GetString(160554) & GetTextBox32().Text.Substring(GetTextBox32().SelectionStart + GetTextBox32().SelectionLength, GetTextBox32().Text.Length - (GetTextBox32().SelectionStart + GetTextBox32().SelectionLength))
         Else
-            GetTextBox32().Text = GetTextBox32().Text.Substring(0, GetTextBox32().SelectionStart) & StringResources.StringTable.GetString(160568) & GetTextBox32().Text.Substring(GetTextBox32().SelectionStart, CInt(GetTextBox32().Text.Length) - CInt(GetTextBox32().SelectionStart))
+            GetTextBox32().Text = GetTextBox32().Text.Substring(0, GetTextBox32().SelectionStart) & StringResources.StringTable.GetString(160568) & GetTextBox32().Text.Substring(GetTextBox32().SelectionStart, GetTextBox32().Text.Length - GetTextBox32().SelectionStart)
         End If
     End Sub
     Private Sub InsertIntoContentBoxThree(ByVal e As System.Object, ByVal o As System.EventArgs)
         If GetTextBox32().SelectionLength > 0 Then
-            GetTextBox32().Text = GetTextBox32().Text.Substring(0, GetTextBox32().SelectionStart) & StringResources.StringTable.GetString(160582) & GetTextBox32().Text.Substring(CInt(GetTextBox32().SelectionStart) + CInt(GetTextBox32().SelectionLength), CInt(GetTextBox32().Text.Length) - (CInt(GetTextBox32().SelectionStart) + CInt(GetTextBox32().SelectionLength)))
+            GetTextBox32().Text = GetTextBox32().Text.Substring(0, GetTextBox32().SelectionStart) & StringResources.StringTable.GetString(160582) & GetTextBox32().Text.Substring(GetTextBox32().SelectionStart + GetTextBox32().SelectionLength, GetTextBox32().Text.Length - (GetTextBox32().SelectionStart + GetTextBox32().SelectionLength))
         Else
-            GetTextBox32().Text = GetTextBox32().Text.Substring(0, GetTextBox32().SelectionStart) & StringResources.StringTable.GetString(160596) & GetTextBox32().Text.Substring(GetTextBox32().SelectionStart, CInt(GetTextBox32().Text.Length) - CInt(GetTextBox32().SelectionStart))
+            GetTextBox32().Text = GetTextBox32().Text.Substring(0, GetTextBox32().SelectionStart) & StringResources.StringTable.GetString(160596) & GetTextBox32().Text.Substring(GetTextBox32().SelectionStart, GetTextBox32().Text.Length - GetTextBox32().SelectionStart)
         End If
     End Sub
     Private Sub WrapContentBoxSelectionFour(ByVal e As System.Object, ByVal o As System.EventArgs)
         If GetTextBox32().SelectionLength > 0 Then
-            GetTextBox32().Text = GetTextBox32().Text.Substring(0, GetTextBox32().SelectionStart) & StringResources.StringTable.GetString(160610) & GetTextBox32().Text.Substring(CInt(GetTextBox32().SelectionStart) + CInt(GetTextBox32().SelectionLength), CInt(GetTextBox32().Text.Length) - (CInt(GetTextBox32().SelectionStart) + CInt(GetTextBox32().SelectionLength)))
+            GetTextBox32().Text = GetTextBox32().Text.Substring(0, GetTextBox32().SelectionStart) & StringResources.StringTable.GetString(160610) & GetTextBox32().Text.Substring(GetTextBox32().SelectionStart + GetTextBox32().SelectionLength, GetTextBox32().Text.Length - (GetTextBox32().SelectionStart + GetTextBox32().SelectionLength))
         Else
-            GetTextBox32().Text = GetTextBox32().Text.Substring(0, GetTextBox32().SelectionStart) & StringResources.StringTable.GetString(160626) & GetTextBox32().Text.Substring(GetTextBox32().SelectionStart, CInt(GetTextBox32().Text.Length) - CInt(GetTextBox32().SelectionStart))
+            GetTextBox32().Text = GetTextBox32().Text.Substring(0, GetTextBox32().SelectionStart) & StringResources.StringTable.GetString(160626) & GetTextBox32().Text.Substring(GetTextBox32().SelectionStart, GetTextBox32().Text.Length - GetTextBox32().SelectionStart)
         End If
     End Sub
     Private Sub InsertIntoContentBoxFour(ByVal e As System.Object, ByVal o As System.EventArgs)
         If GetTextBox32().SelectionLength > 0 Then
-            GetTextBox32().Text = GetTextBox32().Text.Substring(0, GetTextBox32().SelectionStart) & StringResources.StringTable.GetString(160642) & GetTextBox32().Text.Substring(CInt(GetTextBox32().SelectionStart) + CInt(GetTextBox32().SelectionLength), CInt(GetTextBox32().Text.Length) - (CInt(GetTextBox32().SelectionStart) + CInt(GetTextBox32().SelectionLength)))
+            GetTextBox32().Text = GetTextBox32().Text.Substring(0, GetTextBox32().SelectionStart) & StringResources.StringTable.GetString(160642) & GetTextBox32().Text.Substring(GetTextBox32().SelectionStart + GetTextBox32().SelectionLength, GetTextBox32().Text.Length - (GetTextBox32().SelectionStart + GetTextBox32().SelectionLength))
         Else
-            GetTextBox32().Text = GetTextBox32().Text.Substring(0, GetTextBox32().SelectionStart) & StringResources.StringTable.GetString(160654) & GetTextBox32().Text.Substring(GetTextBox32().SelectionStart, CInt(GetTextBox32().Text.Length) - CInt(GetTextBox32().SelectionStart))
+            GetTextBox32().Text = GetTextBox32().Text.Substring(0, GetTextBox32().SelectionStart) & StringResources.StringTable.GetString(160654) & GetTextBox32().Text.Substring(GetTextBox32().SelectionStart, GetTextBox32().Text.Length - GetTextBox32().SelectionStart)
         End If
     End Sub
     ''' <summary>
@@ -161,9 +161,9 @@ Partial Public Class Form4
     ''' </summary>
     Private Sub WrapNotesSelection(ByVal e As System.Object, ByVal o As System.EventArgs)
         If GetSeventhTextBox().SelectionLength > 0 Then
-            GetSeventhTextBox().Text = GetSeventhTextBox().Text.Substring(0, GetSeventhTextBox().SelectionStart) & StringResources.StringTable.GetString(160720) & GetSeventhTextBox().Text.Substring(CInt(GetSeventhTextBox().SelectionStart) + CInt(GetSeventhTextBox().SelectionLength), CInt(GetSeventhTextBox().Text.Length) - (CInt(GetSeventhTextBox().SelectionStart) + CInt(GetSeventhTextBox().SelectionLength)))
+            GetSeventhTextBox().Text = GetSeventhTextBox().Text.Substring(0, GetSeventhTextBox().SelectionStart) & StringResources.StringTable.GetString(160720) & GetSeventhTextBox().Text.Substring(GetSeventhTextBox().SelectionStart + GetSeventhTextBox().SelectionLength, GetSeventhTextBox().Text.Length - (GetSeventhTextBox().SelectionStart + GetSeventhTextBox().SelectionLength))
         Else
-            GetSeventhTextBox().Text = GetSeventhTextBox().Text.Substring(0, GetSeventhTextBox().SelectionStart) & StringResources.StringTable.GetString(160734) & GetSeventhTextBox().Text.Substring(GetSeventhTextBox().SelectionStart, CInt(GetSeventhTextBox().Text.Length) - CInt(GetSeventhTextBox().SelectionStart))
+            GetSeventhTextBox().Text = GetSeventhTextBox().Text.Substring(0, GetSeventhTextBox().SelectionStart) & StringResources.StringTable.GetString(160734) & GetSeventhTextBox().Text.Substring(GetSeventhTextBox().SelectionStart, GetSeventhTextBox().Text.Length - GetSeventhTextBox().SelectionStart)
         End If
     End Sub
     ''' <summary>
@@ -172,23 +172,23 @@ Partial Public Class Form4
     ''' </summary>
     Private Sub WrapBodySelectionOne(ByVal e As System.Object, ByVal o As System.EventArgs)
         If GetSixthTextBox().SelectionLength > 0 Then
-            GetSixthTextBox().Text = GetSixthTextBox().Text.Substring(0, GetSixthTextBox().SelectionStart) & StringResources.StringTable.GetString(160748) & GetSixthTextBox().Text.Substring(CInt(GetSixthTextBox().SelectionStart) + CInt(GetSixthTextBox().SelectionLength), CInt(GetSixthTextBox().Text.Length) - (CInt(GetSixthTextBox().SelectionStart) + CInt(GetSixthTextBox().SelectionLength)))
+            GetSixthTextBox().Text = GetSixthTextBox().Text.Substring(0, GetSixthTextBox().SelectionStart) & StringResources.StringTable.GetString(160748) & GetSixthTextBox().Text.Substring(GetSixthTextBox().SelectionStart + GetSixthTextBox().SelectionLength, GetSixthTextBox().Text.Length - (GetSixthTextBox().SelectionStart + GetSixthTextBox().SelectionLength))
         Else
-            GetSixthTextBox().Text = GetSixthTextBox().Text.Substring(0, GetSixthTextBox().SelectionStart) & StringResources.StringTable.GetString(160762) & GetSixthTextBox().Text.Substring(GetSixthTextBox().SelectionStart, CInt(GetSixthTextBox().Text.Length) - CInt(GetSixthTextBox().SelectionStart))
+            GetSixthTextBox().Text = GetSixthTextBox().Text.Substring(0, GetSixthTextBox().SelectionStart) & StringResources.StringTable.GetString(160762) & GetSixthTextBox().Text.Substring(GetSixthTextBox().SelectionStart, GetSixthTextBox().Text.Length - GetSixthTextBox().SelectionStart)
         End If
     End Sub
     Private Sub InsertIntoBodyBox(ByVal e As System.Object, ByVal o As System.EventArgs)
         If GetSixthTextBox().SelectionLength > 0 Then
-            GetSixthTextBox().Text = GetSixthTextBox().Text.Substring(0, GetSixthTextBox().SelectionStart) & StringResources.StringTable.GetString(160776) & GetSixthTextBox().Text.Substring(CInt(GetSixthTextBox().SelectionStart) + CInt(GetSixthTextBox().SelectionLength), CInt(GetSixthTextBox().Text.Length) - (CInt(GetSixthTextBox().SelectionStart) + CInt(GetSixthTextBox().SelectionLength)))
+            GetSixthTextBox().Text = GetSixthTextBox().Text.Substring(0, GetSixthTextBox().SelectionStart) & StringResources.StringTable.GetString(160776) & GetSixthTextBox().Text.Substring(GetSixthTextBox().SelectionStart + GetSixthTextBox().SelectionLength, GetSixthTextBox().Text.Length - (GetSixthTextBox().SelectionStart + GetSixthTextBox().SelectionLength))
         Else
-            GetSixthTextBox().Text = GetSixthTextBox().Text.Substring(0, GetSixthTextBox().SelectionStart) & StringResources.StringTable.GetString(160790) & GetSixthTextBox().Text.Substring(GetSixthTextBox().SelectionStart, CInt(GetSixthTextBox().Text.Length) - CInt(GetSixthTextBox().SelectionStart))
+            GetSixthTextBox().Text = GetSixthTextBox().Text.Substring(0, GetSixthTextBox().SelectionStart) & StringResources.StringTable.GetString(160790) & GetSixthTextBox().Text.Substring(GetSixthTextBox().SelectionStart, GetSixthTextBox().Text.Length - GetSixthTextBox().SelectionStart)
         End If
     End Sub
     Private Sub WrapBodySelectionTwo(ByVal e As System.Object, ByVal o As System.EventArgs)
         If GetSixthTextBox().SelectionLength > 0 Then
-            GetSixthTextBox().Text = GetSixthTextBox().Text.Substring(0, GetSixthTextBox().SelectionStart) & StringResources.StringTable.GetString(160804) & GetSixthTextBox().Text.Substring(CInt(GetSixthTextBox().SelectionStart) + CInt(GetSixthTextBox().SelectionLength), CInt(GetSixthTextBox().Text.Length) - (CInt(GetSixthTextBox().SelectionStart) + CInt(GetSixthTextBox().SelectionLength)))
+            GetSixthTextBox().Text = GetSixthTextBox().Text.Substring(0, GetSixthTextBox().SelectionStart) & StringResources.StringTable.GetString(160804) & GetSixthTextBox().Text.Substring(GetSixthTextBox().SelectionStart + GetSixthTextBox().SelectionLength, GetSixthTextBox().Text.Length - (GetSixthTextBox().SelectionStart + GetSixthTextBox().SelectionLength))
         Else
-            GetSixthTextBox().Text = GetSixthTextBox().Text.Substring(0, GetSixthTextBox().SelectionStart) & StringResources.StringTable.GetString(160818) & GetSixthTextBox().Text.Substring(GetSixthTextBox().SelectionStart, CInt(GetSixthTextBox().Text.Length) - CInt(GetSixthTextBox().SelectionStart))
+            GetSixthTextBox().Text = GetSixthTextBox().Text.Substring(0, GetSixthTextBox().SelectionStart) & StringResources.StringTable.GetString(160818) & GetSixthTextBox().Text.Substring(GetSixthTextBox().SelectionStart, GetSixthTextBox().Text.Length - GetSixthTextBox().SelectionStart)
         End If
     End Sub
     ''' <summary>
@@ -209,7 +209,7 @@ Partial Public Class Form4
                     ' The address and both markers are trimmed before use, so spaces around a
                     ' marker never take part in the match. The result replaces the whole content
                     ' of the output box.
-                    GetThirdTextBox().Text = CStr(ExtractBetween(CStr(SendRequest(Trim(GetFifthTextBox().Text))), Trim(GetTextBox8().Text), Trim(GetTextBox9().Text)))
+                    GetThirdTextBox().Text = ExtractBetween(SendRequest(Trim(GetFifthTextBox().Text)), Trim(GetTextBox8().Text), Trim(GetTextBox9().Text))
                 End If
             End If
         End If
@@ -219,9 +219,9 @@ Partial Public Class Form4
     ''' </summary>
     Private Sub InsertIntoTitleBox(ByVal e As System.Object, ByVal o As System.EventArgs)
         If UrlTextBox().SelectionLength > 0 Then
-            UrlTextBox().Text = UrlTextBox().Text.Substring(0, UrlTextBox().SelectionStart) & StringResources.StringTable.GetString(160890) & UrlTextBox().Text.Substring(CInt(UrlTextBox().SelectionStart) + CInt(UrlTextBox().SelectionLength), CInt(UrlTextBox().Text.Length) - (CInt(UrlTextBox().SelectionStart) + CInt(UrlTextBox().SelectionLength)))
+            UrlTextBox().Text = UrlTextBox().Text.Substring(0, UrlTextBox().SelectionStart) & StringResources.StringTable.GetString(160890) & UrlTextBox().Text.Substring(UrlTextBox().SelectionStart + UrlTextBox().SelectionLength, UrlTextBox().Text.Length - (UrlTextBox().SelectionStart + UrlTextBox().SelectionLength))
         Else
-            UrlTextBox().Text = UrlTextBox().Text.Substring(0, UrlTextBox().SelectionStart) & StringResources.StringTable.GetString(160904) & UrlTextBox().Text.Substring(UrlTextBox().SelectionStart, CInt(UrlTextBox().Text.Length) - CInt(UrlTextBox().SelectionStart))
+            UrlTextBox().Text = UrlTextBox().Text.Substring(0, UrlTextBox().SelectionStart) & StringResources.StringTable.GetString(160904) & UrlTextBox().Text.Substring(UrlTextBox().SelectionStart, UrlTextBox().Text.Length - UrlTextBox().SelectionStart)
         End If
     End Sub
     ''' <summary>
@@ -250,9 +250,9 @@ Partial Public Class Form4
     ''' </summary>
     Private Sub InsertIntoContentBoxFive(ByVal e As System.Object, ByVal o As System.EventArgs)
         If GetTextBox32().SelectionLength > 0 Then
-            GetTextBox32().Text = GetTextBox32().Text.Substring(0, GetTextBox32().SelectionStart) & StringResources.StringTable.GetString(160966) & GetTextBox32().Text.Substring(CInt(GetTextBox32().SelectionStart) + CInt(GetTextBox32().SelectionLength), CInt(GetTextBox32().Text.Length) - (CInt(GetTextBox32().SelectionStart) + CInt(GetTextBox32().SelectionLength)))
+            GetTextBox32().Text = GetTextBox32().Text.Substring(0, GetTextBox32().SelectionStart) & StringResources.StringTable.GetString(160966) & GetTextBox32().Text.Substring(GetTextBox32().SelectionStart + GetTextBox32().SelectionLength, GetTextBox32().Text.Length - (GetTextBox32().SelectionStart + GetTextBox32().SelectionLength))
         Else
-            GetTextBox32().Text = GetTextBox32().Text.Substring(0, GetTextBox32().SelectionStart) & StringResources.StringTable.GetString(160980) & GetTextBox32().Text.Substring(GetTextBox32().SelectionStart, CInt(GetTextBox32().Text.Length) - CInt(GetTextBox32().SelectionStart))
+            GetTextBox32().Text = GetTextBox32().Text.Substring(0, GetTextBox32().SelectionStart) & StringResources.StringTable.GetString(160980) & GetTextBox32().Text.Substring(GetTextBox32().SelectionStart, GetTextBox32().Text.Length - GetTextBox32().SelectionStart)
         End If
     End Sub
 End Class

@@ -86,9 +86,9 @@ Partial Public Class Form4
     Private Sub ApplyFirstTemplate(ByVal sender As Object, ByVal e As System.EventArgs)
         If GetAmountBox.SelectionLength > 0 Then
             ' Replaces the selection, or inserts at the caret when nothing is selected.
-            GetAmountBox.Text = GetAmountBox.Text.Substring(0, GetAmountBox.SelectionStart) & "[Img]此处输入图片地址[/Img]" & GetAmountBox.Text.Substring(CInt(GetAmountBox.SelectionStart) + CInt(GetAmountBox.SelectionLength), CInt(GetAmountBox.Text.Length) - (CInt(GetAmountBox.SelectionStart) + CInt(GetAmountBox.SelectionLength)))
+            GetAmountBox.Text = GetAmountBox.Text.Substring(0, GetAmountBox.SelectionStart) & "[Img]此处输入图片地址[/Img]" & GetAmountBox.Text.Substring(GetAmountBox.SelectionStart + GetAmountBox.SelectionLength, GetAmountBox.Text.Length - (GetAmountBox.SelectionStart + GetAmountBox.SelectionLength))
 
-        Else : GetAmountBox.Text = GetAmountBox.Text.Substring(0, GetAmountBox.SelectionStart) & "[Img]此处输入图片地址[/Img]" & GetAmountBox.Text.Substring(GetAmountBox.SelectionStart, CInt(GetAmountBox.Text.Length) - CInt(GetAmountBox.SelectionStart))
+        Else : GetAmountBox.Text = GetAmountBox.Text.Substring(0, GetAmountBox.SelectionStart) & "[Img]此处输入图片地址[/Img]" & GetAmountBox.Text.Substring(GetAmountBox.SelectionStart, GetAmountBox.Text.Length - GetAmountBox.SelectionStart)
         End If
     End Sub
 
@@ -96,9 +96,9 @@ Partial Public Class Form4
         If GetAmountBox.SelectionLength > 0 Then
             ' Only the opening Url tag is inserted, and selected text is replaced rather than
             ' wrapped.
-            GetAmountBox.Text = GetAmountBox.Text.Substring(0, GetAmountBox.SelectionStart) & "[Url=此处输入网址]" & GetAmountBox.Text.Substring(CInt(GetAmountBox.SelectionStart) + CInt(GetAmountBox.SelectionLength), CInt(GetAmountBox.Text.Length) - (CInt(GetAmountBox.SelectionStart) + CInt(GetAmountBox.SelectionLength)))
+            GetAmountBox.Text = GetAmountBox.Text.Substring(0, GetAmountBox.SelectionStart) & "[Url=此处输入网址]" & GetAmountBox.Text.Substring(GetAmountBox.SelectionStart + GetAmountBox.SelectionLength, GetAmountBox.Text.Length - (GetAmountBox.SelectionStart + GetAmountBox.SelectionLength))
 
-        Else : GetAmountBox.Text = GetAmountBox.Text.Substring(0, GetAmountBox.SelectionStart) & "[Url=此处输入网址]" & GetAmountBox.Text.Substring(GetAmountBox.SelectionStart, CInt(GetAmountBox.Text.Length) - CInt(GetAmountBox.SelectionStart))
+        Else : GetAmountBox.Text = GetAmountBox.Text.Substring(0, GetAmountBox.SelectionStart) & "[Url=此处输入网址]" & GetAmountBox.Text.Substring(GetAmountBox.SelectionStart, GetAmountBox.Text.Length - GetAmountBox.SelectionStart)
         End If
     End Sub
 
