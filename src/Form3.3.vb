@@ -74,25 +74,25 @@ Partial Public Class Form3
         End Try
     End Function
 
-    Private Sub CopySelection(ByVal e As Object, ByVal o As System.EventArgs)
+    Private Sub CopySelection(ByVal sender As Object, ByVal e As System.EventArgs)
         ' With nothing selected the clipboard keeps what it holds (SetText refuses "").
         If GetLogTextBox().SelectionLength = 0 Then Exit Sub
         Clipboard.Clear()
         Clipboard.SetText(GetLogTextBox().SelectedText)
     End Sub
 
-    Private Sub PasteText(ByVal e As Object, ByVal o As System.EventArgs)
+    Private Sub PasteText(ByVal sender As Object, ByVal e As System.EventArgs)
         ' Replaces the selection. With nothing selected, this inserts the clipboard text at the
         ' caret.
         GetLogTextBox().SelectedText = Clipboard.GetText()
     End Sub
 
-    Private Sub ClearSelection(ByVal e As Object, ByVal o As System.EventArgs)
+    Private Sub ClearSelection(ByVal sender As Object, ByVal e As System.EventArgs)
         ' Deletes the selected text without touching the clipboard.
         GetLogTextBox().SelectedText = ""
     End Sub
 
-    Private Sub CutSelection(ByVal e As Object, ByVal o As System.EventArgs)
+    Private Sub CutSelection(ByVal sender As Object, ByVal e As System.EventArgs)
         If GetLogTextBox().SelectionLength = 0 Then Exit Sub
         Clipboard.Clear()
         Clipboard.SetText(GetLogTextBox().SelectedText)
@@ -100,7 +100,7 @@ Partial Public Class Form3
         GetLogTextBox().SelectedText = ""
     End Sub
 
-    Private Sub OnOption1CheckedChanged(ByVal e As Object, ByVal o As System.EventArgs)
+    Private Sub OnOption1CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         ' Checked enables both inputs and the button on white. Unchecked disables them, empties
         ' the text and greys them with 240,240,240.
         If GetOptionCheckBox03().CheckState = CheckState.Checked Then
@@ -124,7 +124,7 @@ Partial Public Class Form3
         End If
     End Sub
 
-    Private Sub OnOption2CheckedChanged(ByVal e As Object, ByVal o As System.EventArgs)
+    Private Sub OnOption2CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         If GetOptionCheckBox02().CheckState = CheckState.Checked Then
             GetInputTextBox07().Enabled = True
             GetInputTextBox06().Enabled = True
@@ -144,7 +144,7 @@ Partial Public Class Form3
         End If
     End Sub
 
-    Private Sub OnOption3CheckedChanged(ByVal e As Object, ByVal o As System.EventArgs)
+    Private Sub OnOption3CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         If GetOptionCheckBox01().CheckState = CheckState.Checked Then
             GetInputTextBox05().Enabled = True
             GetInputTextBox04().Enabled = True
@@ -164,7 +164,7 @@ Partial Public Class Form3
         End If
     End Sub
 
-    Private Sub OnOption4CheckedChanged(ByVal e As Object, ByVal o As System.EventArgs)
+    Private Sub OnOption4CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         If NotifyCheckBox().CheckState = CheckState.Checked Then
             GetInputBox06().Enabled = True
             GetInputBox07().Enabled = True
@@ -184,7 +184,7 @@ Partial Public Class Form3
         End If
     End Sub
 
-    Private Sub OnOption5CheckedChanged(ByVal e As Object, ByVal o As System.EventArgs)
+    Private Sub OnOption5CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         If ShareCheckBox().CheckState = CheckState.Checked Then
             GetInputBox09().Enabled = True
             GetInputBox08().Enabled = True
@@ -204,7 +204,7 @@ Partial Public Class Form3
         End If
     End Sub
 
-    Private Sub OnOption6CheckedChanged(ByVal e As Object, ByVal o As System.EventArgs)
+    Private Sub OnOption6CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         If AgreeCheckBox().CheckState = CheckState.Checked Then
             GetInputBox10().Enabled = True
             GetInputBox11().Enabled = True

@@ -70,23 +70,23 @@ Partial Public Class Form4
         End Try
     End Function
 
-    Private Sub CopySelectedText(ByVal e As Object, ByVal o As System.EventArgs)
+    Private Sub CopySelectedText(ByVal sender As Object, ByVal e As System.EventArgs)
         ' SetText rejects an empty string, so with nothing selected the clipboard is left as it is.
         If ContentTextBox().SelectionLength = 0 Then Exit Sub
         Clipboard.Clear()
         Clipboard.SetText(ContentTextBox().SelectedText)
     End Sub
 
-    Private Sub PasteClipboardText(ByVal e As Object, ByVal o As System.EventArgs)
+    Private Sub PasteClipboardText(ByVal sender As Object, ByVal e As System.EventArgs)
         ' Replaces the selection, or inserts at the caret when nothing is selected.
         ContentTextBox().SelectedText = Clipboard.GetText
     End Sub
 
-    Private Sub DeleteSelectedText(ByVal e As Object, ByVal o As System.EventArgs)
+    Private Sub DeleteSelectedText(ByVal sender As Object, ByVal e As System.EventArgs)
         ContentTextBox().SelectedText = ""
     End Sub
 
-    Private Sub CutSelectedText(ByVal e As Object, ByVal o As System.EventArgs)
+    Private Sub CutSelectedText(ByVal sender As Object, ByVal e As System.EventArgs)
         If ContentTextBox().SelectionLength = 0 Then Exit Sub
         Clipboard.Clear()
         ' The text is removed only after SetText succeeds, so a failed copy leaves it in
@@ -95,7 +95,7 @@ Partial Public Class Form4
         ContentTextBox().SelectedText = ""
     End Sub
 
-    Private Sub ToggleFirstFieldGroup(ByVal e As Object, ByVal o As System.EventArgs)
+    Private Sub ToggleFirstFieldGroup(ByVal sender As Object, ByVal e As System.EventArgs)
         ' Runs only when entry 764 is enabled. Otherwise the group is left as it is.
         If StringResources.StringTable.IsEnabled(764) Then
             If GetOptionCheck3().CheckState = CheckState.Checked Then
@@ -119,7 +119,7 @@ Partial Public Class Form4
         End If
     End Sub
 
-    Private Sub ToggleSecondFieldGroup(ByVal e As Object, ByVal o As System.EventArgs)
+    Private Sub ToggleSecondFieldGroup(ByVal sender As Object, ByVal e As System.EventArgs)
         ' Unlike the first group, this exits when entry 768 is enabled.
         If StringResources.StringTable.IsEnabled(768) Then Exit Sub
         If GetOptionCheck2().CheckState = CheckState.Checked Then
@@ -141,7 +141,7 @@ Partial Public Class Form4
         End If
     End Sub
 
-    Private Sub ToggleThirdFieldGroup(ByVal e As Object, ByVal o As System.EventArgs)
+    Private Sub ToggleThirdFieldGroup(ByVal sender As Object, ByVal e As System.EventArgs)
         If StringResources.StringTable.IsEnabled(772) Then
             If GetOptionCheck1().CheckState = CheckState.Checked Then
                 GetInputBox3().Enabled = True
@@ -163,7 +163,7 @@ Partial Public Class Form4
         End If
     End Sub
 
-    Private Sub ToggleFourthFieldGroup(ByVal e As Object, ByVal o As System.EventArgs)
+    Private Sub ToggleFourthFieldGroup(ByVal sender As Object, ByVal e As System.EventArgs)
         ' Exits when entry 776 is enabled.
         If StringResources.StringTable.IsEnabled(776) Then Exit Sub
         If GetCheckBox3().CheckState = CheckState.Checked Then
@@ -185,7 +185,7 @@ Partial Public Class Form4
         End If
     End Sub
 
-    Private Sub ToggleFifthFieldGroup(ByVal e As Object, ByVal o As System.EventArgs)
+    Private Sub ToggleFifthFieldGroup(ByVal sender As Object, ByVal e As System.EventArgs)
         ' Runs only when entry 780 is enabled.
         If StringResources.StringTable.IsEnabled(780) Then
             If GetCheckBox2().CheckState = CheckState.Checked Then

@@ -6,7 +6,7 @@ Partial Public Class Form4
     ''' inserts markup uses the same splice: the text before the selection, then the string, then
     ''' the text after the selection.
     ''' </summary>
-    Private Sub WrapFirstBoxSelection(ByVal e As System.Object, ByVal o As System.EventArgs)
+    Private Sub WrapFirstBoxSelection(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If GetTextBox5().SelectionLength > 0 Then
             ' With a selection, the selected text is replaced by the string and is not kept. For
             ' example, with "abcdef", SelectionStart 2 and SelectionLength 3, the result is "ab" +
@@ -23,14 +23,14 @@ Partial Public Class Form4
     ''' Same splice as WrapFirstBoxSelection on the content box, with one resource string for the
     ''' selection case and another for the caret case.
     ''' </summary>
-    Private Sub WrapContentBoxSelectionOne(ByVal e As System.Object, ByVal o As System.EventArgs)
+    Private Sub WrapContentBoxSelectionOne(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If GetTextBox32().SelectionLength > 0 Then
             GetTextBox32().Text = GetTextBox32().Text.Substring(0, GetTextBox32().SelectionStart) & StringResources.StringTable.GetString(160438) & GetTextBox32().Text.Substring(GetTextBox32().SelectionStart + GetTextBox32().SelectionLength, GetTextBox32().Text.Length - (GetTextBox32().SelectionStart + GetTextBox32().SelectionLength))
         Else
             GetTextBox32().Text = GetTextBox32().Text.Substring(0, GetTextBox32().SelectionStart) & StringResources.StringTable.GetString(160450) & GetTextBox32().Text.Substring(GetTextBox32().SelectionStart, GetTextBox32().Text.Length - GetTextBox32().SelectionStart)
         End If
     End Sub
-    Private Sub WrapContentBoxSelectionTwo(ByVal e As System.Object, ByVal o As System.EventArgs)
+    Private Sub WrapContentBoxSelectionTwo(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If GetTextBox32().SelectionLength > 0 Then
             GetTextBox32().Text = GetTextBox32().Text.Substring(0, GetTextBox32().SelectionStart) & StringResources.StringTable.GetString(160462) & GetTextBox32().Text.Substring(GetTextBox32().SelectionStart + GetTextBox32().SelectionLength, GetTextBox32().Text.Length - (GetTextBox32().SelectionStart + GetTextBox32().SelectionLength))
         Else
@@ -41,42 +41,42 @@ Partial Public Class Form4
     ''' Same splice on the content box. Only the resource strings differ from the other content-box
     ''' handlers.
     ''' </summary>
-    Private Sub InsertIntoContentBoxOne(ByVal e As System.Object, ByVal o As System.EventArgs)
+    Private Sub InsertIntoContentBoxOne(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If GetTextBox32().SelectionLength > 0 Then
             GetTextBox32().Text = GetTextBox32().Text.Substring(0, GetTextBox32().SelectionStart) & StringResources.StringTable.GetString(160494) & GetTextBox32().Text.Substring(GetTextBox32().SelectionStart + GetTextBox32().SelectionLength, GetTextBox32().Text.Length - (GetTextBox32().SelectionStart + GetTextBox32().SelectionLength))
         Else
             GetTextBox32().Text = GetTextBox32().Text.Substring(0, GetTextBox32().SelectionStart) & StringResources.StringTable.GetString(160510) & GetTextBox32().Text.Substring(GetTextBox32().SelectionStart, GetTextBox32().Text.Length - GetTextBox32().SelectionStart)
         End If
     End Sub
-    Private Sub WrapContentBoxSelectionThree(ByVal e As System.Object, ByVal o As System.EventArgs)
+    Private Sub WrapContentBoxSelectionThree(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If GetTextBox32().SelectionLength > 0 Then
             GetTextBox32().Text = GetTextBox32().Text.Substring(0, GetTextBox32().SelectionStart) & StringResources.StringTable.GetString(160526) & GetTextBox32().Text.Substring(GetTextBox32().SelectionStart + GetTextBox32().SelectionLength, GetTextBox32().Text.Length - (GetTextBox32().SelectionStart + GetTextBox32().SelectionLength))
         Else
             GetTextBox32().Text = GetTextBox32().Text.Substring(0, GetTextBox32().SelectionStart) & StringResources.StringTable.GetString(160540) & GetTextBox32().Text.Substring(GetTextBox32().SelectionStart, GetTextBox32().Text.Length - GetTextBox32().SelectionStart)
         End If
     End Sub
-    Private Sub InsertIntoContentBoxTwo(ByVal e As System.Object, ByVal o As System.EventArgs)
+    Private Sub InsertIntoContentBoxTwo(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If GetTextBox32().SelectionLength > 0 Then
             GetTextBox32().Text = GetTextBox32().Text.Substring(0, GetTextBox32().SelectionStart) & StringResources.StringTable.GetString(160554) & GetTextBox32().Text.Substring(GetTextBox32().SelectionStart + GetTextBox32().SelectionLength, GetTextBox32().Text.Length - (GetTextBox32().SelectionStart + GetTextBox32().SelectionLength))
         Else
             GetTextBox32().Text = GetTextBox32().Text.Substring(0, GetTextBox32().SelectionStart) & StringResources.StringTable.GetString(160568) & GetTextBox32().Text.Substring(GetTextBox32().SelectionStart, GetTextBox32().Text.Length - GetTextBox32().SelectionStart)
         End If
     End Sub
-    Private Sub InsertIntoContentBoxThree(ByVal e As System.Object, ByVal o As System.EventArgs)
+    Private Sub InsertIntoContentBoxThree(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If GetTextBox32().SelectionLength > 0 Then
             GetTextBox32().Text = GetTextBox32().Text.Substring(0, GetTextBox32().SelectionStart) & StringResources.StringTable.GetString(160582) & GetTextBox32().Text.Substring(GetTextBox32().SelectionStart + GetTextBox32().SelectionLength, GetTextBox32().Text.Length - (GetTextBox32().SelectionStart + GetTextBox32().SelectionLength))
         Else
             GetTextBox32().Text = GetTextBox32().Text.Substring(0, GetTextBox32().SelectionStart) & StringResources.StringTable.GetString(160596) & GetTextBox32().Text.Substring(GetTextBox32().SelectionStart, GetTextBox32().Text.Length - GetTextBox32().SelectionStart)
         End If
     End Sub
-    Private Sub WrapContentBoxSelectionFour(ByVal e As System.Object, ByVal o As System.EventArgs)
+    Private Sub WrapContentBoxSelectionFour(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If GetTextBox32().SelectionLength > 0 Then
             GetTextBox32().Text = GetTextBox32().Text.Substring(0, GetTextBox32().SelectionStart) & StringResources.StringTable.GetString(160610) & GetTextBox32().Text.Substring(GetTextBox32().SelectionStart + GetTextBox32().SelectionLength, GetTextBox32().Text.Length - (GetTextBox32().SelectionStart + GetTextBox32().SelectionLength))
         Else
             GetTextBox32().Text = GetTextBox32().Text.Substring(0, GetTextBox32().SelectionStart) & StringResources.StringTable.GetString(160626) & GetTextBox32().Text.Substring(GetTextBox32().SelectionStart, GetTextBox32().Text.Length - GetTextBox32().SelectionStart)
         End If
     End Sub
-    Private Sub InsertIntoContentBoxFour(ByVal e As System.Object, ByVal o As System.EventArgs)
+    Private Sub InsertIntoContentBoxFour(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If GetTextBox32().SelectionLength > 0 Then
             GetTextBox32().Text = GetTextBox32().Text.Substring(0, GetTextBox32().SelectionStart) & StringResources.StringTable.GetString(160642) & GetTextBox32().Text.Substring(GetTextBox32().SelectionStart + GetTextBox32().SelectionLength, GetTextBox32().Text.Length - (GetTextBox32().SelectionStart + GetTextBox32().SelectionLength))
         Else
@@ -96,24 +96,24 @@ Partial Public Class Form4
         End If
         Return Convert.ToBase64String(System.Text.Encoding.Default.GetBytes(e))
     End Function
-    Private Sub CopySourceToTarget(ByVal e As System.Object, ByVal o As System.EventArgs)
+    Private Sub CopySourceToTarget(ByVal sender As System.Object, ByVal e As System.EventArgs)
         GetInputBox9().Text = GetTextBox1().Text
     End Sub
-    Private Sub CopyTargetToSource(ByVal e As System.Object, ByVal o As System.EventArgs)
+    Private Sub CopyTargetToSource(ByVal sender As System.Object, ByVal e As System.EventArgs)
         GetTextBox1().Text = GetInputBox9().Text
     End Sub
     ''' <summary>
     ''' Application.StartupPath has no trailing separator, so the appended resource string has to
     ''' supply its own. Shell does not wait for the program and throws if the file is missing.
     ''' </summary>
-    Private Sub LaunchAppFolderProgram(ByVal e As System.Object, ByVal o As System.EventArgs)
+    Private Sub LaunchAppFolderProgram(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Shell(Application.StartupPath & StringResources.StringTable.GetString(160692), AppWinStyle.MinimizedFocus)
     End Sub
     ''' <summary>
     ''' The first check box controls the two marker boxes and Button12. These are the inputs that
     ''' ValidateAndGenerateOutput requires.
     ''' </summary>
-    Private Sub ToggleOptionalFieldsFirst(ByVal e As System.Object, ByVal o As System.EventArgs)
+    Private Sub ToggleOptionalFieldsFirst(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If GetCheckBox5().CheckState = CheckState.Checked Then
             GetTextBox8().Enabled = True
             GetTextBox9().Enabled = True
@@ -138,7 +138,7 @@ Partial Public Class Form4
     ''' The second check box controls boxes 6 and 7. When it is switched off, they are disabled and
     ''' emptied in the same way as the first pair.
     ''' </summary>
-    Private Sub ToggleOptionalFieldsSecond(ByVal e As System.Object, ByVal o As System.EventArgs)
+    Private Sub ToggleOptionalFieldsSecond(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If GetCheckBox4().CheckState = CheckState.Checked Then
             GetTextBox6().Enabled = True
             GetTextBox7().Enabled = True
@@ -159,7 +159,7 @@ Partial Public Class Form4
     ''' <summary>
     ''' Same splice on the notes box.
     ''' </summary>
-    Private Sub WrapNotesSelection(ByVal e As System.Object, ByVal o As System.EventArgs)
+    Private Sub WrapNotesSelection(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If GetSeventhTextBox().SelectionLength > 0 Then
             GetSeventhTextBox().Text = GetSeventhTextBox().Text.Substring(0, GetSeventhTextBox().SelectionStart) & StringResources.StringTable.GetString(160720) & GetSeventhTextBox().Text.Substring(GetSeventhTextBox().SelectionStart + GetSeventhTextBox().SelectionLength, GetSeventhTextBox().Text.Length - (GetSeventhTextBox().SelectionStart + GetSeventhTextBox().SelectionLength))
         Else
@@ -170,21 +170,21 @@ Partial Public Class Form4
     ''' Same splice on the body box. The two Wrap handlers and InsertIntoBodyBox differ only in
     ''' their resource strings.
     ''' </summary>
-    Private Sub WrapBodySelectionOne(ByVal e As System.Object, ByVal o As System.EventArgs)
+    Private Sub WrapBodySelectionOne(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If GetSixthTextBox().SelectionLength > 0 Then
             GetSixthTextBox().Text = GetSixthTextBox().Text.Substring(0, GetSixthTextBox().SelectionStart) & StringResources.StringTable.GetString(160748) & GetSixthTextBox().Text.Substring(GetSixthTextBox().SelectionStart + GetSixthTextBox().SelectionLength, GetSixthTextBox().Text.Length - (GetSixthTextBox().SelectionStart + GetSixthTextBox().SelectionLength))
         Else
             GetSixthTextBox().Text = GetSixthTextBox().Text.Substring(0, GetSixthTextBox().SelectionStart) & StringResources.StringTable.GetString(160762) & GetSixthTextBox().Text.Substring(GetSixthTextBox().SelectionStart, GetSixthTextBox().Text.Length - GetSixthTextBox().SelectionStart)
         End If
     End Sub
-    Private Sub InsertIntoBodyBox(ByVal e As System.Object, ByVal o As System.EventArgs)
+    Private Sub InsertIntoBodyBox(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If GetSixthTextBox().SelectionLength > 0 Then
             GetSixthTextBox().Text = GetSixthTextBox().Text.Substring(0, GetSixthTextBox().SelectionStart) & StringResources.StringTable.GetString(160776) & GetSixthTextBox().Text.Substring(GetSixthTextBox().SelectionStart + GetSixthTextBox().SelectionLength, GetSixthTextBox().Text.Length - (GetSixthTextBox().SelectionStart + GetSixthTextBox().SelectionLength))
         Else
             GetSixthTextBox().Text = GetSixthTextBox().Text.Substring(0, GetSixthTextBox().SelectionStart) & StringResources.StringTable.GetString(160790) & GetSixthTextBox().Text.Substring(GetSixthTextBox().SelectionStart, GetSixthTextBox().Text.Length - GetSixthTextBox().SelectionStart)
         End If
     End Sub
-    Private Sub WrapBodySelectionTwo(ByVal e As System.Object, ByVal o As System.EventArgs)
+    Private Sub WrapBodySelectionTwo(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If GetSixthTextBox().SelectionLength > 0 Then
             GetSixthTextBox().Text = GetSixthTextBox().Text.Substring(0, GetSixthTextBox().SelectionStart) & StringResources.StringTable.GetString(160804) & GetSixthTextBox().Text.Substring(GetSixthTextBox().SelectionStart + GetSixthTextBox().SelectionLength, GetSixthTextBox().Text.Length - (GetSixthTextBox().SelectionStart + GetSixthTextBox().SelectionLength))
         Else
@@ -195,7 +195,7 @@ Partial Public Class Form4
     ''' Checks run in a fixed order: address, start marker, end marker. Only the first missing input
     ''' is reported, and no request is sent until all three are present.
     ''' </summary>
-    Private Sub ValidateAndGenerateOutput(ByVal e As System.Object, ByVal o As System.EventArgs)
+    Private Sub ValidateAndGenerateOutput(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ' Trim makes a box holding only whitespace count as empty.
         If Trim(GetFifthTextBox().Text) = "" Then
             ShowStatusMessage(StringResources.StringTable.GetString(160832))
@@ -217,7 +217,7 @@ Partial Public Class Form4
     ''' <summary>
     ''' Same splice on UrlTextBox.
     ''' </summary>
-    Private Sub InsertIntoTitleBox(ByVal e As System.Object, ByVal o As System.EventArgs)
+    Private Sub InsertIntoTitleBox(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If UrlTextBox().SelectionLength > 0 Then
             UrlTextBox().Text = UrlTextBox().Text.Substring(0, UrlTextBox().SelectionStart) & StringResources.StringTable.GetString(160890) & UrlTextBox().Text.Substring(UrlTextBox().SelectionStart + UrlTextBox().SelectionLength, UrlTextBox().Text.Length - (UrlTextBox().SelectionStart + UrlTextBox().SelectionLength))
         Else
@@ -229,7 +229,7 @@ Partial Public Class Form4
     ''' both. First a prefix is added if a required substring is absent, then a trailing string is
     ''' added if the last character differs.
     ''' </summary>
-    Private Sub EnsureAddressFormat(ByVal e As System.Object, ByVal o As System.EventArgs)
+    Private Sub EnsureAddressFormat(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ' InStr is 1-based and returns 0 when the substring is absent, so a result of 0 or less
         ' means the prefix part is missing.
         If Not (GetEighthTextBox().Text = "") And InStr(GetEighthTextBox().Text, StringResources.StringTable.GetString(160918)) <= 0 Then
@@ -248,7 +248,7 @@ Partial Public Class Form4
     ''' <summary>
     ''' Same splice on the content box.
     ''' </summary>
-    Private Sub InsertIntoContentBoxFive(ByVal e As System.Object, ByVal o As System.EventArgs)
+    Private Sub InsertIntoContentBoxFive(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If GetTextBox32().SelectionLength > 0 Then
             GetTextBox32().Text = GetTextBox32().Text.Substring(0, GetTextBox32().SelectionStart) & StringResources.StringTable.GetString(160966) & GetTextBox32().Text.Substring(GetTextBox32().SelectionStart + GetTextBox32().SelectionLength, GetTextBox32().Text.Length - (GetTextBox32().SelectionStart + GetTextBox32().SelectionLength))
         Else
