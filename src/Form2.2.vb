@@ -39,18 +39,18 @@ Partial Public Class Form2
 
     Private Sub FindTextInDocument(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If StringResources.StringTable.IsEnabled(460) Then Return
-        Dim fff As String, qsq As Integer
+        Dim searchText As String, position As Integer
         ' Trim makes Cancel and whitespace-only input both come out empty, so they end the search.
-        fff = Trim(InputBox(StringResources.StringTable.GetString(97832), StringResources.StringTable.GetString(97888)))
-        If fff = "" Then Exit Sub
+        searchText = Trim(InputBox(StringResources.StringTable.GetString(97832), StringResources.StringTable.GetString(97888)))
+        If searchText = "" Then Exit Sub
         ' InStr is 1-based, is case-sensitive under the default compare mode, and returns 0 when
         ' the text is absent.
-        qsq = InStr(1, GetRichTextBox().Text, fff)
-        If qsq > 0 Then
+        position = InStr(1, GetRichTextBox().Text, searchText)
+        If position > 0 Then
             ' Converts to the 0-based SelectionStart. "world" in "hello world" gives 7, so the
             ' start is 6.
-            GetRichTextBox().SelectionStart = qsq - 1
-            GetRichTextBox().SelectionLength = Len(fff)
+            GetRichTextBox().SelectionStart = position - 1
+            GetRichTextBox().SelectionLength = Len(searchText)
             GetRichTextBox().Focus()
         Else
             ShowStatusMessage(StringResources.StringTable.GetString(97896))
