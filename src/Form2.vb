@@ -15,7 +15,7 @@ Partial Public Class Form2
     ''' </summary>
     Private Function UrlEncode2(ByRef strInput As String) As String
         Dim i As Long
-        Dim strreturn, strget, temp, StrOb As String
+        Dim strreturn, strget, temp As String
         strreturn = ""
 
         Try
@@ -24,7 +24,6 @@ Partial Public Class Form2
             strInput = Replace(strInput, "#39;", "﹟39;", 1, -1, CompareMethod.Binary)
             For i = 1 To Len(strInput)
                 strget = Mid(strInput, i, 1)
-                StrOb = CStr(Asc(strget))
                 If Asc(strget) < 0 Then
                     ' A negative Asc is a double-byte character. Hex$ gives eight digits, with the
                     ' lead byte at offset 4 and the trail byte last. For example, -20319 gives

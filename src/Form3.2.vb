@@ -7,7 +7,7 @@ Partial Public Class Form3
     ''' exception occurs, the text encoded so far is returned after logging.
     ''' </summary>
     Private Function EncodeUrlKeepingDots(ByRef sourstr As String) As String
-        Dim TemS, TemSs, Tem As String
+        Dim TemS, TemSs As String
         Dim I As Long
         EncodeUrlKeepingDots = ""
         Try
@@ -17,7 +17,6 @@ Partial Public Class Form3
             sourstr = Replace(sourstr, Chr(9), " ")
             For I = 1 To Len(sourstr)
                 TemS = Mid(sourstr, I, 1)
-                Tem = Asc(TemS)
                 If Asc(TemS) < 0 Then              'Asc(TemS) < 0 表示为中文
                     ' A negative Asc is a double-byte code whose Hex has eight digits. For
                     ' example, -20319 gives "FFFFB0A1", and these two lines emit "%B0%A1", lead
@@ -64,7 +63,7 @@ Partial Public Class Form3
     ''' Same as EncodeUrlKeepingDots, except that dots are encoded as "%2E".
     ''' </summary>
     Private Function EncodeUrlComponent(ByRef sourstr As String) As String
-        Dim TemS, TemSs, Tem As String
+        Dim TemS, TemSs As String
         Dim I As Long
         EncodeUrlComponent = ""
         Try
@@ -72,7 +71,6 @@ Partial Public Class Form3
             sourstr = Replace(sourstr, Chr(9), " ")
             For I = 1 To Len(sourstr)
                 TemS = Mid(sourstr, I, 1)
-                Tem = Asc(TemS)
                 If Asc(TemS) < 0 Then              'Asc(TemS) < 0 表示为中文
                     TemSs = "%" & Hex(Asc(TemS)).Substring(Hex(Asc(TemS)).Length - 2, 2)
                     TemSs = "%" & Hex(Asc(TemS)).Substring(4, 2) & TemSs

@@ -13,7 +13,6 @@ Partial Public Class Form4
             For i As Long = 1 To Len(ASCIIChar)
                 Dim a = Mid(ASCIIChar, i, 1)
                 Dim b As String
-                b = Asc(a)
                 ' A negative Asc means a double-byte character in the system ANSI code page. Its
                 ' hex has eight digits, so "FFFFB0A1" becomes "%uB0%uA1": the lead byte comes from
                 ' digits 5-6 and the trail byte from the last two.
@@ -64,7 +63,6 @@ Partial Public Class Form4
             For i As Long = 1 To Len(ASCIIChar)
                 Dim a = Mid(ASCIIChar, i, 1)
                 Dim b As String
-                b = Asc(a)
                 If Asc(a) < 0 Then
                     b = "%u" + Hex(Asc(a)).Substring(Hex(Asc(a)).Length - 2, 2)
                     b = "%u" + Hex(Asc(a)).Substring(4, 2) + b
