@@ -2,7 +2,7 @@ Partial Public Class Form3
     Inherits Form
 
     Private Function UrlEncodeText(ByVal e As Object) As Object
-        Dim vs0000 As Object, vs0001 As Object
+        Dim codePoint As Object
         Dim x As Object = ""
         Dim u As Object, t As Object
         Dim s As String
@@ -17,13 +17,13 @@ Partial Public Class Form3
 
             For u = 1 To Len(e)
                 t = Mid(e, u, 1)
-                vs0000 = AscW(t)
+                codePoint = AscW(t)
                 ' AscW gives the code point, 0..65535; a negative code would be folded into that
                 ' range, so the bit tests below see an unsigned code.
-                If vs0000 < 0 Then vs0000 = vs0000 + 65536
+                If codePoint < 0 Then codePoint = codePoint + 65536
                 ' True only for values below 128. These are encoded as one byte, and everything
                 ' else takes the multi-byte branches.
-                If (vs0000 And &HFF80) = 0 Then
+                If (codePoint And &HFF80) = 0 Then
                     ' ASCII letters and digits pass through unescaped.
                     If (Asc(t) >= 48 And Asc(t) <= 57) Or (Asc(t) >= 65 And Asc(t) <= 90) Or (Asc(t) >= 97 And Asc(t) <= 122) Then
                         x = x & t
@@ -35,16 +35,14 @@ Partial Public Class Form3
                         x = x & "%" & Hex(Asc(t)).PadLeft(2, "0"c)
                     End If
                 Else
-                    If (vs0000 And &HF800) = 0 Then
+                    If (codePoint And &HF800) = 0 Then
                         ' Two-byte form. Example: 233 gives 233\64=3, Or &HC0 = C3, then 233 And
                         ' &H3F = &H29, Or &H80 = A9, so "%C3%A9".
-                        vs0001 = "%" & Hex(vs0000 \ 64.0 Or &HC0) & "%" & Hex(vs0000 And &H3F Or &H80)
-                        x = x & vs0001
+                        x = x & "%" & Hex(codePoint \ 64.0 Or &HC0) & "%" & Hex(codePoint And &H3F Or &H80)
                     Else
                         ' Three-byte form. Example: &H4E2D gives \4096=4, so E4; \64=&H138 And
                         ' &H3F = &H38, so B8; And &H3F = &H2D, so AD. The result is "%E4%B8%AD".
-                        vs0001 = "%" & Hex(vs0000 \ 4096.0 Or &HE0) & "%" & Hex((vs0000 \ 64.0 And &H3F) Or &H80) & "%" & Hex(vs0000 And &H3F Or &H80)
-                        x = x & vs0001
+                        x = x & "%" & Hex(codePoint \ 4096.0 Or &HE0) & "%" & Hex((codePoint \ 64.0 And &H3F) Or &H80) & "%" & Hex(codePoint And &H3F Or &H80)
                     End If
                 End If
                 ' Pumps the message loop once per character. This keeps the form responsive on
