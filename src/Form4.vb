@@ -5,13 +5,13 @@ Partial Public Class Form4
     ''' Encodes text for URLs, keeping ASCII letters, digits and dots. The parameter is ByRef, so
     ''' the caller's string also receives the replacements below.
     ''' </summary>
-    Private Function EncodeUrlWithDot(ByRef ASCIIChar As String) As String
+    Private Function EncodeUrlWithDot(ByRef sourceText As String) As String
         Dim RetStr As String = ""
         Try
-            ASCIIChar = Replace(ASCIIChar, "\\", "\")
-            ASCIIChar = Replace(ASCIIChar, " ", " ")
-            For i As Long = 1 To Len(ASCIIChar)
-                Dim a = Mid(ASCIIChar, i, 1)
+            sourceText = Replace(sourceText, "\\", "\")
+            sourceText = Replace(sourceText, " ", " ")
+            For i As Long = 1 To Len(sourceText)
+                Dim a = Mid(sourceText, i, 1)
                 Dim b As String
                 ' A negative Asc means a double-byte character in the system ANSI code page. Its
                 ' hex has eight digits, so "FFFFB0A1" becomes "%uB0%uA1": the lead byte comes from
@@ -55,13 +55,13 @@ Partial Public Class Form4
     ''' <summary>
     ''' Same as EncodeUrlWithDot, except that dots are escaped as "%2E".
     ''' </summary>
-    Private Function EncodeUrl(ByRef ASCIIChar As String) As String
+    Private Function EncodeUrl(ByRef sourceText As String) As String
         Dim RetStr As String = ""
         Try
-            ASCIIChar = Replace(ASCIIChar, "%unicode\", "\")
-            ASCIIChar = Replace(ASCIIChar, " ", " ")
-            For i As Long = 1 To Len(ASCIIChar)
-                Dim a = Mid(ASCIIChar, i, 1)
+            sourceText = Replace(sourceText, "%unicode\", "\")
+            sourceText = Replace(sourceText, " ", " ")
+            For i As Long = 1 To Len(sourceText)
+                Dim a = Mid(sourceText, i, 1)
                 Dim b As String
                 If Asc(a) < 0 Then
                     b = "%u" + Hex(Asc(a)).Substring(Hex(Asc(a)).Length - 2, 2)
