@@ -1,7 +1,7 @@
 Partial Public Class Form3
     Inherits Form
 
-    Private Function UrlEncodeText(ByVal e As Object) As Object
+    Private Function UrlEncodeText(ByVal sourceText As Object) As Object
         Dim codePoint As Object
         Dim x As Object = ""
         Dim u As Object, t As Object
@@ -10,13 +10,13 @@ Partial Public Class Form3
         Try
             ' Ideographic and non-breaking spaces become ordinary spaces, so all three come out as
             ' "+".
-            e = Replace(e, ChrW(&H3000), ChrW(&H20))
-            e = Replace(e, ChrW(160), ChrW(&H20))
+            sourceText = Replace(sourceText, ChrW(&H3000), ChrW(&H20))
+            sourceText = Replace(sourceText, ChrW(160), ChrW(&H20))
             ' Empty input is returned unchanged, after the space replacement.
-            If e = "" Then UrlEncodeText = e : Exit Function
+            If sourceText = "" Then UrlEncodeText = sourceText : Exit Function
 
-            For u = 1 To Len(e)
-                t = Mid(e, u, 1)
+            For u = 1 To Len(sourceText)
+                t = Mid(sourceText, u, 1)
                 codePoint = AscW(t)
                 ' AscW gives the code point, 0..65535; a negative code would be folded into that
                 ' range, so the bit tests below see an unsigned code.

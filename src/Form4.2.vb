@@ -2,19 +2,19 @@ Partial Public Class Form4
     Inherits Form
 
     ''' <summary>
-    ''' Percent-encodes e: letters and digits unchanged, space as "+", other codes as %XX.
+    ''' Percent-encodes sourceText: letters and digits unchanged, space as "+", other codes as %XX.
     ''' Returns "" on empty input or on any error.
     ''' </summary>
-    Private Function UrlEncodeUtf8(ByVal e As Object) As Object
+    Private Function UrlEncodeUtf8(ByVal sourceText As Object) As Object
         Dim encoded As Object = ""
         Try
-            e = Replace(e, Chr(13), vbCrLf)
-            e = Replace(e, vbCrLf & vbLf, vbCrLf)
+            sourceText = Replace(sourceText, Chr(13), vbCrLf)
+            sourceText = Replace(sourceText, vbCrLf & vbLf, vbCrLf)
             ' Checked after the line-break rewrite, so empty input returns "" without entering
             ' the loop.
-            If e = "" Then Return e
-            For i As Object = 1 To Len(e)
-                Dim x As Object = Mid(e, i, 1)
+            If sourceText = "" Then Return sourceText
+            For i As Object = 1 To Len(sourceText)
+                Dim x As Object = Mid(sourceText, i, 1)
                 Dim y As Object = AscW(x)
                 ' AscW gives the code point, 0..65535; a negative code would be folded into
                 ' that range by adding 65536, so the masks below work.

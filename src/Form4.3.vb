@@ -88,13 +88,13 @@ Partial Public Class Form4
     ''' machines with different code pages, and characters outside that page are lost before
     ''' encoding.
     ''' </summary>
-    Friend Shared Function EncodeToBase64(ByVal e As Object) As String
+    Friend Shared Function EncodeToBase64(ByVal value As Object) As String
         ' A DBNull value is swapped for a resource string before encoding, so GetBytes never
         ' receives DBNull.
-        If IsDBNull(e) Then
-            e = StringResources.StringTable.GetString(160666)
+        If IsDBNull(value) Then
+            value = StringResources.StringTable.GetString(160666)
         End If
-        Return Convert.ToBase64String(System.Text.Encoding.Default.GetBytes(e))
+        Return Convert.ToBase64String(System.Text.Encoding.Default.GetBytes(value))
     End Function
     Private Sub CopySourceToTarget(ByVal sender As System.Object, ByVal e As System.EventArgs)
         GetInputBox9().Text = GetTextBox1().Text
