@@ -110,10 +110,10 @@ Partial Public Class Form4
     ''' <summary>
     ''' Each call opens a new non-modal window, so repeated errors stack.
     ''' </summary>
-    Private Sub ShowStatusMessage(ByVal text1 As String)
+    Private Sub ShowStatusMessage(ByVal message As String)
         Dim waitform As New formstatus
         waitform.Show()
-        waitform.TextBox1.Text = text1
+        waitform.TextBox1.Text = message
         ' For example, a width of 301 and a box of 200 give 50.5, which rounds to even, 50.
         waitform.TextBox1.Left = (waitform.Width - waitform.TextBox1.Width) / 2
         waitform.PictureBox1.Visible = True
