@@ -1,8 +1,8 @@
 Partial Public Class Form3
     Inherits Form
 
-    Private Function UrlEncodeText(ByVal e As Object) As Object
-        Dim vs0000 As Object, vs0001 As Object
+    Private Function UrlEncodeText(ByVal sourceText As Object) As Object
+        Dim codePoint As Object
         Dim x As Object = ""
         Dim u As Object, t As Object
         Dim s As String
@@ -10,20 +10,20 @@ Partial Public Class Form3
         Try
             ' Ideographic and non-breaking spaces become ordinary spaces, so all three come out as
             ' "+".
-            e = Replace(e, ChrW(&H3000), ChrW(&H20))
-            e = Replace(e, ChrW(160), ChrW(&H20))
+            sourceText = Replace(sourceText, ChrW(&H3000), ChrW(&H20))
+            sourceText = Replace(sourceText, ChrW(160), ChrW(&H20))
             ' Empty input is returned unchanged, after the space replacement.
-            If e = "" Then UrlEncodeText = e : Exit Function
+            If sourceText = "" Then UrlEncodeText = sourceText : Exit Function
 
-            For u = 1 To Len(e)
-                t = Mid(e, u, 1)
-                vs0000 = AscW(t)
+            For u = 1 To Len(sourceText)
+                t = Mid(sourceText, u, 1)
+                codePoint = AscW(t)
                 ' AscW gives the code point, 0..65535; a negative code would be folded into that
                 ' range, so the bit tests below see an unsigned code.
-                If vs0000 < 0 Then vs0000 = vs0000 + 65536
+                If codePoint < 0 Then codePoint = codePoint + 65536
                 ' True only for values below 128. These are encoded as one byte, and everything
                 ' else takes the multi-byte branches.
-                If (vs0000 And &HFF80) = 0 Then
+                If (codePoint And &HFF80) = 0 Then
                     ' ASCII letters and digits pass through unescaped.
                     If (Asc(t) >= 48 And Asc(t) <= 57) Or (Asc(t) >= 65 And Asc(t) <= 90) Or (Asc(t) >= 97 And Asc(t) <= 122) Then
                         x = x & t
@@ -35,16 +35,14 @@ Partial Public Class Form3
                         x = x & "%" & Hex(Asc(t)).PadLeft(2, "0"c)
                     End If
                 Else
-                    If (vs0000 And &HF800) = 0 Then
+                    If (codePoint And &HF800) = 0 Then
                         ' Two-byte form. Example: 233 gives 233\64=3, Or &HC0 = C3, then 233 And
                         ' &H3F = &H29, Or &H80 = A9, so "%C3%A9".
-                        vs0001 = "%" & Hex(vs0000 \ 64.0 Or &HC0) & "%" & Hex(vs0000 And &H3F Or &H80)
-                        x = x & vs0001
+                        x = x & "%" & Hex(codePoint \ 64.0 Or &HC0) & "%" & Hex(codePoint And &H3F Or &H80)
                     Else
                         ' Three-byte form. Example: &H4E2D gives \4096=4, so E4; \64=&H138 And
                         ' &H3F = &H38, so B8; And &H3F = &H2D, so AD. The result is "%E4%B8%AD".
-                        vs0001 = "%" & Hex(vs0000 \ 4096.0 Or &HE0) & "%" & Hex((vs0000 \ 64.0 And &H3F) Or &H80) & "%" & Hex(vs0000 And &H3F Or &H80)
-                        x = x & vs0001
+                        x = x & "%" & Hex(codePoint \ 4096.0 Or &HE0) & "%" & Hex((codePoint \ 64.0 And &H3F) Or &H80) & "%" & Hex(codePoint And &H3F Or &H80)
                     End If
                 End If
                 ' Pumps the message loop once per character. This keeps the form responsive on
@@ -74,25 +72,25 @@ Partial Public Class Form3
         End Try
     End Function
 
-    Private Sub CopySelection(ByVal e As Object, ByVal o As System.EventArgs)
+    Private Sub CopySelection(ByVal sender As Object, ByVal e As System.EventArgs)
         ' With nothing selected the clipboard keeps what it holds (SetText refuses "").
         If GetLogTextBox().SelectionLength = 0 Then Exit Sub
         Clipboard.Clear()
         Clipboard.SetText(GetLogTextBox().SelectedText)
     End Sub
 
-    Private Sub PasteText(ByVal e As Object, ByVal o As System.EventArgs)
+    Private Sub PasteText(ByVal sender As Object, ByVal e As System.EventArgs)
         ' Replaces the selection. With nothing selected, this inserts the clipboard text at the
         ' caret.
         GetLogTextBox().SelectedText = Clipboard.GetText()
     End Sub
 
-    Private Sub ClearSelection(ByVal e As Object, ByVal o As System.EventArgs)
+    Private Sub ClearSelection(ByVal sender As Object, ByVal e As System.EventArgs)
         ' Deletes the selected text without touching the clipboard.
         GetLogTextBox().SelectedText = ""
     End Sub
 
-    Private Sub CutSelection(ByVal e As Object, ByVal o As System.EventArgs)
+    Private Sub CutSelection(ByVal sender As Object, ByVal e As System.EventArgs)
         If GetLogTextBox().SelectionLength = 0 Then Exit Sub
         Clipboard.Clear()
         Clipboard.SetText(GetLogTextBox().SelectedText)
@@ -100,7 +98,7 @@ Partial Public Class Form3
         GetLogTextBox().SelectedText = ""
     End Sub
 
-    Private Sub OnOption1CheckedChanged(ByVal e As Object, ByVal o As System.EventArgs)
+    Private Sub OnOption1CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         ' Checked enables both inputs and the button on white. Unchecked disables them, empties
         ' the text and greys them with 240,240,240.
         If GetOptionCheckBox03().CheckState = CheckState.Checked Then
@@ -124,7 +122,7 @@ Partial Public Class Form3
         End If
     End Sub
 
-    Private Sub OnOption2CheckedChanged(ByVal e As Object, ByVal o As System.EventArgs)
+    Private Sub OnOption2CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         If GetOptionCheckBox02().CheckState = CheckState.Checked Then
             GetInputTextBox07().Enabled = True
             GetInputTextBox06().Enabled = True
@@ -144,7 +142,7 @@ Partial Public Class Form3
         End If
     End Sub
 
-    Private Sub OnOption3CheckedChanged(ByVal e As Object, ByVal o As System.EventArgs)
+    Private Sub OnOption3CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         If GetOptionCheckBox01().CheckState = CheckState.Checked Then
             GetInputTextBox05().Enabled = True
             GetInputTextBox04().Enabled = True
@@ -164,7 +162,7 @@ Partial Public Class Form3
         End If
     End Sub
 
-    Private Sub OnOption4CheckedChanged(ByVal e As Object, ByVal o As System.EventArgs)
+    Private Sub OnOption4CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         If NotifyCheckBox().CheckState = CheckState.Checked Then
             GetInputBox06().Enabled = True
             GetInputBox07().Enabled = True
@@ -184,7 +182,7 @@ Partial Public Class Form3
         End If
     End Sub
 
-    Private Sub OnOption5CheckedChanged(ByVal e As Object, ByVal o As System.EventArgs)
+    Private Sub OnOption5CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         If ShareCheckBox().CheckState = CheckState.Checked Then
             GetInputBox09().Enabled = True
             GetInputBox08().Enabled = True
@@ -204,7 +202,7 @@ Partial Public Class Form3
         End If
     End Sub
 
-    Private Sub OnOption6CheckedChanged(ByVal e As Object, ByVal o As System.EventArgs)
+    Private Sub OnOption6CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         If AgreeCheckBox().CheckState = CheckState.Checked Then
             GetInputBox10().Enabled = True
             GetInputBox11().Enabled = True
