@@ -188,8 +188,8 @@ Partial Class Form1
         Me.affectcount = New System.Windows.Forms.Label()
         Me._autoReplyCheck = New System.Windows.Forms.CheckBox()
         Me._antiFlowLabel = New System.Windows.Forms.Label()
-        Me._linkBox = New System.Windows.Forms.TextBox()
-        Me._keywordBox = New System.Windows.Forms.TextBox()
+        Me._postDateBox = New System.Windows.Forms.TextBox()
+        Me._postTimeBox = New System.Windows.Forms.TextBox()
         Me._rightRadio = New System.Windows.Forms.RadioButton()
         Me._leftRadio = New System.Windows.Forms.RadioButton()
         Me._centerRadio = New System.Windows.Forms.RadioButton()
@@ -1040,19 +1040,19 @@ Partial Class Form1
         Me._antiFlowLabel.Size = New System.Drawing.Size(30, 14)
         Me._antiFlowLabel.Text = "否"
         '
-        '_linkBox
+        '_postDateBox
         '
-        Me._linkBox.Location = New System.Drawing.Point(480, 186)
-        Me._linkBox.Name = "_linkBox"
-        Me._linkBox.Size = New System.Drawing.Size(100, 21)
-        Me._linkBox.Enabled = False
+        Me._postDateBox.Location = New System.Drawing.Point(480, 186)
+        Me._postDateBox.Name = "_postDateBox"
+        Me._postDateBox.Size = New System.Drawing.Size(100, 21)
+        Me._postDateBox.Enabled = False
         '
-        '_keywordBox
+        '_postTimeBox
         '
-        Me._keywordBox.Location = New System.Drawing.Point(586, 186)
-        Me._keywordBox.Name = "_keywordBox"
-        Me._keywordBox.Size = New System.Drawing.Size(80, 21)
-        Me._keywordBox.Enabled = False
+        Me._postTimeBox.Location = New System.Drawing.Point(586, 186)
+        Me._postTimeBox.Name = "_postTimeBox"
+        Me._postTimeBox.Size = New System.Drawing.Size(80, 21)
+        Me._postTimeBox.Enabled = False
         '
         '_rightRadio
         '
@@ -1243,8 +1243,8 @@ Partial Class Form1
         Me.TabPage5.Controls.Add(Me.affectcount)
         Me.TabPage5.Controls.Add(Me._autoReplyCheck)
         Me.TabPage5.Controls.Add(Me._antiFlowLabel)
-        Me.TabPage5.Controls.Add(Me._linkBox)
-        Me.TabPage5.Controls.Add(Me._keywordBox)
+        Me.TabPage5.Controls.Add(Me._postDateBox)
+        Me.TabPage5.Controls.Add(Me._postTimeBox)
         Me.TabPage5.Controls.Add(Me._rightRadio)
         Me.TabPage5.Controls.Add(Me._leftRadio)
         Me.TabPage5.Controls.Add(Me._centerRadio)
@@ -1366,8 +1366,8 @@ Partial Class Form1
     Friend WithEvents affectcount As System.Windows.Forms.Label
     Friend WithEvents _autoReplyCheck As System.Windows.Forms.CheckBox
     Friend WithEvents _antiFlowLabel As System.Windows.Forms.Label
-    Friend WithEvents _linkBox As System.Windows.Forms.TextBox
-    Friend WithEvents _keywordBox As System.Windows.Forms.TextBox
+    Friend WithEvents _postDateBox As System.Windows.Forms.TextBox
+    Friend WithEvents _postTimeBox As System.Windows.Forms.TextBox
     Friend WithEvents _rightRadio As System.Windows.Forms.RadioButton
     Friend WithEvents _leftRadio As System.Windows.Forms.RadioButton
     Friend WithEvents _centerRadio As System.Windows.Forms.RadioButton
@@ -1549,12 +1549,12 @@ Partial Class Form1
         Return _autoReplyCheck
     End Function
 
-    Friend Function GetLinkBox() As System.Windows.Forms.TextBox
-        Return _linkBox
+    Friend Function GetPostDateBox() As System.Windows.Forms.TextBox
+        Return _postDateBox
     End Function
 
-    Friend Function GetKeywordBox() As System.Windows.Forms.TextBox
-        Return _keywordBox
+    Friend Function GetPostTimeBox() As System.Windows.Forms.TextBox
+        Return _postTimeBox
     End Function
 
     Friend Function GetAntiFlowLabel() As System.Windows.Forms.Label

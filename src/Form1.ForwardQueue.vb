@@ -19,7 +19,7 @@ Partial Public Class Form1
     ' The date and time boxes are joined with a space and formatted with GeneralDate. The same string
     ' is written to 发布日期 and used as the key in the lookups below, so every insert and query must
     ' use this one value.
-    mylddateto = FormatDateTime(Trim(GetLinkBox.Text) & " " & Trim(GetKeywordBox.Text), DateFormat.GeneralDate)
+    mylddateto = FormatDateTime(Trim(GetPostDateBox.Text) & " " & Trim(GetPostTimeBox.Text), DateFormat.GeneralDate)
 
     uu = ""
 

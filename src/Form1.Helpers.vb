@@ -170,9 +170,9 @@ Partial Public Class Form1
                 GetRunDateBox.Text = GetYearLabel.Text + "-" + GetMonthLabel.Text + "-" + GetDayLabel.Text
                 GetRunTimeBox.Text = GetHourLabel.Text + ":" + GetMinuteLabel.Text + ":" + GetSecondLabel.Text
             End If
-            If GetLinkBox.Enabled = False Then
-                GetLinkBox.Text = GetYearLabel.Text + "-" + GetMonthLabel.Text + "-" + GetDayLabel.Text
-                GetKeywordBox.Text = GetHourLabel.Text + ":" + GetMinuteLabel.Text + ":" + GetSecondLabel.Text
+            If GetPostDateBox.Enabled = False Then
+                GetPostDateBox.Text = GetYearLabel.Text + "-" + GetMonthLabel.Text + "-" + GetDayLabel.Text
+                GetPostTimeBox.Text = GetHourLabel.Text + ":" + GetMinuteLabel.Text + ":" + GetSecondLabel.Text
             End If
             Application.DoEvents()
         Catch ex As Exception

@@ -98,8 +98,8 @@ Partial Public Class Form1
             TextBox9.BackColor = Color.FromArgb(240, 240, 240)
             GetRunDateBox.BackColor = Color.FromArgb(240, 240, 240)
             GetRunTimeBox.BackColor = Color.FromArgb(240, 240, 240)
-            GetLinkBox.BackColor = Color.FromArgb(240, 240, 240)
-            GetKeywordBox.BackColor = Color.FromArgb(240, 240, 240)
+            GetPostDateBox.BackColor = Color.FromArgb(240, 240, 240)
+            GetPostTimeBox.BackColor = Color.FromArgb(240, 240, 240)
             GetPrimaryButton.BackColor = Color.FromArgb(240, 240, 240)
         Catch ex As Exception
             If reader IsNot Nothing Then reader.Close()

@@ -129,18 +129,18 @@ Partial Public Class Form1
 
     Private Sub OnCheckStateChanged(ByVal sender As Object, ByVal e As EventArgs)
         If GetAutoReplyCheck().CheckState = CheckState.Unchecked Then
-            GetLinkBox().Enabled = False
-            GetKeywordBox().Enabled = False
+            GetPostDateBox().Enabled = False
+            GetPostTimeBox().Enabled = False
             GetAntiFlowLabel().Text = "否"
-            ' The grey fill marks the link and keyword boxes as disabled while auto reply is off.
-            GetLinkBox().BackColor = Color.FromArgb(&HF0, &HF0, &HF0)
-            GetKeywordBox().BackColor = Color.FromArgb(&HF0, &HF0, &HF0)
+            ' The grey fill marks the post date and time boxes as disabled while auto reply is off.
+            GetPostDateBox().BackColor = Color.FromArgb(&HF0, &HF0, &HF0)
+            GetPostTimeBox().BackColor = Color.FromArgb(&HF0, &HF0, &HF0)
         Else
-            GetLinkBox().Enabled = True
-            GetKeywordBox().Enabled = True
+            GetPostDateBox().Enabled = True
+            GetPostTimeBox().Enabled = True
             GetAntiFlowLabel().Text = "是"
-            GetKeywordBox().BackColor = Color.FromArgb(&HFF, &HFF, &HFF)
-            GetLinkBox().BackColor = Color.FromArgb(&HFF, &HFF, &HFF)
+            GetPostTimeBox().BackColor = Color.FromArgb(&HFF, &HFF, &HFF)
+            GetPostDateBox().BackColor = Color.FromArgb(&HFF, &HFF, &HFF)
         End If
     End Sub
 

@@ -122,8 +122,8 @@ Public Class Form1ReplyTests
         Using f As New Form1
             f.Show()
             f.GetAutoReplyCheck().Checked = True
-            f.GetLinkBox().Text = "2024-01-02"
-            f.GetKeywordBox().Text = "10:00:00"
+            f.GetPostDateBox().Text = "2024-01-02"
+            f.GetPostTimeBox().Text = "10:00:00"
             ' No address ticked: nothing is queued.
             Press(f._forwardQueueButton)
             Assert.Equal("", Query("登陆跳转地址.mdb", "select ID from 待转发任务表"))
@@ -132,12 +132,12 @@ Public Class Form1ReplyTests
             Assert.Equal("队列A http://q.example/ 1 http://a.example/login@|", Query("登陆跳转地址.mdb", "select 队列名称 || ' ' || 目标网址 || ' ' || 登陆跳转队列 || ' ' || 登陆跳转地址 from 待转发任务表"))
             Assert.Equal("立即录入目标新闻网站", f.GetResultList().Items(f.GetResultList().Items.Count - 1).Text)
             ' The same day at another time: the queue is reported, its new row taken off.
-            f.GetKeywordBox().Text = "11:00:00"
+            f.GetPostTimeBox().Text = "11:00:00"
             Press(f._forwardQueueButton)
             Assert.Equal("1|", Query("登陆跳转地址.mdb", "select count(*) from 待转发任务表"))
             Assert.Contains("队列A", Application.OpenForms.OfType(Of formstatus)().Last(Function(s) s.GetUrlTextBox().Visible).GetUrlTextBox().Text)
             ' The first time again: its row is already queued, the new one taken off.
-            f.GetKeywordBox().Text = "10:00:00"
+            f.GetPostTimeBox().Text = "10:00:00"
             Press(f._forwardQueueButton)
             Assert.Equal("1|", Query("登陆跳转地址.mdb", "select count(*) from 待转发任务表"))
             Assert.Equal("", Query("系统错误信息.mdb", "select 系统错误 from 系统错误信息"))
@@ -149,9 +149,9 @@ Public Class Form1ReplyTests
         Using f As New Form1
             f.Show()
             f.GetAutoReplyCheck().Checked = True
-            Assert.Equal("是" & True, f.GetAntiFlowLabel().Text & f.GetKeywordBox().Enabled)
+            Assert.Equal("是" & True, f.GetAntiFlowLabel().Text & f.GetPostTimeBox().Enabled)
             f.GetAutoReplyCheck().Checked = False
-            Assert.Equal("否" & False, f.GetAntiFlowLabel().Text & f.GetLinkBox().Enabled)
+            Assert.Equal("否" & False, f.GetAntiFlowLabel().Text & f.GetPostDateBox().Enabled)
             For Each r In {f.GetFirstRadio(), f.GetSecondRadio(), f.GetFirstRadio(), f.GetDisableRadio()}
                 r.Checked = True
                 Assert.Equal(r Is f.GetFirstRadio(), f.GetPrimaryButton().Enabled)
