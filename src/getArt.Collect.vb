@@ -52,27 +52,27 @@ Partial Public Class getArt
     Public Function CaiJiOne(ByVal gadr As String, ByVal Jobtime As String, ByVal synonym As Int16, ByVal miao1 As String, ByVal link1 As String, ByVal miao2 As String, ByVal link2 As String, ByVal miao3 As String, ByVal link3 As String, ByVal miao4 As String, ByVal link4 As String, ByVal explain As String, ByVal piclink As String, ByVal titlekey As String, ByVal contentkey As String, ByVal getfid As String, ByVal loginname As String, ByVal password As String, ByVal yzmcheck As String, ByVal yzmsx As String, ByVal yzmsxll As String, ByVal yzmadr As String, ByVal yzmadrll As String, ByVal cx1beg As String, ByVal cx1end As String, ByVal cx2beg As String, ByVal cx2end As String, ByVal logincj As String, ByVal loginadr1 As String, ByVal loginadr2 As String, ByVal loginreferer As String, ByVal logincode As String, ByVal Sectionadr As String, ByVal replyadr As String, ByVal replyidzz As String, ByVal codebeg As String, ByVal codeend As String, ByVal replycodebeg As String, ByVal replycodeend As String, ByVal titleadr As String, ByVal nradr As String, ByVal titlezz As String, ByVal nrzz As String, ByVal cs1 As String, ByVal cs2 As String, ByVal cs3 As String, ByVal cs4 As String, ByVal cs5 As String, ByVal cs6 As String, ByVal gfidnum As Int16, ByVal glinknum As Int16, ByVal gtidnum As Int16, ByVal gnrnum As Int16) As Single
         Dim i, j, m As Int16
         Dim str, strHtml, replyurl, strtitle, strContent As String
-        Dim hsht As Single
-        Dim cc1 As New CookieContainer
-        Dim str1() As String
-        hsht = 0
+        Dim score As Single
+        Dim cookies As New CookieContainer
+        Dim threadIds() As String
+        score = 0
         Try
-            ' The same cc1 is passed to every request, so this extra call shares cookies with all
+            ' The same cookies is passed to every request, so this extra call shares cookies with all
             ' later requests.
-            If logincj = "N" Then strHtml = ExecuteRequest("103", gadr, Sectionadr, getfid, 1, "", "", loginadr1, loginname, password, yzmcheck, yzmsx, yzmsxll, yzmadr, yzmadrll, cx1beg, cx1end, cx2beg, cx2end, loginadr2, loginreferer, logincode, cs1, cs2, cs3, cs4, cs5, cs6, cc1)
+            If logincj = "N" Then strHtml = ExecuteRequest("103", gadr, Sectionadr, getfid, 1, "", "", loginadr1, loginname, password, yzmcheck, yzmsx, yzmsxll, yzmadr, yzmadrll, cx1beg, cx1end, cx2beg, cx2end, loginadr2, loginreferer, logincode, cs1, cs2, cs3, cs4, cs5, cs6, cookies)
             For i = 1 To gfidnum
-                strHtml = ExecuteRequest("103", gadr, Sectionadr, getfid, i, "", "", loginadr1, loginname, password, yzmcheck, yzmsx, yzmsxll, yzmadr, yzmadrll, cx1beg, cx1end, cx2beg, cx2end, loginadr2, loginreferer, logincode, cs1, cs2, cs3, cs4, cs5, cs6, cc1)
+                strHtml = ExecuteRequest("103", gadr, Sectionadr, getfid, i, "", "", loginadr1, loginname, password, yzmcheck, yzmsx, yzmsxll, yzmadr, yzmadrll, cx1beg, cx1end, cx2beg, cx2end, loginadr2, loginreferer, logincode, cs1, cs2, cs3, cs4, cs5, cs6, cookies)
                 If codebeg <> "" And codeend <> "" Then strHtml = SubstringBetween(strHtml, codebeg, codeend)
                 str = ExtractUniqueMatches(strHtml, Trim(Replace(Replace(Replace(Replace(replyadr, "http://", ""), "[page]", replyidzz), "[fid]", i), "[id]", "")), glinknum)
                 replyurl = Replace(Replace(Replace(replyadr, "http://", ""), "[fid]", i), "[id]", "")
                 str = Replace(Replace(str, replyurl.Substring(0, InStr(replyurl, "[page]") - 1), ""), replyurl.Substring(InStr(replyurl, "[page]") + 5, replyurl.Length - InStr(replyurl, "[page]") - 5), "")
-                str1 = Split(str, vbCrLf)
+                threadIds = Split(str, vbCrLf)
                 ' The last split element is never visited.
-                For j = 0 To UBound(str1) - 1
+                For j = 0 To UBound(threadIds) - 1
                     strtitle = ""
                     strContent = ""
                     For m = 1 To gtidnum
-                        strHtml = ExecuteRequest("104", gadr, replyadr, getfid, i, str1(j), m, loginadr1, loginname, password, yzmcheck, yzmsx, yzmsxll, yzmadr, yzmadrll, cx1beg, cx1end, cx2beg, cx2end, loginadr2, loginreferer, logincode, cs1, cs2, cs3, cs4, cs5, cs6, cc1)
+                        strHtml = ExecuteRequest("104", gadr, replyadr, getfid, i, threadIds(j), m, loginadr1, loginname, password, yzmcheck, yzmsx, yzmsxll, yzmadr, yzmadrll, cx1beg, cx1end, cx2beg, cx2end, loginadr2, loginreferer, logincode, cs1, cs2, cs3, cs4, cs5, cs6, cookies)
                         If replycodebeg <> "" And replycodeend <> "" Then strHtml = SubstringBetween(strHtml, replycodebeg, replycodeend)
                         ' The title is taken only from the first page that yields one.
                         If strtitle = "" Then
@@ -85,20 +85,20 @@ Partial Public Class getArt
                         strContent = Replace(Replace(strContent, nradr.Substring(0, InStr(nradr, "[Content]") - 1), ""), nradr.Substring(InStr(nradr, "[Content]") + 8, nradr.Length - InStr(nradr, "[Content]") - 8), "")
                         ' Stops paging this thread when page m+1's link is absent from the current
                         ' page.
-                        If InStr(strHtml, Replace(Replace(Replace(Replace(replyadr, "http://", ""), "[page]", str1(j)), "[id]", m + 1), "[fid]", i)) = 0 Then Exit For
+                        If InStr(strHtml, Replace(Replace(Replace(Replace(replyadr, "http://", ""), "[page]", threadIds(j)), "[id]", m + 1), "[fid]", i)) = 0 Then Exit For
                     Next m
                     If strContent <> "" And strtitle <> "" Then
                         strContent = NormalizeContent(strContent, gadr)
                         If Saveone(strtitle, strContent, Jobtime, synonym, miao1, link1, miao2, link2, miao3, link3, miao4, link4, explain, piclink, titlekey, contentkey) <> 0 Then
-                            ' Each save adds 1/UBound(str1). For example, three links, each
+                            ' Each save adds 1/UBound(threadIds). For example, three links, each
                             ' followed by CRLF, split into 4 items with UBound 3, so three saves
                             ' add 1.0 and the score counts full listing pages.
-                            hsht = hsht + (1 / UBound(str1))
+                            score = score + (1 / UBound(threadIds))
                         End If
                     End If
                 Next j
             Next i
-            Return hsht
+            Return score
         Catch ex As Exception
             ' Logs the message into yclist in access.mdb beside the executable.
             Dim objConn As New ADODB.Connection()
