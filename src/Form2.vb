@@ -42,10 +42,10 @@ Partial Public Class Form2
                         If Asc(strget) = 32 Then
                             strreturn = strreturn + "%20"
                         Else
-                            If Asc(strget) = 13 Or Asc(strget) <= 10 Then
+                            If Asc(strget) < 16 Then
                                 strreturn = strreturn + "%" + "0" + Hex$(Asc(strget))
                             Else
-                                strreturn = strreturn + "%" + Hex$(Asc(strget)).PadLeft(2, "0"c)
+                                strreturn = strreturn + "%" + Hex$(Asc(strget))
                             End If
                         End If
                     End If
@@ -121,10 +121,10 @@ Partial Public Class Form2
                         If Asc(sr) = 32 Then
                             r = r & ""
                         Else
-                            If Asc(sr) = 13 Or Asc(sr) <= 10 Then
+                            If Asc(sr) < 16 Then
                                 r = r & "0" & Hex(Asc(sr))
                             Else
-                                r = r & "" & Hex(Asc(sr)).PadLeft(2, "0"c)
+                                r = r & "" & Hex(Asc(sr))
                             End If
                         End If
                     End If

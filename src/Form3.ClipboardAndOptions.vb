@@ -29,10 +29,10 @@ Partial Public Class Form3
                         x = x & t
                     ElseIf Asc(t) = &H20 Then
                         x = x & "+"
-                    ElseIf Asc(t) = &HD Or Asc(t) <= &HA Then
+                    ElseIf Asc(t) < &H10 Then
                         x = x & "%0" & Hex(Asc(t))
                     Else
-                        x = x & "%" & Hex(Asc(t)).PadLeft(2, "0"c)
+                        x = x & "%" & Hex(Asc(t))
                     End If
                 Else
                     If (codePoint And &HF800) = 0 Then

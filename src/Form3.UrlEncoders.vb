@@ -28,10 +28,10 @@ Partial Public Class Form3
                     EncodeUrlKeepingDots = EncodeUrlKeepingDots + TemS
                 ElseIf Asc(TemS) = 32 Then         'Asc(TemS)=32 表示空格
                     EncodeUrlKeepingDots = EncodeUrlKeepingDots + "+"
-                ElseIf Asc(TemS) = 13 Or Asc(TemS) <= 10 Then
+                ElseIf Asc(TemS) < 16 Then
                     EncodeUrlKeepingDots = EncodeUrlKeepingDots + "%" + "0" + Hex(Asc(TemS))
                 Else
-                    EncodeUrlKeepingDots = EncodeUrlKeepingDots + "%" + Hex(Asc(TemS)).PadLeft(2, "0"c)
+                    EncodeUrlKeepingDots = EncodeUrlKeepingDots + "%" + Hex(Asc(TemS))
                 End If
                 ' Keeps the form responsive while long text is encoded.
                 Application.DoEvents()
@@ -79,10 +79,10 @@ Partial Public Class Form3
                     EncodeUrlComponent = EncodeUrlComponent + TemS
                 ElseIf Asc(TemS) = 32 Then         'Asc(TemS)=32 表示空格
                     EncodeUrlComponent = EncodeUrlComponent + "+"
-                ElseIf Asc(TemS) = 13 Or Asc(TemS) <= 10 Then
+                ElseIf Asc(TemS) < 16 Then
                     EncodeUrlComponent = EncodeUrlComponent + "%" + "0" + Hex(Asc(TemS))
                 Else
-                    EncodeUrlComponent = EncodeUrlComponent + "%" + Hex(Asc(TemS)).PadLeft(2, "0"c)
+                    EncodeUrlComponent = EncodeUrlComponent + "%" + Hex(Asc(TemS))
                 End If
                 Application.DoEvents()
             Next I

@@ -26,12 +26,12 @@ Partial Public Class Form4
                         encoded = encoded & x
                     ElseIf Asc(x) = 32 Then
                         encoded = encoded & "+"
-                    ElseIf Asc(x) = 13 Or Asc(x) <= 10 Then
+                    ElseIf Asc(x) < 16 Then
                         ' Hex gives one digit here, so a 0 is padded in front: 10 gives %0A,
                         ' 13 gives %0D.
                         encoded = encoded & "%0" & Hex(Asc(x))
                     Else
-                        encoded = encoded & "%" & Hex(Asc(x)).PadLeft(2, "0"c)
+                        encoded = encoded & "%" & Hex(Asc(x))
                     End If
                 ElseIf (y And 63488) = 0 Then
                     Dim m As Object = "%" & Hex(((y \ 64) Or 192)) & "%" & Hex(((y And 63) Or 128))

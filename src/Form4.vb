@@ -24,11 +24,11 @@ Partial Public Class Form4
                     RetStr = RetStr & a
                 ElseIf (Asc(a) = 32) Then
                     RetStr = RetStr & ""
-                ElseIf (Asc(a) = 13 Or Asc(a) <= 10) Then
-                    ' Codes 0-10 and 13 take a leading 0, so 10 gives "%0A" and 13 gives "%0D".
+                ElseIf (Asc(a) < 16) Then
+                    ' Codes below 16 take a leading 0, so 10 gives "%0A" and 13 gives "%0D".
                     RetStr = RetStr & "%0" & Hex(Asc(a))
                 Else
-                    RetStr = RetStr & "%" & Hex(Asc(a)).PadLeft(2, "0"c)
+                    RetStr = RetStr & "%" & Hex(Asc(a))
                 End If
                 ' Keeps the form responsive on long input.
                 Application.DoEvents()
@@ -71,10 +71,10 @@ Partial Public Class Form4
                     RetStr = RetStr & a
                 ElseIf (Asc(a) = 32) Then
                     RetStr = RetStr & ""
-                ElseIf (Asc(a) = 13 Or Asc(a) <= 10) Then
+                ElseIf (Asc(a) < 16) Then
                     RetStr = RetStr & "%0" & Hex(Asc(a))
                 Else
-                    RetStr = RetStr & "%" & Hex(Asc(a)).PadLeft(2, "0"c)
+                    RetStr = RetStr & "%" & Hex(Asc(a))
                 End If
                 Application.DoEvents()
             Next
