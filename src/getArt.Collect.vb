@@ -57,7 +57,7 @@ Partial Public Class getArt
         Dim threadIds() As String
         score = 0
         Try
-            ' The same cookies is passed to every request, so this extra call shares cookies with all
+            ' The same cookie container is passed to every request, so this extra call shares cookies with all
             ' later requests.
             If logincj = "N" Then strHtml = ExecuteRequest("103", gadr, Sectionadr, getfid, 1, "", "", loginadr1, loginname, password, yzmcheck, yzmsx, yzmsxll, yzmadr, yzmadrll, cx1beg, cx1end, cx2beg, cx2end, loginadr2, loginreferer, logincode, cs1, cs2, cs3, cs4, cs5, cs6, cookies)
             For i = 1 To gfidnum
